@@ -1,0 +1,16 @@
+Imports AlriTia.midalix.浏览器.内核.浏览器控件库
+
+Public Class Form测试聚星飞华内核
+
+    Private Sub Form测试聚星飞华内核_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' Closing this form also closes the application's main form.
+        MainForm.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Navigation starts as soon as the form loads.
+    ''' </summary>
+    Private Sub Form测试聚星飞华内核_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        浏览器1.转向("http://www.baidu.com")
+    End Sub
+End Class

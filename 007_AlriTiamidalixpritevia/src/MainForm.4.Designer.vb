@@ -1,0 +1,53 @@
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents 地址栏AToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 标签栏BToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 状态栏SToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 侧边栏LToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 字体大小ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 特大ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 较大ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 中等ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 较小ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 特小ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 编码EToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 转到GToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 主页HToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 热页OToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 前进FToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 后退BToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 停止PToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 刷新RToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 全部停止APToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 全部刷新HToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 查看源文件VToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 全屏NToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 默认浏览器MToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 设置pritevia为默认浏览器ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 恢复IE为默认浏览器ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem14 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents pritevia选项OToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Internet选项IToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 英汉词典EToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 内容存档中心CToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 上一窗口UToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 下一窗口NToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 关闭当前窗口DToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 关闭所有窗口AToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 您还想要什么功能ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 关于聚星飞华ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 访问pritevia官方论坛ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Tool收藏夹 As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents 添加到收藏夹AToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Notify As System.Windows.Forms.NotifyIcon
+End Class
