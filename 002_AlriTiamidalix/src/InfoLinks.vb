@@ -55,9 +55,9 @@ Public Class InfoLinks
     ''' <summary>
     ''' Looks up by position in the list. Use GetItem to find a link by its caption.
     ''' </summary>
-    Default Public ReadOnly Property GetLink(ByVal vntIndexKey) As InfoLink
+    Default Public ReadOnly Property Item(ByVal vntIndexKey) As InfoLink
         Get
-            GetLink = List.Item(vntIndexKey)
+            Item = List.Item(vntIndexKey)
         End Get
     End Property
 
