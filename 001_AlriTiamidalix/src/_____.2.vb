@@ -182,11 +182,11 @@ Friend Class 界面页窗口
     '原理： C(父控件) -> C(子控件) +="版"C#.子控件集 -> VB.net
     Friend Property 子控件集 As Collections.ObjectModel.Collection(Of 控件)
 
-    Friend Property Cursor As Cursor
+    Friend Property Cursor As Cursor Implements 容器.Cursor
 
-    Friend Shadows ReadOnly Property ClipRectangle As Rectangle
+    Friend Shadows ReadOnly Property ClipRectangle As Rectangle Implements 容器.ClipRectangle
         Get
-            Return Nothing
+            Return New Rectangle(0, 0, Width, Height)
         End Get
     End Property
 

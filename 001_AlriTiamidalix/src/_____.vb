@@ -410,12 +410,12 @@ Partial Public Class 界面页控件
     End Property
     Friend Property 内边距() As 公共.边距
     Friend Property 子控件集() As System.Collections.ObjectModel.Collection(Of 公共.控件) = New System.Collections.ObjectModel.Collection(Of 公共.控件)
-    Friend Shadows ReadOnly Property ClipRectangle() As Rectangle
+    Friend Shadows ReadOnly Property ClipRectangle() As Rectangle Implements 容器.ClipRectangle
         Get
             Return MyBase.ClientRectangle
         End Get
     End Property
-    Friend Shadows Property Cursor() As System.Windows.Forms.Cursor
+    Friend Shadows Property Cursor() As System.Windows.Forms.Cursor Implements 容器.Cursor
         Get
             Return MyBase.Cursor
         End Get

@@ -18,8 +18,7 @@ Public Class 列表框
     End Sub
 
     ''' <summary>
-    ''' s must be non-empty, because its last character is read. 序号 is stored in the label's Tag and
-    ''' is -1 when omitted.
+    ''' 序号 is stored in the label's Tag and is -1 when omitted.
     ''' </summary>
     Public Sub Add(ByVal s As String, Optional ByVal 序号 As Int32 = -1)
         Dim label As New 页标签控件
@@ -45,7 +44,7 @@ Public Class 列表框
         label.标签正常色渐变尾色 = Color.White
         label.标签栏边框色 = Color.Transparent
 
-        If s.Substring(s.Length - 1, 1) <> "." Then
+        If Not s.EndsWith(".") Then
             ' This compares the text after the last dot, ignoring case: "Page.HTML" gives "html"
             ' and the ie icon. With no dot, the whole string is compared.
             Select Case s.Substring(GetLastPoint(s) + 1).ToLower

@@ -189,6 +189,15 @@ Public Class 页标签控件
         Me.页标签控件_Paint(Nothing, Nothing)
     End Sub
 
+    ''' <summary>
+    ''' 由各色彩字段重建正常、按下（Hot）、鼠标进入三种渐变方案，自上而下铺满标签高度
+    ''' </summary>
+    Private Sub 刷新色彩方案()
+        渐变色彩方案Normal = New 渐变色彩(标签正常色渐变头色, 标签正常色渐变尾色, New PointF(0, 0), New PointF(0, Me.Height))
+        渐变色彩方案Hot = New 渐变色彩(标签按下色渐变头色, 标签按下色渐变尾色, New PointF(0, 0), New PointF(0, Me.Height))
+        渐变色彩方案MouseEnter = New 渐变色彩(标签鼠标移动色渐变头色, 标签鼠标移动色渐变尾色, New PointF(0, 0), New PointF(0, Me.Height))
+    End Sub
+
     WriteOnly Property 渐变色彩方案Hoter() As 渐变色彩
         Set(ByVal value As 渐变色彩)
             渐变色彩方案Hot = value
@@ -222,7 +231,6 @@ Public Class 页标签控件
         For Each c As Control In Controls
             c.Dispose()
         Next
-        MyBase.Dispose(True)
     End Sub
 
     Private Sub 页标签控件_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -5,8 +5,8 @@ Public Class 网页评论控件
 
     Public Event 打开新页面(ByVal url As String, ByVal 新窗口打开 As Boolean) Implements 聚星飞华控件接口基.打开新页面
     Public Event 关闭本页面() Implements 聚星飞华控件接口基.关闭本页面
-    Public Event 登录() Implements 聚星飞华控件接口Version_1_0.登录
-    Public Event 获取登录状态(ByVal 是否登录 As Boolean, ByVal 用户名 As String) Implements 聚星飞华控件接口Version_1_0.获取登录状态
+    Public Event 登录(ByRef 是否成功登录 As Boolean) Implements 聚星飞华控件接口Version_1_0.登录
+    Public Event 获取登录状态(ByRef 是否登录 As Boolean, ByRef 用户名 As String) Implements 聚星飞华控件接口Version_1_0.获取登录状态
     Public Event 设置全屏(ByVal 全屏模式 As Boolean) Implements 聚星飞华控件接口Version_1_0.设置全屏
     Public Event 更新页面地址(ByVal url As String) Implements 聚星飞华控件接口Version_1_0.更新页面地址
 
@@ -48,9 +48,9 @@ Public Class 网页评论控件
         示忙框.Visible = 正在网络通信
     End Sub
 
-    Private Sub 获取评论列表()
+    Private Sub 获取评论列表(ByVal 分类名称 As Object)
         Try
-            评论列表DataTable = aWeb服务.查询评论列表(0, 10, CStr(ListBox分类列表.SelectedItem).Trim)
+            评论列表DataTable = aWeb服务.查询评论列表(0, 10, 分类名称)
         Catch ex As Exception
         End Try
         正在获取评论列表 = False
@@ -63,7 +63,7 @@ Public Class 网页评论控件
         Try
             正在获取评论列表 = True
             Dim aThread As New Threading.Thread(AddressOf 获取评论列表)
-            aThread.Start()
+            aThread.Start(CStr(ListBox分类列表.SelectedItem).Trim)
             Do While 正在获取评论列表
                 Application.DoEvents()
             Loop
@@ -103,10 +103,9 @@ Public Class 网页评论控件
     Private Sub DataGrid评论_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGrid评论.CellDoubleClick
         Try
             If Not 评论列表DataTable Is Nothing AndAlso 评论列表DataTable.Rows.Count > 0 Then
-                ' The row index selects from the service table, which matches the grid because
-                ' rows were copied in the same order. Double-clicking a header gives index -1, and
-                ' the resulting exception is caught.
-                RaiseEvent 打开新页面("app:listview*viewedurl=" & 评论列表DataTable.Rows(e.RowIndex).Item("Url"), True)
+                ' The address is read from the clicked grid row, which stays right after the grid is
+                ' sorted. Double-clicking a header gives index -1, and the resulting exception is caught.
+                RaiseEvent 打开新页面("app:listview*viewedurl=" & DataGrid评论.Rows(e.RowIndex).Cells("被评网址").Value, True)
             End If
         Catch ex As Exception
         End Try

@@ -3,4 +3,5 @@
 ''' </summary>
 Interface 元素
     Sub 绘制外观(ByVal 父窗口Graphics As Graphics, Optional ByVal 是否需要刷新布局 As Boolean = True)
+    ReadOnly Property 宽 As Integer
 End Interface

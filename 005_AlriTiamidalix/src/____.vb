@@ -82,7 +82,8 @@ Friend Class 页面窗口
     ''' </summary>
     Friend Sub 转向(Url As String)
         Dim 临时文件路径 As String = My.Application.Info.DirectoryPath & "\临时文件\Pages\" & Guid.NewGuid.ToString
-        临时文件路径 = "F:\开发\midalix\聚星飞华解决方案\聚星飞华客户端\扩展标记类库\百度.htm"
+        ' The page at Url (a local file or an http address) is fetched into the temporary file.
+        My.Computer.Network.DownloadFile(Url, 临时文件路径)
         Dim 文档源码 As String
         文档源码 = My.Computer.FileSystem.ReadAllText(临时文件路径, System.Text.Encoding.GetEncoding("GB2312"))
         Dim 文档类型 As 文档类型
@@ -308,7 +309,8 @@ Friend Class 页面窗口
             For i = 0 To 源码.Length - 1
                 Select Case 源码.Substring(i, 1)
                     Case Is = "<"
-                        Select Case 源码.Substring(i + 1, 1)
+                        ' Mid gives "" past the end of the source.
+                        Select Case Mid(源码, i + 2, 1)
                             Case Is = "?"
                                 isXmlHeaderBegin = True
                                 搜索起始位置 = i
@@ -340,9 +342,8 @@ Friend Class 页面窗口
             For i = 0 To 源码.Length - 1
                 Select Case 源码.Substring(i, 1)
                     Case Is = "<"
-                        ' And does not short-circuit, so the two-character substring is taken even
-                        ' when the next character is not "!".
-                        Select Case 源码.Substring(i + 1, 1) = "!" And 源码.Substring(i + 2, 2) <> "--"
+                        ' Mid gives "" past the end of the source.
+                        Select Case Mid(源码, i + 2, 1) = "!" AndAlso Mid(源码, i + 3, 2) <> "--"
                             Case Is = True
                                 isHtmlHeaderBegin = True
                                 搜索起始位置 = i

@@ -188,6 +188,19 @@ Public Class 阅读控件
 
 #Region "本地阅读"
     Private Sub 加载本地页面(ByVal 页码 As Integer)
+        当前页码 = 页码
+        Try
+            '最后一页读到文件末尾，与远程阅读的范围相同
+            Dim page As Long = 页定位(页码)
+            Dim next_page As Long = 当前图书文件.Length
+            If 页码 <> 页长集合.Count Then next_page = page + 页长集合(页码 - 1)
+            Dim 数据(CInt(next_page - page) - 1) As Byte
+            当前图书文件.Seek(page, IO.SeekOrigin.Begin)
+            当前图书文件.Read(数据, 0, 数据.Length)
+            当前页 = System.Drawing.Image.FromStream(New System.IO.MemoryStream(数据))
+        Catch ex As Exception
+            当前页 = Nothing
+        End Try
     End Sub
 #End Region
 
@@ -221,14 +234,16 @@ Public Class 阅读控件
             Try
                 '此处必须加上对最后页的特殊处理，因为最后页之后的长度里也包含了读者版权信息
 
-                If 页码 <> 页长集合(页长集合.Count - 1) Then
+                If 页码 <> 页长集合.Count Then
                     ' The byte range runs from the page start to the start plus this page's
                     ' length. For page 2 of a three-page book, that is 20 + len(1) up to 20 +
                     ' len(1) + len(2).
                     page = 页定位(页码)
                     next_page = page + 页长集合(页码 - 1)
                 Else                                    '最后一页要全部发送，因为包含读者身份信息
-                    next_page = 当前图书文件.Length
+                    ' The reader does not know the remote file's length: the range runs to its end.
+                    page = 页定位(页码)
+                    next_page = Long.MaxValue
                 End If
 
                 返回数据 = 图书馆网络服务.获取特定图书的特定页(当前图书相对路径, page, next_page, 当前用户名, 页码)
@@ -306,7 +321,7 @@ Public Class 阅读控件
 
             Try
                 WC = New WebClient
-                IP地址 += WC.DownloadString("http://www.zu14.cn/ip/")
+                IP地址 += WC.DownloadString("http://127.0.0.1:20080/ip/")
             Catch ex As Exception
             End Try
             If IP地址 <> "" And IP地址.Length > 1 Then
@@ -394,7 +409,10 @@ Public Class 阅读控件
 
     Private 确认用户开通图书馆结果 As Integer
     Private Sub 确认用户开通图书馆()
-        确认用户开通图书馆结果 = 聚星飞华网络服务.确认用户开通图书馆(当前用户名, GetPureFileName(当前图书相对路径), My.Computer.Name, 获取IP地址())
+        Try
+            确认用户开通图书馆结果 = 聚星飞华网络服务.确认用户开通图书馆(当前用户名, GetPureFileName(当前图书相对路径), My.Computer.Name, 获取IP地址())
+        Catch ex As Exception
+        End Try
         是否正在网络通信 = False
     End Sub
 #End Region
@@ -403,7 +421,7 @@ Public Class 阅读控件
 #Region "以下是需要赋值的属性"
 
     Private 图书馆网络服务 As New AlriTia.midalix.浏览器.应用程序.图书馆控件库.BookLibrary.BookLibrary
-    Private 聚星飞华网络服务 As New AlriTia.midalix.浏览器.应用程序.图书馆控件库.StarService.聚星飞华Web服务
+    Private 聚星飞华网络服务 As New AlriTia.midalix.浏览器.扩展部件.浏览器部件接口类库.StarService.聚星飞华Web服务 With {.Url = My.Settings.AlriTia_midalix_浏览器_应用程序_图书馆控件库_StarService_聚星飞华Web服务}
 
     Private 当前显示比例 As Single = 0.75
 
@@ -472,6 +490,10 @@ Public Class 阅读控件
                         End If
                     End If
                 Loop While True
+            ElseIf 打开本地图书(当前图书相对路径) Then
+                打开页面(初始页码)
+            Else
+                RaiseEvent 关闭本页面()
             End If
         Catch ex As Exception
             MsgBox(ex.Message, , "提示")
@@ -511,7 +533,24 @@ Public Class 阅读控件
     End Function
 
     Private Function 打开本地图书(ByVal 图书路径全称 As String) As Boolean
+        Try
+            '打开目标文件，读取文件头：页数，各页页长（各4字节）
+            当前图书文件 = New System.IO.FileStream(图书路径全称, IO.FileMode.Open, IO.FileAccess.Read)
+            Dim 文件头 As New System.IO.BinaryReader(当前图书文件)
+            页长集合.Clear()
+            For i As Integer = 1 To 文件头.ReadInt32()
+                页长集合.Add(文件头.ReadInt32())
+            Next
 
+            文件体开始位置 = (1 + 页长集合.Count + 1) * 4
+            If 页长集合.Count = 0 Then
+                MsgBox("图书格式错误！")
+                Return False
+            End If
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
     End Function
 
     Private Sub 打开页面(ByVal 页码 As Integer)

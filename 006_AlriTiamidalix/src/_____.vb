@@ -15,8 +15,8 @@ Public Class 图书馆控件
 #Region "事件"
     Public Event 打开新页面(ByVal Url As String, ByVal 是否新窗口打开 As Boolean) Implements AlriTia.midalix.浏览器.应用程序.pritevia应用程序控件接口类库.聚星飞华控件接口基.打开新页面
     Public Event 关闭本页面() Implements AlriTia.midalix.浏览器.应用程序.pritevia应用程序控件接口类库.聚星飞华控件接口基.关闭本页面
-    Public Event 登录(ByVal Url As String) Implements AlriTia.midalix.浏览器.应用程序.pritevia应用程序控件接口类库.聚星飞华控件接口Version_1_0.登录
-    Public Event 获取登录状态(ByVal 是否已经登录 As Boolean, ByVal 用户名 As String) Implements AlriTia.midalix.浏览器.应用程序.pritevia应用程序控件接口类库.聚星飞华控件接口Version_1_0.获取登录状态
+    Public Event 登录(ByRef 是否成功登录 As Boolean) Implements AlriTia.midalix.浏览器.应用程序.pritevia应用程序控件接口类库.聚星飞华控件接口Version_1_0.登录
+    Public Event 获取登录状态(ByRef 是否已经登录 As Boolean, ByRef 用户名 As String) Implements AlriTia.midalix.浏览器.应用程序.pritevia应用程序控件接口类库.聚星飞华控件接口Version_1_0.获取登录状态
     Public Event 设置全屏(ByVal 是否设置全屏 As Boolean) Implements AlriTia.midalix.浏览器.应用程序.pritevia应用程序控件接口类库.聚星飞华控件接口Version_1_0.设置全屏
     Public Event 更新页面地址(ByVal Url As String) Implements AlriTia.midalix.浏览器.应用程序.pritevia应用程序控件接口类库.聚星飞华控件接口Version_1_0.更新页面地址
 #End Region
@@ -200,7 +200,7 @@ Public Class 图书馆控件
     End Sub
 
     Private Sub 图书馆控件_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-
+        初始化远程信息()
     End Sub
 
     Private Sub 图书馆控件_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize

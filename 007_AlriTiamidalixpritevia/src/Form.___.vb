@@ -40,13 +40,13 @@ Public Class Form消息框
         ' Runs on both show and hide. Width is reset to 363 each time. Height fills the parent
         ' below 多页面 when the tab bar shows: a parent of 700 and 多页面 of 30 give 670.
         Try
-            Dim 当前坐标 As New System.Drawing.Point(MainForm.多页面.Parent.PointToScreen(MainForm.多页面.Location))
-            If MainForm.多页面.标签栏显示 Then
-                Me.Location = New System.Drawing.Point(MainForm.多页面.Parent.Width - Me.Width, 当前坐标.Y + MainForm.多页面.Height)
-                Me.Size = New System.Drawing.Size(363, MainForm.多页面.Parent.Height - MainForm.多页面.Height)
+            Dim 当前坐标 As New System.Drawing.Point(Modu.MainForm.多页面.Parent.PointToScreen(Modu.MainForm.多页面.Location))
+            If Modu.MainForm.多页面.标签栏显示 Then
+                Me.Location = New System.Drawing.Point(Modu.MainForm.多页面.Parent.Width - Me.Width, 当前坐标.Y + Modu.MainForm.多页面.Height)
+                Me.Size = New System.Drawing.Size(363, Modu.MainForm.多页面.Parent.Height - Modu.MainForm.多页面.Height)
             Else
-                Me.Location = New System.Drawing.Point(MainForm.多页面.Parent.Width - Me.Width, 当前坐标.Y + MainForm.多页面.Height)
-                Me.Size = New System.Drawing.Size(363, MainForm.多页面.Parent.Height)
+                Me.Location = New System.Drawing.Point(Modu.MainForm.多页面.Parent.Width - Me.Width, 当前坐标.Y + Modu.MainForm.多页面.Height)
+                Me.Size = New System.Drawing.Size(363, Modu.MainForm.多页面.Parent.Height)
             End If
 
         Catch ex As Exception
@@ -73,8 +73,8 @@ Public Class Form消息框
     Private Sub 网络消息页面_新窗口即将打开(ByVal sender As System.Object, ByRef 新WebBrowser As System.Windows.Forms.WebBrowser, ByVal Url As String, ByVal Index As Integer) Handles 网络消息页面.新窗口即将打开
         ' The page opened here must end up last in 多页面, because its browser is handed back as the
         ' new window.
-        MainForm.打开新页面(Url)
-        新WebBrowser = CType(MainForm.多页面.页面(MainForm.多页面.Count页面 - 1), Web浏览器页面窗体).BrowserObject
+        Modu.MainForm.打开新页面(Url)
+        新WebBrowser = CType(Modu.MainForm.多页面.页面(Modu.MainForm.多页面.Count页面 - 1), Web浏览器页面窗体).BrowserObject
     End Sub
 
     Private Sub PicSizeRight_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PicSizeRight.MouseDown

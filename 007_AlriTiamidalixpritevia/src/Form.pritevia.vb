@@ -65,6 +65,7 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub 多页面_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles 多页面.Paint
+        RemoveHandler 多页面.标签栏.Paint, AddressOf 画背景
         AddHandler 多页面.标签栏.Paint, AddressOf 画背景
     End Sub
 
@@ -154,7 +155,7 @@ Partial Public Class MainForm
                 .txtUserName.Enabled = False
                 .txtUrl.Text = 多页面.当前页面.UrlGoing
                 ' Falls back to the address bar text when the page has no title.
-                .txt标题.Text = IIf(多页面.当前页面.Title <> "", 多页面.当前页面.Title, 地址栏.Text)
+                .txt标题.Text = IIf(多页面.当前页面.Title <> "", 多页面.当前页面.Title, AddressBar.Text)
                 .Top = 多页面.当前页面.Top
                 ' The form's right edge lines up with the current page's right edge: a page
                 ' Right of 1000 and a form Width of 300 give Left 700.

@@ -37,8 +37,8 @@ Public Class Form选项
         Try
             ' Only the Enabled flag waits for OK. Address additions and removals are saved
             ' immediately, so Cancel does not undo them.
-            MainForm.多页面.阻止弹出网址列表.DocumentElement.Attributes.GetNamedItem("Enabled").Value = CheckBoxEnabled.Checked.ToString
-            MainForm.多页面.阻止弹出网址列表.Save(My.Application.Info.DirectoryPath + "\ConfigDLL\PreventConfig.dll")
+            Modu.MainForm.多页面.阻止弹出网址列表.DocumentElement.Attributes.GetNamedItem("Enabled").Value = CheckBoxEnabled.Checked.ToString
+            Modu.MainForm.多页面.阻止弹出网址列表.Save(My.Application.Info.DirectoryPath + "\ConfigDLL\PreventConfig.dll")
         Catch ex As Exception
             MessageBox.Show("保存设置时发生未知异常！阻止弹窗功能设置未生效！")
             主窗体.发送错误信息(ex, "")
@@ -106,10 +106,10 @@ Public Class Form选项
 
         '加载 阻止弹窗
         Try
-            MainForm.加载阻止弹出网址()
-            CheckBoxEnabled.Checked = Boolean.Parse(MainForm.多页面.阻止弹出网址列表.DocumentElement.GetAttribute("Enabled"))
+            Modu.MainForm.加载阻止弹出网址()
+            CheckBoxEnabled.Checked = Boolean.Parse(Modu.MainForm.多页面.阻止弹出网址列表.DocumentElement.GetAttribute("Enabled"))
             ListBox阻止弹窗.Items.Clear()
-            For Each xe As XmlElement In MainForm.多页面.阻止弹出网址列表.DocumentElement.ChildNodes
+            For Each xe As XmlElement In Modu.MainForm.多页面.阻止弹出网址列表.DocumentElement.ChildNodes
                 ListBox阻止弹窗.Items.Add(xe.GetAttribute("Url"))
             Next
         Catch ex As Exception
@@ -135,8 +135,8 @@ Public Class Form选项
                 ' List index is used as the child node index. This holds only while the list is
                 ' filled from ChildNodes in order and new items are appended to both. With no
                 ' selection the index is -1 and the exception is swallowed.
-                MainForm.多页面.阻止弹出网址列表.DocumentElement.RemoveChild(MainForm.多页面.阻止弹出网址列表.DocumentElement.ChildNodes(ListBox阻止弹窗.SelectedIndex))
-                MainForm.多页面.阻止弹出网址列表.Save(My.Application.Info.DirectoryPath & "\ConfigDLL\PreventConfig.dll")
+                Modu.MainForm.多页面.阻止弹出网址列表.DocumentElement.RemoveChild(Modu.MainForm.多页面.阻止弹出网址列表.DocumentElement.ChildNodes(ListBox阻止弹窗.SelectedIndex))
+                Modu.MainForm.多页面.阻止弹出网址列表.Save(My.Application.Info.DirectoryPath & "\ConfigDLL\PreventConfig.dll")
                 ' Removed after the XML because it uses SelectedIndex, which changes once the item
                 ' is gone.
                 ListBox阻止弹窗.Items.RemoveAt(ListBox阻止弹窗.SelectedIndex)
@@ -152,8 +152,8 @@ Public Class Form选项
             ' Duplicates are accepted.
             If TextBox阻止网址.Text.Trim <> [String].Empty Then
                 ListBox阻止弹窗.Items.Add(TextBox阻止网址.Text)
-                MainForm.多页面.阻止弹出网址列表.DocumentElement.AppendChild(MainForm.多页面.阻止弹出网址列表.CreateElement("Address")).Attributes.Append(MainForm.多页面.阻止弹出网址列表.CreateAttribute("Url")).Value = TextBox阻止网址.Text
-                MainForm.多页面.阻止弹出网址列表.Save(My.Application.Info.DirectoryPath & "\ConfigDLL\PreventConfig.dll")
+                Modu.MainForm.多页面.阻止弹出网址列表.DocumentElement.AppendChild(Modu.MainForm.多页面.阻止弹出网址列表.CreateElement("Address")).Attributes.Append(Modu.MainForm.多页面.阻止弹出网址列表.CreateAttribute("Url")).Value = TextBox阻止网址.Text
+                Modu.MainForm.多页面.阻止弹出网址列表.Save(My.Application.Info.DirectoryPath & "\ConfigDLL\PreventConfig.dll")
             End If
         Catch ex As Exception
         End Try

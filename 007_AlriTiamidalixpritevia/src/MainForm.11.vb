@@ -323,7 +323,7 @@ Partial Public Class MainForm
     Private Sub pritevia选项OToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pritevia选项OToolStripMenuItem.Click
         Try
             初始化Form选项()
-            Form选项.ShowDialog()
+            Modu.Form选项.ShowDialog()
         Catch ex As Exception
 
         End Try

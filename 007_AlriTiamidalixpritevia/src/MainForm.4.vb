@@ -144,13 +144,13 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub 主窗体接口_打开新页面(ByVal Url As String, ByVal IsSelected As Boolean, ByVal Title As String) Implements 扩展部件.浏览器部件接口类库.主窗体接口.打开新页面
+    Private Sub 主窗体接口_打开新页面(Optional ByVal Url As String = "", Optional ByVal IsSelected As Boolean = False, Optional ByVal Title As String = "") Implements 扩展部件.浏览器部件接口类库.主窗体接口.打开新页面
         打开新页面(Url, IsSelected, Title)
     End Sub
 
     Friend Sub 删除自定义按钮(ByVal Caption As String, ByVal Url As String)
         For Each ts As ToolStripItem In 工具栏.Items
-            If ts.Text = Caption And ts.Tag = Url Then
+            If ts.Text = Strings.Left(Caption, 4) And ts.Tag = Url Then
                 工具栏.Items.Remove(ts)
                 ' Returns right after removing, so the For Each never continues over the changed
                 ' collection. Only the first button matching both caption and tag is removed.
@@ -203,14 +203,14 @@ Partial Public Class MainForm
                     多页面.标签栏.Remove标签(Nothing, Nothing, 多页面.当前页面.所对应标签)
                     多页面.关闭页面(多页面.当前页面, True, True)
                 End If
-                打开新页面(Url.ToLower, True)
+                打开新页面(Url, True)
             End If
         Else
             If 多页面.当前页面 IsNot Nothing Then
                 多页面.标签栏.Remove标签(Nothing, Nothing, 多页面.当前页面.所对应标签)
                 多页面.关闭页面(多页面.当前页面, True, True)
             End If
-            打开新页面(Url.ToLower, True)
+            打开新页面(Url, True)
         End If
 
         '从这里可看到关闭页面要先于监听事件，所以多页面控件放在前面处理。但关闭页面不应放在Remove标签前面。
@@ -275,7 +275,6 @@ Partial Public Class MainForm
 
 
 #Region "页面事件处理"
-    Private Declare Function PostMessage Lib "user32" Alias "PostMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
 
 
     '转为脚本错误状态

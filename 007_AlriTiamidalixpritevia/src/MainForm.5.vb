@@ -493,9 +493,10 @@ Partial Public Class MainForm
         If 工具栏自定义按钮已更新 Then
             工具栏自定义按钮已更新 = False
             Dim i As Integer
-            ' Items from index 19 up are custom buttons. Removing from the end keeps the
-            ' remaining indices valid; with 23 items, indices 22 down to 19 are removed.
-            For i = 工具栏.Items.Count - 1 To 19 Step -1
+            ' Items from index 27 up are custom buttons (the designer adds 27). Removing from
+            ' the end keeps the remaining indices valid; with 31 items, indices 30 down to 27
+            ' are removed.
+            For i = 工具栏.Items.Count - 1 To 27 Step -1
                 Me.工具栏.Items.RemoveAt(i)
             Next i
             '将重新加载config对象

@@ -38,17 +38,6 @@ Partial Public Class MainForm
 
 #End Region
 
-#Region "接口成员变量"
-
-    Public Property 当前版本名称 As String Implements 主窗体接口.当前版本名称
-
-    Public Property XML As XmlDocument Implements 主窗体接口.XML
-
-
-    ''' <summary>返回官方域名</summary>
-    Public Property 官方域名 As String Implements 主窗体接口.官方域名
-
-#End Region
 
     ''' <summary>日程控制器</summary>
     Private WithEvents p日程表 As 日程控制器
@@ -60,6 +49,7 @@ Partial Public Class MainForm
         Try
             ' If the config fails to load, overwrite it with the backup copy and load again. If
             ' that also fails, 自动修复 runs and startup still continues.
+            XML = New XmlDocument
             Try
                 XML.Load(My.Application.Info.DirectoryPath & My.Resources.相对地址_ConfigXML.Replace("$当前版本名称$", 当前版本名称))
             Catch ex As Exception

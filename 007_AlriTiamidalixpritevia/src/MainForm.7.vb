@@ -83,8 +83,8 @@ Partial Public Class MainForm
                     End If
                 Next
                 Subjectconfig.LoadXml("<?xml version=""1.0"" encoding=""GB2312"" ?>" + vbCrLf + oclient.OuterXml)
-                Me.Version = AlriTiaConfig.DocumentElement.GetElementsByTagName("pritevia")(0).Attributes.GetNamedItem("version").Value
-                Me.UpdateURL = AlriTiaConfig.DocumentElement.GetElementsByTagName("pritevia")(0).Attributes.GetNamedItem("UpdateURL").Value
+                Me.Version = oclient.Attributes.GetNamedItem("version").Value
+                Me.UpdateURL = oclient.Attributes.GetNamedItem("UpdateURL").Value
                 Dim lngFirstDot, lngSecondDot As Long
                 lngFirstDot = InStr(1, Me.Version, ".")  '查找第一个“.”的位置
                 lngSecondDot = InStr(lngFirstDot + 1, Me.Version, ".")  '查找第二个“.”的位置
@@ -92,7 +92,7 @@ Partial Public Class MainForm
                     ShowUpdateMsg()
                 ElseIf Val(Mid(Me.Version, lngFirstDot + 1, lngSecondDot - lngFirstDot - 1)) > My.Application.Info.Version.Minor Then
                     ShowUpdateMsg()
-                ElseIf Val(Mid(Me.Version, lngSecondDot + 1)) > My.Application.Info.Version.Revision Then
+                ElseIf Val(Mid(Me.Version, lngSecondDot + 1)) > My.Application.Info.Version.Build Then
                     ShowUpdateMsg()
                 End If
             End If
@@ -136,11 +136,11 @@ Partial Public Class MainForm
             Try
                 Dim subject As Integer
                 subject = Subjectconfig.DocumentElement.GetElementsByTagName("Subjects")(0).ChildNodes.Count()
+                SubjectLinks = New InfoLinks
                 For i = 0 To subject - 1
                     专题SToolStripMenuItem.DropDownItems.Add(Subjectconfig.DocumentElement.GetElementsByTagName("Subjects")(0).ChildNodes(i).Attributes.GetNamedItem("Name").Value)
                     专题SToolStripMenuItem.DropDownItems(i).Tag = i
                     AddHandler 专题SToolStripMenuItem.DropDownItems(i).Click, AddressOf 专题_Click
-                    SubjectLinks = New InfoLinks
 
                     Dim SubChildNodes As Integer
                     SubChildNodes = Subjectconfig.DocumentElement.GetElementsByTagName("Subjects")(0).ChildNodes(i).ChildNodes.Count
@@ -241,9 +241,9 @@ Partial Public Class MainForm
     Private Sub LoadURLClosedList()
         URLClosedAlready = New Collection
         CaptionClosedAlready = New Collection
-        For i As Integer = 1 To XML.DocumentElement.ChildNodes(1).ChildNodes.Count
-            URLClosedAlready.Add(XML.DocumentElement.ChildNodes(1).ChildNodes(i - 1).Attributes.GetNamedItem("URL").Value)
-            CaptionClosedAlready.Add(XML.DocumentElement.ChildNodes(1).ChildNodes(i - 1).Attributes.GetNamedItem("Caption").Value)
+        For i As Integer = 1 To XML.DocumentElement.GetElementsByTagName("ClosedList")(0).ChildNodes.Count
+            URLClosedAlready.Add(XML.DocumentElement.GetElementsByTagName("ClosedList")(0).ChildNodes(i - 1).Attributes.GetNamedItem("URL").Value)
+            CaptionClosedAlready.Add(XML.DocumentElement.GetElementsByTagName("ClosedList")(0).ChildNodes(i - 1).Attributes.GetNamedItem("Caption").Value)
         Next
         撤消关闭窗口ToolStripMenuItem.DropDownItems.Clear()
         Tool撤消关闭页面.DropDownItems.Clear()

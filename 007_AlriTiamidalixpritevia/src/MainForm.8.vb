@@ -15,14 +15,6 @@ Partial Public Class MainForm
     Inherits Form
     Implements 主窗体接口
 
-    Private 标签正常色渐变头色 As Color
-    Private 标签正常色渐变尾色 As Color
-    Private 标签鼠标移动色渐变头色 As Color
-    Private 标签鼠标移动色渐变尾色 As Color
-    Private 标签按下色渐变头色 As Color
-    Private 标签按下色渐变尾色 As Color
-    Private 标签栏边框色 As Color
-
     ''' <summary>
     ''' Each step has its own Try so that one failure does not stop the rest. Registration, the
     ''' error upload and the log delete can each fail with no message.
@@ -46,7 +38,7 @@ Partial Public Class MainForm
                 Next
                 Try
                     Dim getIP As New WebClient()
-                    ip = ip & getIP.DownloadString("http://www.zu14.cn/ip/")
+                    ip = ip & getIP.DownloadString("http://127.0.0.1:20080/ip/")
                 Catch ex As Exception
                 End Try
                 ' This drops the trailing separator. Two local addresses "a；b；" become "a；b". If
@@ -102,19 +94,19 @@ Partial Public Class MainForm
     Private Sub 首次打开新页面线程()
         Try
             If My.Computer.Network.IsAvailable = True Then
-                If My.Application.CommandLineArgs.Count = 0 Then
+                If My.Application.CommandLineArgs.Count = 0 OrElse 调试状态 Then
                     If ShowHomePage = True Then
-                        Me.地址栏.Text = "about:home"
+                        Me.AddressBar.Text = "about:home"
                         打开新页面("about:home", Not FirstUse, "")
 
                     End If
                     If ShowHotPage = True Then
-                        Me.地址栏.Text = HotPage
+                        Me.AddressBar.Text = HotPage
                         打开新页面(HotPage, Not FirstUse, "")
                     End If
 
                     If ShowSearchPage = True Then
-                        Me.地址栏.Text = SearchPage
+                        Me.AddressBar.Text = SearchPage
                         打开新页面(SearchPage, Not FirstUse, "")
                     End If
                 Else

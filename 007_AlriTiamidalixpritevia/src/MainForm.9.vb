@@ -139,6 +139,23 @@ Partial Public Class MainForm
             Return ""
         End Try
     End Function
+    ''' <summary>
+    ''' 查词并在屏幕坐标 x, y 处显示词意卡片。位置大于 0 时只查文字中该位置上的单词。
+    ''' </summary>
+    Private Sub QueryWord(ByVal x As Integer, ByVal y As Integer, ByVal 单词 As String, ByVal 位置 As Integer)
+        If 位置 > 0 Then 单词 = GetSingleWord(单词, 位置)
+        If 单词 = "" Then Return
+        If 扩展部件.词典扩展.Modu.Form显示词意 Is Nothing OrElse 扩展部件.词典扩展.Modu.Form显示词意.IsDisposed Then
+            扩展部件.词典扩展.Modu.Form显示词意 = New 扩展部件.词典扩展.Form显示词意
+        End If
+        With 扩展部件.词典扩展.Modu.Form显示词意
+            .主窗体 = Me
+            .显示位置 = New Point(x, y)
+            查词(单词)
+            .Show()
+        End With
+    End Sub
+
     Private Sub 查词(ByVal Word As String)
         Try
 
@@ -199,7 +216,7 @@ Partial Public Class MainForm
         Dim charArray() As Char = str.ToCharArray
         '遍历所有字符
         For i As Integer = 0 To charArray.Length - 1
-            Dim asc As Integer = AscW(i)
+            Dim asc As Integer = AscW(charArray(i))
             If asc > 31 And asc < 127 Then
                 builder.Append(charArray(i).ToString)
             Else
@@ -362,11 +379,11 @@ Partial Public Class MainForm
             End If
 
             n = MsgLinks.Count
-            ' Worked example: with Count = 5, successive ticks show items 1, 2, 3, 4 and then
-            ' start again at 1, because x resets once it reaches Count - 1.
-            Tool消息.Text = MsgLinks(x + 1).Caption
+            ' Worked example: with Count = 5, successive ticks show items 0, 1, 2, 3, 4 and then
+            ' start again at 0, because x resets once it reaches Count.
+            Tool消息.Text = MsgLinks(x).Caption
             x = x + 1
-            If x >= n - 1 Then
+            If x >= n Then
                 x = 0
             End If
         Catch ex As Exception
@@ -443,8 +460,8 @@ Partial Public Class MainForm
                                             GoTo contin2
                                         End If
                                     Next
-                                    ' Pages whose address is about:blank are not added to
-                                    ' LinksOpeningNow.
+                                    ' Pages whose address is about:blank are neither added to
+                                    ' LinksOpeningNow nor written.
                                     If CType(Me.多页面.Item页面(i - 1), 页面窗体).UrlGoing.ToLower <> "about:blank" Then
                                         If CType(Me.多页面.Item页面(i - 1), 页面窗体).Title <> "" Then
                                             ' If the title is empty, the URL is used as the
@@ -453,15 +470,15 @@ Partial Public Class MainForm
                                         Else
                                             LinksOpeningNow.Add(CType(Me.多页面.Item页面(i - 1), 页面窗体).UrlGoing, CType(Me.多页面.Item页面(i - 1), 页面窗体).UrlGoing, "")
                                         End If
-                                    End If
 
-                                    .AppendChild(XML.CreateElement("Link"))
-                                    With .ChildNodes(.ChildNodes.Count - 1)
-                                        .Attributes.SetNamedItem(XML.CreateAttribute("URL"))
-                                        .Attributes.SetNamedItem(XML.CreateAttribute("Caption"))
-                                        .Attributes.GetNamedItem("URL").Value = LinksOpeningNow.Item(LinksOpeningNow.Count - 1).Url
-                                        .Attributes.GetNamedItem("Caption").Value = LinksOpeningNow.Item(LinksOpeningNow.Count - 1).Caption
-                                    End With
+                                        .AppendChild(XML.CreateElement("Link"))
+                                        With .ChildNodes(.ChildNodes.Count - 1)
+                                            .Attributes.SetNamedItem(XML.CreateAttribute("URL"))
+                                            .Attributes.SetNamedItem(XML.CreateAttribute("Caption"))
+                                            .Attributes.GetNamedItem("URL").Value = LinksOpeningNow.Item(LinksOpeningNow.Count - 1).Url
+                                            .Attributes.GetNamedItem("Caption").Value = LinksOpeningNow.Item(LinksOpeningNow.Count - 1).Caption
+                                        End With
+                                    End If
                                 End With
 
                             Catch ex As Exception

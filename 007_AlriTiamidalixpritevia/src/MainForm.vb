@@ -91,12 +91,10 @@ Partial Public Class MainForm
     ''' Color is a value type, so these fields start as Color.Empty rather than Nothing. Test them
     ''' with IsEmpty, not with Is Nothing.
     ''' </summary>
-    Private 主背景色, 标签正常色渐变头色, 标签正常色渐变尾色, 标签鼠标移动色渐变头色, _
-    标签鼠标移动色渐变尾色, 标签按下色渐变头色, 标签按下色渐变尾色, 标签栏边框色, _
-    菜单辅色 As Drawing.Color
+    Private 标签正常色渐变头色, 标签正常色渐变尾色, 标签鼠标移动色渐变头色, _
+    标签鼠标移动色渐变尾色, 标签按下色渐变头色, 标签按下色渐变尾色, 标签栏边框色 As Drawing.Color
     Private ClientType As String
     Private bReOpen As Boolean
-    Private Form显示词意 As AlriTia.midalix.浏览器.扩展部件.词典扩展.Form显示词意
     ''' <summary>
     ''' The same rules apply as for Timer网络消息: the callback runs off the UI thread, and this field
     ''' keeps the timer alive.
@@ -159,19 +157,6 @@ Partial Public Class MainForm
 #End Region
 
 #Region "系统函数"
-
-    ''' <summary>
-    ''' PostMessage queues the message and returns at once without waiting for it to be handled, so
-    ''' its effects cannot be assumed right after the call. A zero result means the message was not
-    ''' queued, for example when the handle is not a window or the queue is full.
-    ''' </summary>
-    Private Declare Ansi Function PostMessage Lib "user32" Alias "PostMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
-
-    ''' <summary>
-    ''' Windows only lets a process take the foreground under certain conditions. When it refuses,
-    ''' the call returns zero and the taskbar button may flash instead.
-    ''' </summary>
-    Private Declare Ansi Function SetForegroundWindow Lib "user32" (ByVal hwnd As Long) As Long
 
     ''' <summary>
     ''' This synthesizes a key press as if typed. Each key-down call must be followed by a call with

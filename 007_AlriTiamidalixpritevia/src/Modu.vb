@@ -49,7 +49,6 @@ Module Modu
     Public Form安装管理 As 扩展部件.网络扩展.Form安装管理
     Public Form消息设置 As 扩展部件.网络扩展.Form消息设置
     Public Form收藏夹 As 扩展部件.收藏夹扩展.Form收藏夹
-    Public Form显示词意 As 扩展部件.词典扩展.Form显示词意
     Public Form选项 As pritevia.Form选项
     Public 关于 As 扩展部件.公共扩展.关于
     Public 初始屏幕 As 扩展部件.公共扩展.初始屏幕

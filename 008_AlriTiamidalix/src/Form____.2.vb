@@ -1,19 +1,19 @@
 Friend Class Form添加文件
     Implements midalix.浏览器.扩展部件.浏览器部件接口类库.部件接口
     Private Sub 初始化Form保存内容()
-        If Form保存内容 IsNot Nothing Then
-            If Form保存内容.IsHandleCreated = False Then
-                Form保存内容 = New Form保存内容
+        If Modu.Form保存内容 IsNot Nothing Then
+            If Modu.Form保存内容.IsHandleCreated = False Then
+                Modu.Form保存内容 = New Form保存内容
             End If
         Else
-            Form保存内容 = New Form保存内容
+            Modu.Form保存内容 = New Form保存内容
         End If
-        Form保存内容.主窗体 = Me.主窗体
+        Modu.Form保存内容.主窗体 = Me.主窗体
     End Sub
 
     Private Sub 保存内容ToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         初始化Form保存内容()
-        Form保存内容.ShowDialog()
+        Modu.Form保存内容.ShowDialog()
     End Sub
 
     Private Sub Button浏览_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button浏览.Click
@@ -29,7 +29,7 @@ Friend Class Form添加文件
             ' under 根分类 > 图片 goes to Resource\根分类\图片\a.txt. An existing target file or no selected
             ' category ends in the catch, which shows the message and keeps the form open.
             My.Computer.FileSystem.CopyFile(txtFile.Text, My.Application.Info.DirectoryPath & "\Resource\" & Tree.SelectedNode.FullPath & "\" & OpenFile.SafeFileName)
-            Form资源存档中心.刷新分类()
+            Modu.Form资源存档中心.刷新分类()
             公共扩展.Form信息框.Show("保存成功！", 0)
             Me.Close()
         Catch ex As Exception
@@ -47,7 +47,7 @@ Friend Class Form添加文件
         For Each d As IO.DirectoryInfo In di.GetDirectories
             ' Node text must be the bare folder name, because saving and 读取分类 rebuild the folder
             ' path from FullPath.
-            tn = Tree.Nodes.Add(Replace(d.FullName, My.Application.Info.DirectoryPath & "\Resource\", ""))
+            tn = Tree.Nodes.Add(d.Name)
             读取分类(tn)
             If tn.Text = "根分类" Then
                 tn根 = tn
@@ -92,12 +92,12 @@ Friend Class Form添加文件
         End If
     End Sub
 
-    Private Sub 读取分类(ByRef TreeNode As TreeNode)
+    Friend Shared Sub 读取分类(ByRef TreeNode As TreeNode)
         Dim di As New IO.DirectoryInfo(My.Application.Info.DirectoryPath & "\Resource\" & TreeNode.FullPath & "\")
         Dim tn As TreeNode
         TreeNode.Nodes.Clear()
         For Each d As IO.DirectoryInfo In di.GetDirectories
-            tn = TreeNode.Nodes.Add(Replace(d.FullName, My.Application.Info.DirectoryPath & "\Resource\" & TreeNode.FullPath & "\", ""))
+            tn = TreeNode.Nodes.Add(d.Name)
             读取分类(tn)
         Next
     End Sub

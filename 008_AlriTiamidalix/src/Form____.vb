@@ -5,19 +5,20 @@ Friend Class Form添加内容
     ''' The main window is handed over on every call.
     ''' </summary>
     Private Sub 初始化Form保存内容()
-        If Form保存内容 IsNot Nothing Then
-            If Form保存内容.IsHandleCreated = False Then
-                Form保存内容 = New Form保存内容
+        If Modu.Form保存内容 IsNot Nothing Then
+            If Modu.Form保存内容.IsHandleCreated = False Then
+                Modu.Form保存内容 = New Form保存内容
             End If
         Else
-            Form保存内容 = New Form保存内容
+            Modu.Form保存内容 = New Form保存内容
         End If
-        Form保存内容.主窗体 = Me.主窗体
+        Modu.Form保存内容.主窗体 = Me.主窗体
     End Sub
 
     Private Sub 保存内容ToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 保存内容ToolStripButton.Click
         初始化Form保存内容()
-        Form保存内容.ShowDialog()
+        Modu.Form保存内容.内容 = HtmlEditor.DocumentText
+        Modu.Form保存内容.ShowDialog()
     End Sub
 
     Private Sub Form添加内容_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -82,11 +82,11 @@ Friend Class Form资源存档中心
     ''' </summary>
 #End Region
     ''' <summary>
-    ''' The item's Text is the file name. e is never read, because the Open menu passes Nothing for
-    ''' it.
+    ''' The selected item's Text is the file name. e is never read, because the Open menu passes
+    ''' Nothing for it.
     ''' </summary>
     Private Sub 列表框_DoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles 列表框.DoubleClick
-        主窗体.打开新页面("resource://" & Tree.SelectedNode.FullPath & "/" & CType(sender, System.Windows.Forms.Control).Text, True, "")
+        主窗体.打开新页面("resource://" & Tree.SelectedNode.FullPath & "/" & 列表框.SelectedItem.Text, True, "")
     End Sub
 
 #Region ":添加页面"
@@ -122,9 +122,8 @@ Friend Class Form资源存档中心
         Dim TreeNode As System.Windows.Forms.TreeNode, DirectoryInfo As System.IO.DirectoryInfo, TreeNode2 As System.Windows.Forms.TreeNode = Nothing
         Tree.Nodes.Clear()
         For Each DirectoryInfo In Info.GetDirectories
-            ' Strips the Resource prefix to leave the folder name, e.g. "C:\App\Resource\根分类"
-            ' becomes "根分类".
-            TreeNode = Tree.Nodes.Add(Replace(DirectoryInfo.FullName, My.Application.Info.DirectoryPath & "\Resource\", ""))
+            ' The node text is the bare folder name, e.g. "根分类" for "C:\App\Resource\根分类".
+            TreeNode = Tree.Nodes.Add(DirectoryInfo.Name)
             读取分类(TreeNode)
             If TreeNode.Text = "根分类" Then
                 TreeNode2 = TreeNode
@@ -177,7 +176,7 @@ Friend Class Form资源存档中心
         ' Cleared first, so reloading a node does not duplicate its children.
         TreeNode.Nodes.Clear()
         For Each DirectoryInfo In Info.GetDirectories
-            TreeNode2 = TreeNode.Nodes.Add(Replace(DirectoryInfo.FullName, My.Application.Info.DirectoryPath & "\Resource\" & TreeNode.FullPath & "\", ""))
+            TreeNode2 = TreeNode.Nodes.Add(DirectoryInfo.Name)
             读取分类(TreeNode2)
         Next
     End Sub
@@ -189,8 +188,8 @@ Friend Class Form资源存档中心
 #End Region
     Private Sub 删除选中分类DToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 删除选中分类DToolStripMenuItem.Click
         Try
-            If AlriTia.midalix.浏览器.扩展部件.公共扩展.Form信息框.Show("删除分类会同时删除分类下的所有内容，确定要永久删除分类吗？", 0) = Windows.Forms.DialogResult.Yes Then
-                If AlriTia.midalix.浏览器.扩展部件.公共扩展.Form信息框.Show("再次确认要永久删除分类吗？", 0) = Windows.Forms.DialogResult.Yes Then
+            If AlriTia.midalix.浏览器.扩展部件.公共扩展.Form信息框.Show("删除分类会同时删除分类下的所有内容，确定要永久删除分类吗？", 4) = Windows.Forms.DialogResult.Yes Then
+                If AlriTia.midalix.浏览器.扩展部件.公共扩展.Form信息框.Show("再次确认要永久删除分类吗？", 4) = Windows.Forms.DialogResult.Yes Then
                     Dim DirectoryInfo As New System.IO.DirectoryInfo(My.Application.Info.DirectoryPath & "\Resource\" & Tree.SelectedNode.FullPath & "\")
                     ' Deletes the folder and everything in it. The node is removed only if this
                     ' succeeds; errors are ignored silently.
@@ -210,7 +209,7 @@ Friend Class Form资源存档中心
 #End Region
     Private Sub 删除选中项DToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 删除选中项DToolStripMenuItem.Click
         Try
-            If AlriTia.midalix.浏览器.扩展部件.公共扩展.Form信息框.Show("确定要永久删除" & 列表框.SelectedItem.Text & "吗？", 0) = Windows.Forms.DialogResult.Yes Then
+            If AlriTia.midalix.浏览器.扩展部件.公共扩展.Form信息框.Show("确定要永久删除" & 列表框.SelectedItem.Text & "吗？", 4) = Windows.Forms.DialogResult.Yes Then
                 Dim FileInfo As New System.IO.FileInfo(My.Application.Info.DirectoryPath & "\Resource\" & Tree.SelectedNode.FullPath & "\" & 列表框.SelectedItem.Text)
                 ' The file goes first, so if deletion throws, the list still shows it.
                 FileInfo.Delete()
@@ -271,7 +270,7 @@ Friend Class Form资源存档中心
     End Sub
 
     ''' <summary>
-    ''' Passes the selected item as sender, so its Text supplies the file name.
+    ''' Opens the selected item, as a double-click does.
     ''' </summary>
     Private Sub 打开OToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 打开OToolStripMenuItem.Click
         列表框_DoubleClick(列表框.SelectedItem, Nothing)

@@ -368,6 +368,21 @@ Partial Public Class Web浏览器页面窗体
         End Try
     End Sub
 
+    ''' <summary>
+    ''' 元素本身或其下的某个元素是否为指定标记（如链接里是否有图片）；找到的元素由 找到的元素 带回。
+    ''' </summary>
+    Private Function 实质是否标记(ByVal 标记 As String, ByVal 元素 As HtmlElement, ByRef 找到的元素 As HtmlElement) As Boolean
+        If 元素 Is Nothing Then Return False
+        If 元素.TagName.ToLower = 标记.ToLower Then
+            找到的元素 = 元素
+            Return True
+        End If
+        For Each 子元素 As HtmlElement In 元素.Children
+            If 实质是否标记(标记, 子元素, 找到的元素) Then Return True
+        Next
+        Return False
+    End Function
+
     Private Sub TheMouseDown(ByVal sender As Object, ByVal e As HtmlElementEventArgs)
 
     End Sub

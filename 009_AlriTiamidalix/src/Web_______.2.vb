@@ -68,6 +68,28 @@ Partial Public Class Web浏览器页面窗体
         End Try
     End Sub
 
+    ''' <summary>
+    ''' 扩展脚本（HTML 文件）中 script 标记的 language，JavaScript 换成脚本控件认得的 JScript；没有写明时为 JScript。
+    ''' </summary>
+    Private Function 获取脚本语言(ByVal 文本 As String) As String
+        Dim m = System.Text.RegularExpressions.Regex.Match(文本, "<script[^>]*\blanguage\s*=\s*[""']?([\w.]+)", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+        If Not m.Success OrElse m.Groups(1).Value.ToLower.StartsWith("javascript") Then
+            Return "JScript"
+        End If
+        Return m.Groups(1).Value
+    End Function
+
+    ''' <summary>
+    ''' 扩展脚本中各 script 标记里的代码，依次连起来。
+    ''' </summary>
+    Private Function 获取脚本内容(ByVal 文本 As String) As String
+        Dim 内容 As New System.Text.StringBuilder
+        For Each m As System.Text.RegularExpressions.Match In System.Text.RegularExpressions.Regex.Matches(文本, "<script[^>]*>(.*?)</script>", System.Text.RegularExpressions.RegexOptions.IgnoreCase Or System.Text.RegularExpressions.RegexOptions.Singleline)
+            内容.AppendLine(m.Groups(1).Value)
+        Next
+        Return 内容.ToString
+    End Function
+
 #End Region
 
     Private Sub 添加为工具栏自定义按钮ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 添加为工具栏自定义按钮ToolStripMenuItem.Click
@@ -229,9 +251,9 @@ Partial Public Class Web浏览器页面窗体
             存档内容 = Clipboard.GetText(TextDataFormat.UnicodeText)
             If 存档内容 <> "" Then
                 If 存档内容.ToLower.StartsWith("http://") Then
-                    多页面Parent.添加新页面("", 存档内容)
+                    多页面Parent.添加新页面(New Object() {"", 存档内容, False, False, False})
                 Else
-                    多页面Parent.添加新页面("", "http://www.baidu.com/s?wd=" & 存档内容)
+                    多页面Parent.添加新页面(New Object() {"", "http://www.baidu.com/s?wd=" & 存档内容, False, False, False})
                 End If
             Else
                 MessageBox.Show("您还没有选中任何文字！")
@@ -294,7 +316,7 @@ Partial Public Class Web浏览器页面窗体
             Catch ex As Exception
 
             End Try
-            多页面Parent.添加新页面("", "about:download", True, True, False, 20091, 20092, 20093)
+            多页面Parent.添加新页面(New Object() {"", "about:download", True, True, False}, 20091, 20092, 20093)
         Catch ex As Exception
 
         End Try
@@ -339,7 +361,7 @@ Partial Public Class Web浏览器页面窗体
             Catch ex As Exception
 
             End Try
-            多页面Parent.添加新页面("", "about:download", True, True, False, 20091, 20092, 20093)
+            多页面Parent.添加新页面(New Object() {"", "about:download", True, True, False}, 20091, 20092, 20093)
         Catch ex As Exception
 
         End Try

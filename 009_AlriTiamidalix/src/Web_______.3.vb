@@ -70,7 +70,7 @@ Partial Public Class Web浏览器页面窗体
 #End Region
 #Region "右键菜单"
 
-    Private Sub 评论此网页ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 评论此网页ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 评论此网页ToolStripMenuItem.Click
         RaiseEvent Web页面右键菜单_对该网页发表评论(sender, e)
     End Sub
     Friend Class 右键菜单_打开EventArgs

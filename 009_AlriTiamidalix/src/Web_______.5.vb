@@ -254,16 +254,6 @@ Partial Public Class Web浏览器页面窗体
             End Get
         End Property
 
-        ''' <summary>
-        ''' Private, so this is reachable only through an IHTMLDocument2 reference. Code holding the
-        ''' wrapper by its own type cannot call it by either name.
-        ''' </summary>
-        Private ReadOnly Property Script1 As Object Implements mshtml.IHTMLDocument2.Script
-            Get
-                Return _document.Script
-            End Get
-        End Property
-
         Public ReadOnly Property scripts As mshtml.IHTMLElementCollection Implements mshtml.IHTMLDocument2.scripts
             Get
                 Return _document.scripts
@@ -987,14 +977,6 @@ Partial Public Class Web浏览器页面窗体
             End Get
         End Property
 
-        Public Property title As String Implements mshtml.IHTMLElement.title
-            Get
-                Return _element.title
-            End Get
-            Set(value As String)
-                _element.title = value
-            End Set
-        End Property
     End Class
 
 

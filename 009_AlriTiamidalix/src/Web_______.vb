@@ -42,13 +42,6 @@ Partial Public Class Web浏览器页面窗体
 
 
     ''' <summary>
-    ''' Posting queues the message and returns at once, without waiting for the target window to
-    ''' handle it, so this call can be made from a thread other than the UI thread.
-    ''' </summary>
-    Private Declare Ansi Function PostMessage Lib "user32" Alias "PostMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, _
-                    ByVal lParam As Integer) As Integer
-
-    ''' <summary>
     ''' Private message numbers for page commands, sent to a window that must use the same values.
     ''' They sit above WM_USER (&amp;H400) and below WM_APP (&amp;H8000), in a block of four
     ''' consecutive values.
@@ -117,61 +110,61 @@ Partial Public Class Web浏览器页面窗体
 
 
 #Region "文档标题改变事件"
-    Public Event 文档标题改变 As 文档标题改变EventHandler
+    Friend Event 文档标题改变 As 文档标题改变EventHandler
 #End Region
 
 #Region "新窗口即将打开事件"
-    Public Event 新窗口即将打开 As 新窗口即将打开EventHandler
+    Friend Event 新窗口即将打开 As 新窗口即将打开EventHandler
 #End Region
 
 #Region "导航事件"
-    Public Event Navigated As NavigatedEventHandler
-    Public Event Navigating As NavigatingEventHandler
-    Public Event FileDownload As FileDownloadEventHandler
-    Public Event DocumentCompleted As DocumentCompletedEventHandler
+    Friend Event Navigated As NavigatedEventHandler
+    Friend Event Navigating As NavigatingEventHandler
+    Friend Event FileDownload As FileDownloadEventHandler
+    Friend Event DocumentCompleted As DocumentCompletedEventHandler
 #End Region
 
 #Region "进度报告事件"
-    Public Event ProgressChanged As ProgressChangedEventHandler
+    Friend Event ProgressChanged As ProgressChangedEventHandler
 #End Region
 
 #Region "状态文字改变事件"
-    Public Event StatusTextChanged As StatusTextChangedEventHandler
+    Friend Event StatusTextChanged As StatusTextChangedEventHandler
 #End Region
 
 
 #Region "Web页面右键菜单 事件"
-    Public Event Web页面右键菜单_添加到收藏夹 As Web页面右键菜单_添加到收藏夹EventHandler
+    Friend Event Web页面右键菜单_添加到收藏夹 As Web页面右键菜单_添加到收藏夹EventHandler
 
-    Public Event Web页面右键菜单_添加到日程 As Web页面右键菜单_添加到日程EventHandler
+    Friend Event Web页面右键菜单_添加到日程 As Web页面右键菜单_添加到日程EventHandler
 
-    Public Event Web页面右键菜单_属性 As Web页面右键菜单_属性EventHandler
+    Friend Event Web页面右键菜单_属性 As Web页面右键菜单_属性EventHandler
 
-    Public Event Web页面右键菜单_内容存档 As Web页面右键菜单_内容存档EventHandler
+    Friend Event Web页面右键菜单_内容存档 As Web页面右键菜单_内容存档EventHandler
 
-    Public Event Web页面右键菜单_打开 As Web页面右键菜单_打开EventHandler
+    Friend Event Web页面右键菜单_打开 As Web页面右键菜单_打开EventHandler
 
-    Public Event Web页面右键菜单_显示状态栏 As Web页面右键菜单_显示状态栏EventHandler
+    Friend Event Web页面右键菜单_显示状态栏 As Web页面右键菜单_显示状态栏EventHandler
 
-    Public Event Web页面右键菜单_全屏 As Web页面右键菜单_全屏EventHandler
+    Friend Event Web页面右键菜单_全屏 As Web页面右键菜单_全屏EventHandler
 
-    Public Event Web页面右键菜单_添加为工具栏自定义按钮 As Web页面右键菜单_添加为工具栏自定义按钮EventHandler
+    Friend Event Web页面右键菜单_添加为工具栏自定义按钮 As Web页面右键菜单_添加为工具栏自定义按钮EventHandler
 
-    Public Event Web页面右键菜单_对该网页发表评论 As Web页面右键菜单_对该网页发表评论EventHandler
+    Friend Event Web页面右键菜单_对该网页发表评论 As Web页面右键菜单_对该网页发表评论EventHandler
 #End Region
 
 #Region "页面脚本错误事件"
-    Public Event ScriptError As ScriptErrorEventHandler
+    Friend Event ScriptError As ScriptErrorEventHandler
 #End Region
 
 #Region "文档鼠标移动事件"
-    Public Event DocumentMouseMove As DocumentMouseMoveEventHandler
+    Friend Event DocumentMouseMove As DocumentMouseMoveEventHandler
 #End Region
 
-    Public Event Web页面右键菜单_目标另存 As Web页面右键菜单_目标另存EventHandler
+    Friend Event Web页面右键菜单_目标另存 As Web页面右键菜单_目标另存EventHandler
 
 #Region "翻译选定文字事件 "
-    Public Event 翻译选定文字 As 翻译选定文字EventHandler
+    Friend Event 翻译选定文字 As 翻译选定文字EventHandler
 #End Region
 
 

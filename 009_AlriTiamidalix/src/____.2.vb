@@ -13,9 +13,8 @@ Public Class 页面窗体
     Public 主背景色 As Drawing.Color = Drawing.Color.Transparent
     Public 菜单辅色 As Drawing.Color = Drawing.Color.Transparent
 
-    Private Declare Function SetForegroundWindow Lib "user32" Alias "SetForegroundWindow" (ByVal hWnd& _
-                ) As Long
-    Private Declare Function PostMessage Lib "user32" Alias "PostMessageA" (ByVal hwnd As Int32, ByVal wMsg As Int32, ByVal wParam As Int32, ByVal lParam As Int32) As Int32
+    Friend 多页面Parent As 多页面控件
+    Friend 所属线程 As 多页面控件.页面数组.线程对象
     Private Const WM_NCACTIVATE As Integer = &H86
     Private Const WM_结束当前窗体线程 As Integer = 20100
     Private Const WM_结束窗体时关闭标签 As Integer = 20101

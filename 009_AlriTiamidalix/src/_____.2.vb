@@ -125,8 +125,8 @@ Public Class 页标签控件
     Public Overrides Property Text() As String
         Get
             ' The title is kept in the panel's Tag and drawn by 页标签RePaint, not by the panel
-            ' itself.
-            Return 标签文字.Tag
+            ' itself. Before a title is set it reads as "" (the window is created with it).
+            Return If(CStr(标签文字.Tag), "")
         End Get
         Set(ByVal value As String)
             标签文字.Tag = value
@@ -149,6 +149,25 @@ Public Class 页标签控件
             pID = value
         End Set
     End Property
+    ''' <summary>
+    ''' 按当前的标签色彩重建三种渐变方案（自上而下渐变），正在使用的方案换成新建的同种方案。
+    ''' </summary>
+    Private Sub 刷新色彩方案()
+        Dim 原为Hot As Boolean = (p色彩方案 = 渐变色彩方案Hot)
+        Dim 原为MouseEnter As Boolean = (p色彩方案 = 渐变色彩方案MouseEnter)
+        Dim 头 As New PointF(0, 0)
+        Dim 尾 As New PointF(0, Me.Height)
+        渐变色彩方案Normal = New 渐变色彩(标签正常色渐变头色, 标签正常色渐变尾色, 头, 尾)
+        渐变色彩方案MouseEnter = New 渐变色彩(标签鼠标移动色渐变头色, 标签鼠标移动色渐变尾色, 头, 尾)
+        渐变色彩方案Hot = New 渐变色彩(标签按下色渐变头色, 标签按下色渐变尾色, 头, 尾)
+        If 原为Hot Then
+            p色彩方案 = 渐变色彩方案Hot
+        ElseIf 原为MouseEnter Then
+            p色彩方案 = 渐变色彩方案MouseEnter
+        Else
+            p色彩方案 = 渐变色彩方案Normal
+        End If
+    End Sub
     Public Sub 设置色彩方案(ByVal value As 渐变色彩)
         ' This repaints at once without calling 刷新色彩方案, unlike Refresh.
         p色彩方案 = value
@@ -219,7 +238,6 @@ Public Class 页标签控件
         For Each ctl As Control In Me.Controls
             ctl.Dispose()
         Next
-        Dispose(True)
     End Sub
     Private Sub 页标签控件_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.SetStyle(ControlStyles.DoubleBuffer, True)
@@ -407,10 +425,9 @@ Public Class 页标签控件
     Private Sub 添加到日程ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 添加到日程ToolStripMenuItem.Click
         Dim fsae As New Web浏览器页面窗体.添加到日程EventArgs
         Try
-            ' The title and URL come from the container's current page, and the container is
-            ' assumed to be Parent.Parent. If that cast fails, the event is still raised with fsae
-            ' left unfilled.
-            With CType(Me.Parent.Parent, 多页面控件)
+            ' The title and URL come from the current page of the control that holds this tab's
+            ' bar. If that cast fails, the event is still raised with fsae left unfilled.
+            With CType(Me.所属标签栏.Parent, 多页面控件)
                 fsae.Title = .当前页面.Title
                 fsae.Url = .当前页面.UrlGoing
             End With

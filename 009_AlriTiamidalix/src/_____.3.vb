@@ -1,4 +1,4 @@
-Imports AlriTia.midalix.浏览器.应用程序.pritevia应用程序控件接口类库
+﻿Imports AlriTia.midalix.浏览器.应用程序.pritevia应用程序控件接口类库
 Imports System.Threading
 Imports AlriTia.midalix.浏览器.扩展部件.浏览器部件接口类库
 ''**********************************************************************************************************************************
@@ -20,7 +20,7 @@ Partial Friend Class 多页面控件
 
     '页面主窗体
     Dim _主窗体 As 主窗体接口
-    Friend Property 主窗体() As 主窗体接口
+    Friend Property 主窗体() As 主窗体接口 Implements 部件接口.主窗体
         Get
             Return _主窗体
         End Get
@@ -243,9 +243,9 @@ Partial Friend Class 多页面控件
             End If
             If 应用程序信息集合 IsNot Nothing Then
                 For Each app As 应用程序信息 In 应用程序信息集合
-                    ' 附加数据 is lower-cased but app.Url is not, so only lower-case application URLs
-                    ' can match. When several match, the last one sets Title.
-                    If CStr(附加数据).ToLower.StartsWith(app.Url) Then
+                    ' Matched by prefix, ignoring case, as the page threads match it. When several
+                    ' match, the last one sets Title.
+                    If CStr(附加数据).ToLower.StartsWith(app.Url.ToLower) Then
                         flag_一般页面 = True
                         Title = app.名称
                     End If
@@ -313,7 +313,7 @@ Partial Friend Class 多页面控件
 
 
         Catch ex As Exception
-
+Console.WriteLine("ADD页面: " & ex.ToString)
         End Try
         Return t
 
@@ -556,7 +556,7 @@ Partial Friend Class 多页面控件
         End Try
 
         Try
-            SetForegroundWindow(+页面.Handle)
+            SetForegroundWindow(页面.Handle)
             Application.DoEvents()
 
             ' Only one page in the visible list carries the selected flag at a time.
@@ -582,7 +582,7 @@ Partial Friend Class 多页面控件
 
             ' Brought forward again after 页面切换, because host handlers may have activated another
             ' window.
-            SetForegroundWindow(+页面.Handle)
+            SetForegroundWindow(页面.Handle)
         Catch ex As Exception
         End Try
     End Sub
@@ -603,7 +603,7 @@ Partial Friend Class 多页面控件
         End Try
 
         Try
-            SetForegroundWindow(+页面.Handle)
+            SetForegroundWindow(页面.Handle)
             Application.DoEvents()
             For Each win As 页面窗体 In 页面集合._隐藏页面集
                 win.已选择 = False
@@ -637,7 +637,7 @@ Partial Friend Class 多页面控件
         标签栏.ActiveID = -65535
 
         Try
-            SetForegroundWindow(+页面.Handle)
+            SetForegroundWindow(页面.Handle)
 
         Catch ex As Exception
 
@@ -909,7 +909,6 @@ Partial Friend Class 多页面控件
 
                 End Try
             Next
-            Me.Dispose(True)
         Catch ex As Exception
         End Try
     End Sub
@@ -936,9 +935,10 @@ Partial Friend Class 多页面控件
             Return _是否打开弹出窗口阻止程序
         End Get
         Set(value As Boolean)
-            ' The new value is pushed to the pages already in the visible list, and hidden pages
-            ' are not updated.
+            ' The new value is pushed to the pages already in the visible list, and the page list
+            ' keeps it for the pages it adds later. Hidden pages already open are not updated.
             _是否打开弹出窗口阻止程序 = value
+            页面集合.是否打开弹出窗口阻止程序 = value
             For Each win As 页面窗体 In 页面集合
                 win.是否打开弹出窗口阻止程序 = value
             Next
@@ -1427,7 +1427,7 @@ Partial Friend Class 多页面控件
         Dim Container As UserControl
         Friend _隐藏页面集 As New ObjectModel.Collection(Of 页面窗体)
         Dim 最大ID As Integer = 0
-        Dim 是否打开弹出窗口阻止程序 As Boolean = False
+        Friend 是否打开弹出窗口阻止程序 As Boolean = False
         Friend 线程集合 As New ObjectModel.Collection(Of 线程对象)
         ''' <summary>
         ''' Carries the owning control and the thread record to the page thread as one Start
@@ -1632,9 +1632,9 @@ Partial Friend Class 多页面控件
         Private Sub 添加应用程序页面线程(ByVal Args As 线程参数)
             Try
                 For Each app As 应用程序信息 In Args.多页面.应用程序信息集合
-                    ' Visible plug-in pages match by URL prefix, while hidden ones match only when
-                    ' the URL equals app.Url exactly.
-                    If p附加数据.StartsWith(app.Url) Then
+                    ' Visible and hidden plug-in pages match by URL prefix, ignoring case, as Add页面
+                    ' does.
+                    If p附加数据.ToLower.StartsWith(app.Url.ToLower) Then
                         Args.线程对象.页面窗体 = New 应用程序页面窗体
 
                         ' Loads the plug-in assembly from app.路径. Only the first application that
@@ -1693,7 +1693,9 @@ Partial Friend Class 多页面控件
                                     AddHandler a应用程序页面.更新页面地址, New 应用程序页面窗体.更新页面地址EventHandler(AddressOf 应用程序页面_更新页面地址)
 
                                 Catch ex As Exception
+                                    应用程序页面添加失败(Args)
                                     Args.多页面.向主窗口提交错误信息(ex)
+                                    Exit Sub
                                 End Try
                                 Try
 
@@ -1708,7 +1710,9 @@ Partial Friend Class 多页面控件
                         Exit For
                     End If
                 Next
+                应用程序页面添加失败(Args)
             Catch ex As Exception
+                应用程序页面添加失败(Args)
                 Args.多页面.向主窗口提交错误信息(ex)
             End Try
 
@@ -1718,7 +1722,7 @@ Partial Friend Class 多页面控件
         Private Sub 添加隐藏应用程序页面线程(ByVal Args As 线程参数)
             Try
                 For Each app As 应用程序信息 In Args.多页面.应用程序信息集合
-                    If app.Url = p附加数据 Then
+                    If p附加数据.ToLower.StartsWith(app.Url.ToLower) Then
 
                         With Args.线程对象
                             .页面窗体 = New 应用程序页面窗体 With {.是否隐藏 = True}
@@ -1779,7 +1783,9 @@ Partial Friend Class 多页面控件
                         Exit For
                     End If
                 Next
+                应用程序页面添加失败(Args)
             Catch ex As Exception
+                应用程序页面添加失败(Args)
                 Args.多页面.向主窗口提交错误信息(ex)
 
             End Try
@@ -1930,6 +1936,8 @@ Partial Friend Class 多页面控件
                     Case enum页面类型.下载管理
 
                 End Select
+                ' A plug-in page that could not be made leaves 页面窗体 empty.
+                If t.页面窗体 Is Nothing Then Return Nothing
                 ' 页面窗体 is assigned on the worker thread as its first step, so once this loop ends
                 ' the form object exists, although its handle and event wiring may still be in
                 ' progress.
@@ -1959,6 +1967,7 @@ Partial Friend Class 多页面控件
                 Return t.页面窗体
 
             Catch ex As Exception
+Console.WriteLine("ADD: " & ex.ToString)
                 Return Nothing
             End Try
 

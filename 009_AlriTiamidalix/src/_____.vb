@@ -141,16 +141,16 @@ Friend Class 标签栏控件
         cmd新增页面.Height = Me.Height - 2
     End Sub
 
-    Private Sub 标签栏菜单_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub 标签栏菜单_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 标签栏菜单.Click
         RaiseEvent 功能按钮Click(sender, e)
     End Sub
 
-    Private Sub 标签栏菜单_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub 标签栏菜单_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles 标签栏菜单.MouseEnter
         标签栏菜单.BackColor = Color.Pink
         标签栏菜单.BorderStyle = BorderStyle.FixedSingle
     End Sub
 
-    Private Sub 标签栏菜单_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub 标签栏菜单_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles 标签栏菜单.MouseLeave
         标签栏菜单.BackColor = Color.Transparent
         标签栏菜单.BorderStyle = BorderStyle.None
     End Sub

@@ -1,3 +1,4 @@
+Imports XPander
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class 背景页面窗体
     Inherits System.Windows.Forms.Form

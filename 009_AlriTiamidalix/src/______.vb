@@ -3,6 +3,7 @@ Class 背景页面窗体
     Const WM_NCACTIVATE As Integer = &H86
     Friend 主窗体发令激活 As Boolean = False
     Friend 是否打开 As Boolean = False
+    Friend 多页面Parent As 多页面控件
 
     ''' <summary>
     ''' WM_NCACTIVATE with WParam 1 means the caption is turning active. The flag stops the Show and

@@ -11,8 +11,6 @@ Friend Class 应用程序页面窗体
         '在 InitializeComponent() 调用之后添加任何初始化
     End Sub
 
-    Private Declare Function PostMessage Lib "user32" Alias "PostMessageA" (ByVal hwnd As Int32, ByVal wMsg As Int32, ByVal wParam As Int32, ByVal lParam As Int32) As Int32
-
     Public Event 关闭本页面(ByVal 页面 As 页面窗体)
     Public Event 更新页面地址(ByVal Url As String)
 

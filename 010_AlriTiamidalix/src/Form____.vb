@@ -46,6 +46,14 @@ Partial Friend Class Form显示词意
     Dim 移动之前的位置 As Point
 
     ''' <summary>
+    ''' 按下鼠标时开始拖动，记下按下点（在发出事件的控件的坐标里）。
+    ''' </summary>
+    Private Sub Form显示词意_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+        移动中 = True
+        移动之前的位置 = e.Location
+    End Sub
+
+    ''' <summary>
     ''' 鼠标离开当前窗体时触发该事件
     ''' </summary>
     Private Sub Form显示词意_MouseLeave(sender As Object, e As System.EventArgs) Handles Me.MouseLeave

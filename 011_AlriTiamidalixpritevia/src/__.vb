@@ -2,8 +2,10 @@ Imports System.Runtime.InteropServices
 Imports System.Xml
 Public Class 进度
 #Region "API"
-    Declare Function CreateLink Lib "CreateShortcut.dll" (ByVal workingDir As String, ByVal targetFile As String, ByVal linkFile As String) As Boolean
+    ' CreateLink（CreateShortcut.dll）与 regsvr32 由 WinApi.Windows函数 代替。
 #End Region
+    ''' <summary>布署脚本读出的各项。</summary>
+    Friend Files As New List(Of 文件信息)
     Private Sub Button取消_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button取消.Click
         If MessageBox.Show("确定要退出安装程序？", My.Application.Info.Title, MessageBoxButtons.OKCancel) = Windows.Forms.DialogResult.OK Then
             Application.Exit()
@@ -19,7 +21,9 @@ Public Class 进度
         xml.Load(My.Application.Info.DirectoryPath & "\Inc\布署脚本.stp")
         Dim i As Integer
         ' Only the root's first child is read; a missing attribute throws here, outside any Try.
+        ' Comments and other non-element nodes carry no attributes and are skipped.
         For Each FileXML As XmlNode In xml.DocumentElement.ChildNodes.Item(0)
+            If FileXML.NodeType <> XmlNodeType.Element Then Continue For
             ' Lets the cancel button respond during the long load.
             Application.DoEvents()
             If FileXML.Attributes.GetNamedItem("类型").Value = "快捷方式" Then
@@ -31,6 +35,8 @@ Public Class 进度
             Files.Add(New 文件信息 With {.安装包中的位置 = 路径, .目标位置 = 实际, .类型 = FileXML.Attributes.GetNamedItem("类型").Value})
         Next
         For i = 0 To Files.Count - 1
+            ' After cancel, Application.Exit has closed this form and nothing more is installed.
+            If IsDisposed Then Return
             ' Any failure, including an unknown type, is swallowed and that entry is skipped.
             Try
                 当前类型 = GetPath(Files(i).目标位置)
@@ -41,9 +47,8 @@ Public Class 进度
                     IO.File.Copy(Files.Item(i).安装包中的位置, Files.Item(i).目标位置, True)
                 ElseIf Files.Item(i).类型 = "注册" Then
                     IO.File.Copy(Files.Item(i).安装包中的位置, Files.Item(i).目标位置, True)
-                    ' Registers the copy just made; /s hides dialogs and True waits for regsvr32
-                    ' to exit.
-                    Shell("regsvr32 """ & Files.Item(i).目标位置 & """ /s", AppWinStyle.Hide, True)
+                    ' Registers the copy just made (regsvr32 stand-in in WinApi).
+                    regsvr32(Files.Item(i).目标位置)
                 ElseIf Files.Item(i).类型 = "快捷方式" Then
                     ' $StartMenuPath$ expands with a trailing backslash, so substituted paths may
                     ' hold doubled separators.
@@ -90,7 +95,7 @@ Public Class 进度
     Private Function 转换路径(ByVal s As String) As String
         s = Replace(s, "$ApplicationPath$", 安装路径)
         s = Replace(s, "$DesktopPath$", Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
-        s = Replace(s, "$StartMenuPath$", Environment.GetFolderPath(Environment.SpecialFolder.StartMenu) & "\程序\")
+        s = Replace(s, "$StartMenuPath$", Environment.GetFolderPath(Environment.SpecialFolder.Programs) & "\")
         Return s
     End Function
 End Class

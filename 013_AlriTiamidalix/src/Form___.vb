@@ -33,6 +33,16 @@ Friend Class Form收藏夹
     ''' </summary>
     Public 自定义按钮 As Boolean = False
 
+    ''' <summary>
+    ''' IE 收藏夹的文件夹；系统没有给出时（如 Mono 下为 ""）用用户主目录下的 Favorites。
+    ''' </summary>
+    Private ReadOnly Property IE收藏夹目录 As String
+        Get
+            Dim 目录 As String = Environment.GetFolderPath(Environment.SpecialFolder.Favorites)
+            Return If(目录 <> "", 目录, Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "Favorites"))
+        End Get
+    End Property
+
     Private Sub GetLinks(ByRef OriNode As TreeNode, ByVal OriPath As String)
         ' CreateDirectory returns an existing folder as is and creates a missing one instead of
         ' failing.
@@ -129,7 +139,7 @@ Friend Class Form收藏夹
             Next
         End If
         Tree.Nodes.Add(IE收藏夹, IE收藏夹, 0)
-        Dim IEAllLink As String = Environment.GetFolderPath(Environment.SpecialFolder.Favorites)
+        Dim IEAllLink As String = IE收藏夹目录
         Call GetLinks(Tree.Nodes(IE收藏夹), IEAllLink)
         Dim x As Integer
         Dim i As Integer
@@ -196,8 +206,16 @@ Friend Class Form收藏夹
         Tree.SelectedNode = Tree.GetNodeAt(e.X, e.Y)
     End Sub
 
+    ''' <summary>
+    ''' A selected link (image 1) stands for the folder it is in, so the new entry goes beside it.
+    ''' </summary>
     Private Sub ButtonAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAdd.Click
         Dim xmlTmp As Xml.XmlNode
+        If Tree.SelectedNode Is Nothing Then
+            MessageBox.Show("请选择要收藏的位置！")
+            Exit Sub
+        End If
+        If Tree.SelectedNode.ImageIndex = 1 Then Tree.SelectedNode = Tree.SelectedNode.Parent
         Select Case 找Tree中的最上层节点(Tree.SelectedNode).Name
             Case 聚星飞华收藏夹
                 xmlTmp = 找TreeNode对应的XmlNode(Tree.SelectedNode)
@@ -211,7 +229,7 @@ Friend Class Form收藏夹
                 Try
                     ' Uses the .url layout GetUrl reads: the URL= line directly after
                     ' [InternetShortcut].
-                    My.Computer.FileSystem.WriteAllText(Replace(Tree.SelectedNode.FullPath, IE收藏夹, Environment.GetFolderPath(Environment.SpecialFolder.Favorites)) & "\" & txt描述.Text & ".url", "[DEFAULT]" & vbCrLf & "BASEURL=" & txt网址.Text & vbCrLf & "[InternetShortcut]" & vbCrLf & "URL=" & txt网址.Text, False)
+                    My.Computer.FileSystem.WriteAllText(Replace(Tree.SelectedNode.FullPath, IE收藏夹, IE收藏夹目录) & "\" & txt描述.Text & ".url", "[DEFAULT]" & vbCrLf & "BASEURL=" & txt网址.Text & vbCrLf & "[InternetShortcut]" & vbCrLf & "URL=" & txt网址.Text, False)
                 Catch ex As Exception
                     MessageBox.Show(ex.Message.ToString)
                 End Try
@@ -248,11 +266,11 @@ Friend Class Form收藏夹
     Private Function 找子节点(ByRef ParentNode As Xml.XmlNode, ByVal Caption As String) As Xml.XmlNode
         For Each childNode As System.Xml.XmlNode In ParentNode.ChildNodes
             Try
-                If childNode.Attributes.Item("name").Value = Caption Then
+                If childNode.Attributes("name").Value = Caption Then
                     Return childNode
                 End If
             Catch ex As Exception
-                If childNode.Attributes.Item("Comment").Value = Caption Then
+                If childNode.Attributes("Comment").Value = Caption Then
                     Return childNode
                 End If
             End Try
@@ -315,7 +333,7 @@ Friend Class Form收藏夹
                         ' TreeView's default PathSeparator is "\", so swapping only the first
                         ' occurrence of the root text for the Favorites folder gives a file path.
                         ' Example: IE收藏夹\News\a.url becomes <Favorites>\News\a.url.
-                        u = Replace(Tree.SelectedNode.FullPath, IE收藏夹, Environment.GetFolderPath(Environment.SpecialFolder.Favorites), 1, 1)
+                        u = Replace(Tree.SelectedNode.FullPath, IE收藏夹, IE收藏夹目录, 1, 1)
                         Try
                             If Tree.SelectedNode.ImageIndex = 1 Then
                                 File.Delete(u)
@@ -371,8 +389,8 @@ Friend Class Form收藏夹
                     End If
                 Case "IE收藏夹"
                     If Tree.SelectedNode.ImageIndex = 1 Then
-                        CutIELinkFile = Replace(Tree.SelectedNode.FullPath, IE收藏夹, Environment.GetFolderPath(Environment.SpecialFolder.Favorites), 1, 1)
-                        CutIELinkFileName = Tree.SelectedNode.Name
+                        CutIELinkFile = Replace(Tree.SelectedNode.FullPath, IE收藏夹, IE收藏夹目录, 1, 1)
+                        CutIELinkFileName = Tree.SelectedNode.Text
                         CutTreeNode = Tree.SelectedNode
                         CutType = IE收藏夹
                         CutDir = False
@@ -452,12 +470,12 @@ Friend Class Form收藏夹
                         Case IE收藏夹
                             CutTreeNode.Remove()
                             If Tree.SelectedNode.ImageIndex = 0 Then
-                                File.Copy(CutIELinkFile, Replace(Tree.SelectedNode.FullPath, IE收藏夹, Environment.GetFolderPath(Environment.SpecialFolder.Favorites), 1, 1) & "\" & CutIELinkFileName)
+                                File.Copy(CutIELinkFile, Replace(Tree.SelectedNode.FullPath, IE收藏夹, IE收藏夹目录, 1, 1) & "\" & CutIELinkFileName)
                                 ' The source is deleted only after the copy succeeded.
                                 File.Delete(CutIELinkFile)
                                 Tree.SelectedNode.Nodes.Add(CutTreeNode)
                             ElseIf Tree.SelectedNode.ImageIndex = 1 Then
-                                File.Copy(CutIELinkFile, Replace(Tree.SelectedNode.Parent.FullPath, IE收藏夹, Environment.GetFolderPath(Environment.SpecialFolder.Favorites), 1, 1) & "\" & CutIELinkFileName)
+                                File.Copy(CutIELinkFile, Replace(Tree.SelectedNode.Parent.FullPath, IE收藏夹, IE收藏夹目录, 1, 1) & "\" & CutIELinkFileName)
                                 File.Delete(CutIELinkFile)
                                 Tree.SelectedNode.Parent.Nodes.Add(CutTreeNode)
                             End If
@@ -506,9 +524,9 @@ Friend Class Form收藏夹
             ' Image index 0 marks folders and 1 marks links. Failures stop here and do not reach
             ' 遍历树.
             If e.被选中的节点.ImageIndex = 0 Then
-                Directory.CreateDirectory(Replace(e.被选中的节点.FullPath, 聚星飞华收藏夹, Environment.GetFolderPath(Environment.SpecialFolder.Favorites)) & "\")
+                Directory.CreateDirectory(Replace(e.被选中的节点.FullPath, 聚星飞华收藏夹, IE收藏夹目录) & "\")
             ElseIf e.被选中的节点.ImageIndex = 1 Then
-                My.Computer.FileSystem.WriteAllText(Replace(e.被选中的节点.FullPath, 聚星飞华收藏夹, Environment.GetFolderPath(Environment.SpecialFolder.Favorites)) & ".url", "[DEFAULT]" & vbCrLf & "BASEURL=" & e.被选中的节点.Tag & vbCrLf & "[InternetShortcut]" & vbCrLf & "URL=" & e.被选中的节点.Tag, False)
+                My.Computer.FileSystem.WriteAllText(Replace(e.被选中的节点.FullPath, 聚星飞华收藏夹, IE收藏夹目录) & ".url", "[DEFAULT]" & vbCrLf & "BASEURL=" & e.被选中的节点.Tag & vbCrLf & "[InternetShortcut]" & vbCrLf & "URL=" & e.被选中的节点.Tag, False)
             End If
         Catch ex As Exception
 

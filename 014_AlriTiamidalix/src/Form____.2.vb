@@ -142,7 +142,7 @@ Partial Class Form日程管理
     End Sub
 
     Private Sub 结束日程CToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 结束日程CToolStripMenuItem.Click
-        If Form信息框.Show("确定要终结此项日程吗？", 0) <> Windows.Forms.DialogResult.Yes Then Exit Sub
+        If Form信息框.Show("确定要终结此项日程吗？", 4) <> Windows.Forms.DialogResult.Yes Then Exit Sub
 
         ' The order is: change the XML, save it, update the shown text, then rebuild the
         ' controller's list from the XML.
@@ -153,7 +153,7 @@ Partial Class Form日程管理
     End Sub
 
     Private Sub 删除日程DToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 删除日程DToolStripMenuItem.Click
-        If Form信息框.Show("确定要删除此项日程吗？", 0) <> Windows.Forms.DialogResult.Yes Then Exit Sub
+        If Form信息框.Show("确定要删除此项日程吗？", 4) <> Windows.Forms.DialogResult.Yes Then Exit Sub
 
         Dim x As System.Xml.XmlElement = 主窗体.XML.DocumentElement.GetElementsByTagName("Schedule")(0)
         x.RemoveChild(GetItemBy序号(列表框.SelectedItem.Tag))

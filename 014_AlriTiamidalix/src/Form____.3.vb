@@ -4,6 +4,10 @@ Friend Class Form添加日程
     Implements AlriTia.midalix.浏览器.扩展部件.浏览器部件接口类库.部件接口
     Friend Property 主窗体() As AlriTia.midalix.浏览器.扩展部件.浏览器部件接口类库.主窗体接口 Implements 浏览器部件接口类库.部件接口.主窗体
 
+    ''' <summary>True 时保存改写序号为 EditIndex 的日程，否则添加一条新日程。</summary>
+    Friend Is编辑 As Boolean
+    Friend EditIndex As Integer
+
     ''' <summary>
     ''' Saves to the config file first, then refreshes the manager's item collection and list from
     ''' that saved file, so the order must stay.

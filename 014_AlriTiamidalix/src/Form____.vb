@@ -4,6 +4,9 @@ Partial Class Form延迟日程
 
     Friend Property 主窗体 As 主窗体接口 Implements 部件接口.主窗体
 
+    ''' <summary>要结束或延迟的日程</summary>
+    Friend 当前日程 As 日程控制器.日程项
+
     Private Sub Radio延迟日程_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio延迟日程.CheckedChanged
         Me.Text延迟天数.Enabled = Me.Radio延迟日程.Checked
         Me.Text延迟小时.Enabled = Me.Radio延迟日程.Checked

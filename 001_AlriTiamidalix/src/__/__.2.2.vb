@@ -8,6 +8,12 @@ Namespace 公共
         Sub 绘制外观(ByVal GDI_Plus_缓存参数 As System.Windows.Forms.PaintEventArgs, _
                      Optional ByVal 动画参数 As 逻辑控件.控件动画参数 = Nothing)
 
+        ReadOnly Property Visible() As Boolean
+        ReadOnly Property Left() As Integer
+        ReadOnly Property Top() As Integer
+        ReadOnly Property Width() As Integer
+        ReadOnly Property Height() As Integer
+
     End Interface
 
     ''' <summary>

@@ -85,6 +85,7 @@ Namespace 公共
             End With
             With 菜单体
                 .ShowInTaskbar = False
+                .StartPosition = FormStartPosition.Manual
                 .AllowTransparency = True
                 .Text = ""
                 .ControlBox = False

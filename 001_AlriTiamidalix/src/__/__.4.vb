@@ -21,8 +21,11 @@ Namespace 公共
         Function 创建COM逻辑控件(ByVal ClassId As String) As COM逻辑控件
         Function 创建CLR逻辑控件(ByVal 程序集 As String, ByVal 类名 As String) As CLR逻辑控件
 
+        Sub Refresh()
         Sub Refresh(ByVal 刷新控件 As 控件)
         Property 当前刷新控件() As 控件
+        ReadOnly Property ClipRectangle() As System.Drawing.Rectangle
+        Property Cursor() As System.Windows.Forms.Cursor
 
         ''' <summary>
         ''' Callers may omit 动画参数, in which case it arrives as Nothing, so implementations must

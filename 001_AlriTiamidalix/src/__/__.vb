@@ -116,27 +116,6 @@ Namespace 公共
             End Sub
         End Structure
 
-        Private Declare Function GetTextExtentPoint32 Lib "gdi32.dll" (ByVal hdc As Integer, _
-                                                                      ByVal lpsz As String, _
-                                                                      ByVal cbString As Integer, _
-                                                                      ByRef lpSize As Size) As Integer
-        Private Declare Function ExtTextOut Lib "gdi32.dll" (ByVal hDc As Integer, _
-                                                             ByVal x As Integer, _
-                                                             ByVal y As Integer, _
-                                                             ByVal wOptions As ETO, _
-                                                             ByVal lpRect As RECT, _
-                                                             ByVal lpString As String, _
-                                                             ByVal nCount As Integer, _
-                                                             ByVal lpDx As Integer) As Integer
-        Private Declare Function SelectObject Lib "gdi32.dll" (ByVal hdc As Integer, _
-                                                               ByVal hObject As Integer) As Integer
-        ''' <summary>
-        ''' GetWindowDC covers the whole window including the non-client area, so drawing
-        ''' coordinates start at the window's top-left corner, not the client area. Each DC must be
-        ''' handed back with ReleaseDC on the same handle.
-        ''' </summary>
-        Friend Declare Function GetWindowDC Lib "user32.dll" (ByVal hwnd As Integer) As Integer
-        Friend Declare Function ReleaseDC Lib "user32.dll" (ByVal hwnd As Integer, ByVal hDC As Integer) As Integer
         ''' <summary>
         ''' Draws vText with vFont at Rect.X, Rect.Y in window coordinates, with the background
         ''' filled over Rect.
@@ -146,7 +125,7 @@ Namespace 公共
                                             ByVal WindowHandle As IntPtr, _
                                             ByVal Rect As Rectangle)
             Dim WindowDC As Integer
-            Dim hFont As Integer
+            Dim hFont As IntPtr
             Dim vText_BufferSize As Integer
             Dim tmp_vText As String
             Dim tmp_vFont As Font
@@ -157,7 +136,7 @@ Namespace 公共
             ' double-byte code page one CJK character alone gives 2.
             vText_BufferSize = System.Text.Encoding.Default.GetBytes(tmp_vText).Length
             WindowDC = GetWindowDC(WindowHandle.ToInt32)
-            hFont = tmp_vFont.ToHfont.ToInt32()
+            hFont = tmp_vFont.ToHfont
             ' The font has to be selected before ExtTextOut so the text uses it.
             SelectObject(WindowDC, hFont)
             ExtTextOut(WindowDC, Rect.X, Rect.Y, ETO.ETO_OPAQUE, New RECT(Rect), tmp_vText, vText_BufferSize, 0)
@@ -170,13 +149,13 @@ Namespace 公共
         ''' both cover the same characters.
         ''' </summary>
         Friend Shared Function 测量文本GDI32版(ByVal vText As String, _
-                                                ByRef hFont As Integer, _
+                                                ByRef hFont As IntPtr, _
                                                 ByVal WindowHandle As IntPtr) As Size
             Dim tmp As Size
             Dim WindowDC As Integer
             Dim vText_BufferSize As Integer
             Dim tmp_vText As String
-            Dim tmp_hFont As Integer
+            Dim tmp_hFont As IntPtr
             tmp_vText = vText
             tmp_hFont = hFont
             vText_BufferSize = System.Text.Encoding.Default.GetBytes(tmp_vText).Length
@@ -254,13 +233,6 @@ Namespace 公共
             SWP_SHOWWINDOW = &H40
         End Enum
 
-        Private Declare Function SetWindowPos Lib "user32.dll" (ByVal hWnd As IntPtr, _
-                                                                ByVal hWndInsertAfter As HWND, _
-                                                                ByVal Left As Integer, _
-                                                                ByVal Top As Integer, _
-                                                                ByVal Width As Integer, _
-                                                                ByVal Height As Integer, _
-                                                                ByVal wFlags As SWP) As Integer
         Friend Shared Function 设置窗口大小(ByVal hWnd As IntPtr, ByVal Size As Size) As Boolean
             ' SWP_NOMOVE makes SetWindowPos ignore the zero x and y, and SWP_NOZORDER makes it
             ' ignore HWND_TOP, so only the size changes. The size includes the window frame.

@@ -50,6 +50,7 @@ Namespace 公共
                 Dim CP As New CreateParams
                 With CP
                     .ClassName = Nothing
+                    .Caption = ""
                     .Style = WS_CHILD Or WS_VISIBLE
                     .Parent = _父窗口句柄
                 End With
@@ -178,7 +179,7 @@ Namespace 公共
             End Get
         End Property
 
-        Friend Property Visible() As Boolean
+        Friend Property Visible() As Boolean Implements 控件.Visible
             Get
                 Return _Visible
             End Get
@@ -195,57 +196,48 @@ Namespace 公共
         End Property
         Private _Visible As Boolean = True
 
-        Friend Property Height() As Integer
+        Friend Property Height() As Integer Implements 控件.Height
             Get
                 Return _Height
             End Get
             Set(ByVal value As Integer)
                 If _Height <> value Then
-                    ' Only the field and the native size change here. 窗口矩形 and the paint buffer
-                    ' keep their old size, and OnSizeChanged is not raised.
-                    _Height = value
-                    窗口处理.设置窗口大小(Me.Handle, _Width, _Height)
+                    窗口矩形 = New Rectangle(_Left, _Top, _Width, value)
                 End If
             End Set
         End Property
         Private _Height As Integer
         Private _Left As Integer
-        Friend Property Left() As Integer
+        Friend Property Left() As Integer Implements 控件.Left
             Get
                 Return _Left
             End Get
             Set(ByVal value As Integer)
                 If _Left <> value Then
-                    ' Only the native position changes. 窗口矩形 keeps its old Left and Top.
-                    _Left = value
-                    窗口处理.设置窗口位置(Me.Handle, _Left, _Top)
+                    窗口矩形 = New Rectangle(value, _Top, _Width, _Height)
                 End If
             End Set
         End Property
         Private _Top As Integer
-        Friend Property Top() As Integer
+        Friend Property Top() As Integer Implements 控件.Top
             Get
                 Return _Top
             End Get
             Set(ByVal value As Integer)
                 If _Top <> value Then
-                    _Top = value
-                    窗口处理.设置窗口位置(Me.Handle, _Left, _Top)
-
+                    窗口矩形 = New Rectangle(_Left, value, _Width, _Height)
                 End If
             End Set
         End Property
         Private _Width As Integer
 
-        Friend Property Width() As Integer
+        Friend Property Width() As Integer Implements 控件.Width
             Get
                 Return _Width
             End Get
             Set(ByVal value As Integer)
                 If _Width <> value Then
-                    _Width = value
-                    窗口处理.设置窗口大小(Me.Handle, _Width, _Height)
-
+                    窗口矩形 = New Rectangle(_Left, _Top, value, _Height)
                 End If
             End Set
         End Property
@@ -343,7 +335,7 @@ Namespace 公共
 
         Friend Overridable Property ForeColor As Color = Color.Yellow
 
-        Friend Overridable Property Left() As Integer
+        Friend Overridable Property Left() As Integer Implements 控件.Left
             Get
                 Return _Left
             End Get
@@ -358,7 +350,7 @@ Namespace 公共
         End Property
         Private _Left As Integer
 
-        Friend Overridable Property Top() As Integer
+        Friend Overridable Property Top() As Integer Implements 控件.Top
             Get
                 Return _Top
             End Get
@@ -373,7 +365,7 @@ Namespace 公共
         End Property
         Private _Top As Integer
 
-        Friend Overridable Property Width() As Integer
+        Friend Overridable Property Width() As Integer Implements 控件.Width
             Get
                 Return _Width
             End Get
@@ -388,7 +380,7 @@ Namespace 公共
         End Property
         Private _Width As Integer
 
-        Friend Overridable Property Height() As Integer
+        Friend Overridable Property Height() As Integer Implements 控件.Height
             Get
                 Return _Height
             End Get
@@ -403,7 +395,7 @@ Namespace 公共
         End Property
         Private _Height As Integer
 
-        Friend Property Visible() As Boolean
+        Friend Property Visible() As Boolean Implements 控件.Visible
             Get
                 Return _Visible
             End Get

@@ -28,7 +28,7 @@ Namespace 水晶控件
 
         Private 当前点击位置 As Point
 
-        Friend Overrides Property Cursor As Windows.Forms.Cursor
+        Friend Overrides Property Cursor As Windows.Forms.Cursor Implements 容器.Cursor
             Get
                 Return MyBase.Cursor
             End Get
@@ -50,7 +50,7 @@ Namespace 水晶控件
         ''' Children clip their own drawing to this, which keeps them inside the panel's last
         ''' painted area.
         ''' </summary>
-        Friend ReadOnly Property ClipRectangle As Rectangle
+        Friend ReadOnly Property ClipRectangle As Rectangle Implements 容器.ClipRectangle
             Get
                 Return 绝对位置
             End Get
@@ -136,7 +136,7 @@ Namespace 水晶控件
         ''' <summary>
         ''' Clears the recorded child so no single child is the target of this repaint.
         ''' </summary>
-        Friend Overrides Sub Refresh()
+        Friend Overrides Sub Refresh() Implements 容器.Refresh
             当前刷新控件 = Nothing
             MyBase.Refresh()
         End Sub

@@ -173,7 +173,7 @@ Friend Class 竖滚动条逻辑控件
             Me.鼠标在条域上被按下时的Value = Me.Value
             ' Remembers where on the thumb the press happened, so dragging keeps that point under
             ' the pointer.
-            Me.鼠标在条域上被按下时与条域顶的距离 = (e.Y - Int(Me.Value * 单位移动距离)) - Me.Width
+            Me.鼠标在条域上被按下时与条域顶的距离 = e.Y - Me.条顶位置
         Else
             Me.鼠标在条域上被按下 = False
             If 点在矩形内部(e.Location, 减小按钮位置) Then
@@ -238,6 +238,38 @@ Friend Class 竖滚动条逻辑控件
         ' Each wheel event moves the larger of 2×小步长 and 大步长/2, whatever the delta size. Wheel up
         ' (positive delta) lowers Value. Example: 1 and 10 give 5.
         Me.Value = Me.Value - Math.Max(Me.小步长 * 2, Me.大步长 / 2) * Math.Sign(e.Delta)
+    End Sub
+    ''' <summary>
+    ''' 在控件需要重绘自己时发生：先按当前大小、值域和步长算出两端按钮、滑道与条域（鼠标处理按这些位置判断），再画出来。
+    ''' 两端按钮是宽×宽的方块，滑道在两按钮之间、各隔 1 像素；条长按大步长在值域中所占的比例，至少一个宽度。
+    ''' </summary>
+    Friend Overrides Sub OnPaint(ByVal GDI_Plus_缓存参数 As PaintEventArgs, Optional ByVal 动画参数 As 控件动画参数 = Nothing)
+        MyBase.OnPaint(GDI_Plus_缓存参数, 动画参数)
+        Me.绝对位置 = GDI_Plus_缓存参数.ClipRectangle
+        Me.减小按钮位置 = New Rectangle(Me.绝对位置.Left, Me.绝对位置.Top, Me.Width, Me.Width)
+        Me.增大按钮位置 = New Rectangle(Me.绝对位置.Left, Me.绝对位置.Top + Me.Height - Me.Width, Me.Width, Me.Width)
+        Me.条总长度 = Math.Max(0, Me.Height - Me.Width * 2 - 2)
+        Me.值域总长度 = Me.MaxValue + Me.大步长
+        Me.条长度 = Math.Min(Me.条总长度, Math.Max(Me.Width, Me.条总长度 * Me.大步长 \ Math.Max(1, Me.值域总长度)))
+        Me.单位移动距离 = Math.Max(1, Me.条总长度 - Me.条长度) / Math.Max(1, Me.MaxValue)
+        Me.条顶位置 = Me.减小按钮位置.Bottom + 1 + Int(Me.Value * Me.单位移动距离)
+        Me.当前条域 = New Rectangle(Me.绝对位置.Left, Me.条顶位置, Me.Width, Me.条长度)
+
+        Dim g As Graphics = GDI_Plus_缓存参数.Graphics
+        g.SetClip(Me.父控件.ClipRectangle)
+        g.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
+        Dim 四分宽 As Integer = Me.Width \ 4
+        Using 滑道笔刷 As New SolidBrush(Color.FromArgb(动画参数.临时不透明度, Me.BackColor)), _
+              条笔刷 As New SolidBrush(Color.FromArgb(Math.Min(255, 动画参数.临时不透明度 * 2), Me.BackColor))
+            g.FillRectangle(滑道笔刷, Me.绝对位置.Left, Me.绝对位置.Top, Me.Width, Me.Height)
+            g.FillPath(条笔刷, 画圆角矩形(Me.Width / 2.0F, Me.当前条域))
+            With Me.减小按钮位置
+                g.FillPolygon(条笔刷, New Point() {New Point(.Left + .Width \ 2, .Top + 四分宽), New Point(.Left + 四分宽, .Bottom - 四分宽), New Point(.Right - 四分宽, .Bottom - 四分宽)})
+            End With
+            With Me.增大按钮位置
+                g.FillPolygon(条笔刷, New Point() {New Point(.Left + .Width \ 2, .Bottom - 四分宽), New Point(.Left + 四分宽, .Top + 四分宽), New Point(.Right - 四分宽, .Top + 四分宽)})
+            End With
+        End Using
     End Sub
     ''' <summary>
     ''' 在控件第一次被加载时发生

@@ -100,9 +100,6 @@ Module 绘制文本
     '----------------------------------------------------------------
     '***** DrawText Declarations *****
     '----------------------------------------------------------------
-    <DllImport("gdi32.dll", EntryPoint:="GetTextExtentPoint32")>
-    Private Function GetTextExtentPoint32(ByVal hdc As Integer, ByVal lpsz As String, ByVal cbString As Integer, ByRef lpSize As Size) As Integer
-    End Function
     ''' <summary>
     ''' ExtTextOut option flags; ETO_OPAQUE fills the rectangle with the DC background color before
     ''' drawing.
@@ -126,30 +123,7 @@ Module 绘制文本
             Me.Right = r.Right
         End Sub
     End Structure
-    ''' <summary>
-    ''' A window DC covers the whole window, including the non-client area. Each DC obtained here
-    ''' must go back through ReleaseDC with the same window handle.
-    ''' </summary>
-    <DllImport("user32.dll", EntryPoint:="GetWindowDC")>
-    Friend Function GetWindowDC(ByVal hwnd As Integer) As Integer
-    End Function
-    <DllImport("gdi32.dll", EntryPoint:="SelectObject")>
-    Private Function SelectObject(ByVal hdc As Integer, ByVal hObject As Integer) As Integer
-    End Function
-    <DllImport("user32.dll", EntryPoint:="ReleaseDC")>
-    Friend Function ReleaseDC(ByVal hwnd As Integer, ByVal hdc As Integer) As Integer
-    End Function
-    ''' <summary>
-    ''' With no A/W suffix and the default ANSI charset, this binds to the ANSI entry point, so
-    ''' strings are converted to the system code page.
-    ''' </summary>
-    <DllImport("gdi32.dll", EntryPoint:="ExtTextOut")>
-    Private Function ExtTextOut(ByVal hdc As Integer, ByVal X As Integer, _
-      ByVal Y As Integer, ByVal wOptions As ETO, _
-      ByVal lpRect As RECT, ByVal lpString As String, _
-      ByVal nCount As Integer, ByVal lpDx As Integer) As Integer
-    End Function
-
+    ' GetWindowDC, SelectObject, ReleaseDC, ExtTextOut and GetTextExtentPoint32 come from the WinApi stand-ins.
     ''' <summary>
     ''' Draws opaque text at the rectangle's top-left on the window DC, using a GDI font handle
     ''' created from the Font.

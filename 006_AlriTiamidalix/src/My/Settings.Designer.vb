@@ -46,7 +46,7 @@ Namespace My
         
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://booklibrary.alritia.example/BookLibrary.asmx"),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:20080/BookLibrary.asmx"),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl)>  _
         Public ReadOnly Property 图书馆类库_BookLibrary_BookLibrary() As String
             Get
@@ -56,7 +56,7 @@ Namespace My
         
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://webservice.alritia.example/starservice.asmx"),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:20080/StarService.asmx"),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl)>  _
         Public ReadOnly Property AlriTia_midalix_浏览器_应用程序_图书馆控件库_StarService_聚星飞华Web服务() As String
             Get
@@ -66,7 +66,7 @@ Namespace My
         
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost:9841/booklibrary.asmx"),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:20080/BookLibrary.asmx"),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl)>  _
         Public ReadOnly Property AlriTia_midalix_浏览器_应用程序_图书馆控件库_LocalhostBooklibrary_BookLibrary() As String
             Get

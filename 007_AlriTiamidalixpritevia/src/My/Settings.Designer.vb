@@ -37,7 +37,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://fy.webxml.com.cn/webservices/EnglishChinese.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:20080/EnglishChinese.asmx")>  _
         Public ReadOnly Property pritevia_cn_com_webxml_fy_EnglishChinese() As String
             Get
                 Return CType(Me("pritevia_cn_com_webxml_fy_EnglishChinese"),String)

@@ -597,6 +597,7 @@ Namespace Html
                 End If
                 If p = ">" Then
                     If q <> "\" AndAlso 获取tag终端 Then
+                        t = t - 1
                     ElseIf p = ">" AndAlso 标记是否空标记(tg) AndAlso 获取tag终端 = False Then
                         t = t - 1 : 获取tag终端 = True
                     ElseIf q = "/" AndAlso 获取tag终端 = False Then
@@ -654,7 +655,7 @@ Namespace Html
         End Function
         ''' <summary>
         ''' Returns "" unless the first non-blank character is "&lt;". Otherwise it returns the text
-        ''' after "&lt;" up to the first "&gt;" or blank. "  &lt;div class=x&gt;" gives "div", and
+        ''' after "&lt;" up to the first "&gt;", "/" or blank. "  &lt;div class=x&gt;" gives "div", and
         ''' "&lt;!-- a --&gt;" gives "!--".
         ''' </summary>
         Private Shared Function 获取标记(ByVal s As String) As String
@@ -677,7 +678,7 @@ Namespace Html
             c = StartPos
             While c <= s.Length
                 当前字符 = s.Chars(c - 1)
-                If 当前字符 = ">" Or 字符是否空位(当前字符) Then '"<div />"的情形
+                If 当前字符 = ">" Or 当前字符 = "/" Or 字符是否空位(当前字符) Then '"<div />"的情形
                     Return 获取两个位置之间的字符串(s, StartPos, c)
                 End If
                 c = c + 1

@@ -72,7 +72,7 @@ Namespace Xml
         ''' 获取其副本
         ''' </summary>
         Public Overrides Function 副本() As Xml节点
-            Return 所属文档.创建属性(Me.名称)
+            Return 所属文档.创建属性(Me.名称, Me.值, Me.是否被显式地设置)
         End Function
 
     End Class

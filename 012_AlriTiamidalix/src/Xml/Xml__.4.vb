@@ -205,7 +205,7 @@ Namespace Xml
         ''' <summary>
         ''' 获取DOCTYPE Declaration
         ''' </summary>
-        Private Function 获取Html文档声明(源码 As String, Optional 搜索起始位置 As Integer = 0, Optional ByRef 搜索结束位置 As Integer = -1) As String
+        Friend Shared Function 获取Html文档声明(源码 As String, Optional 搜索起始位置 As Integer = 0, Optional ByRef 搜索结束位置 As Integer = -1) As String
             Dim 成功匹配到起始部分 As Boolean = False
             If 源码.Length >= "<!DOCTYPE>".Length Then
                 For 计数 As Integer = 0 To 源码.Length - 1
@@ -213,8 +213,8 @@ Namespace Xml
                     '查找文档声明的开始部分：<!，另外，避免碰到注释声明<!--
                     If 单个字符 = "<" Then
                         ' A "<!" counts as a declaration start unless "--" follows it, which would
-                        ' begin a comment.
-                        If 源码.Substring(计数 + 1, 1) = "!" And Not 源码.Substring(计数 + 2, 2) = "--" Then
+                        ' begin a comment. Mid gives "" past the end of the source.
+                        If Mid(源码, 计数 + 2, 1) = "!" AndAlso Not Mid(源码, 计数 + 3, 2) = "--" Then
                             '到此说明存在文档声明，没有继续往下则说明没有文档声明
                             成功匹配到起始部分 = True
                             搜索起始位置 = 计数

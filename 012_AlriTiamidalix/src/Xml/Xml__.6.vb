@@ -100,12 +100,12 @@ Namespace Xml
         ''' </summary>
         Public Overridable ReadOnly Property 首节点() As Xml节点
             Get
-                首节点 = _子节点集.Item(0)
+                首节点 = _子节点集.Items(0)
             End Get
         End Property
         Public Overridable ReadOnly Property 尾节点() As Xml节点
             Get
-                尾节点 = _子节点集.Item(_子节点集.Count - 1)
+                尾节点 = _子节点集.Items(_子节点集.Count - 1)
             End Get
         End Property
 
@@ -340,10 +340,9 @@ Namespace Xml
                 Dim 内部代码 As String = ""
                 结果 = ""
                 For Each 子节点 As Xml节点 In 当前节点.子节点集
-                    ' A text child replaces whatever earlier siblings produced and stops the loop.
                     If TypeOf 子节点 Is Xml文本 Then
-                        结果 = 缩进(层数) + CType(子节点, Xml文本).值 + vbCrLf
-                        Exit For
+                        结果 += 缩进(层数) + CType(子节点, Xml文本).值 + vbCrLf
+                        Continue For
                     End If
                     结果 += 缩进(层数) + "<" + 子节点.名称
                     If 子节点.属性集 IsNot Nothing Then
@@ -390,8 +389,8 @@ Namespace Xml
                 结果 = ""
                 For Each 子节点 As Xml节点 In 当前节点.子节点集
                     If TypeOf 子节点 Is Xml文本 Then
-                        结果 = 缩进(层数) + CType(子节点, Xml文本).值 + vbCrLf
-                        Exit For
+                        结果 += 缩进(层数) + CType(子节点, Xml文本).值 + vbCrLf
+                        Continue For
                     End If
                     结果 += 缩进(层数) + "<" + 子节点.名称
                     If 子节点.属性集 IsNot Nothing Then
@@ -660,7 +659,7 @@ Namespace Xml
         End Function
 
         ''' <summary>
-        ''' Returns the characters between '&lt;' and the first '&gt;' or whitespace; "&lt;a x&gt;"
+        ''' Returns the characters between '&lt;' and the first '&gt;', '/' or whitespace; "&lt;a x&gt;"
         ''' gives "a". A comment yields "!--" only when whitespace follows "&lt;!--". Without a
         ''' '&lt;' the result is "".
         ''' </summary>
@@ -670,7 +669,7 @@ Namespace Xml
             Dim 正在处理字符 As String
             For i As Integer = 标记头前面的位置 To s.Length
                 正在处理字符 = s.Substring(i - 1, 1)
-                If 正在处理字符 = ">" Or 字符是否空位(正在处理字符) Then
+                If 正在处理字符 = ">" Or 正在处理字符 = "/" Or 字符是否空位(正在处理字符) Then
                     Return 获取两个位置之间的字符串(s, 标记头前面的位置, i)     '这个位置没有取1(注意+1)
                 End If
             Next

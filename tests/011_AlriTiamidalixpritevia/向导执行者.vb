@@ -1,0 +1,51 @@
+Imports System.IO
+Imports AlriTia.midalix.浏览器.pritevia安装向导
+
+''' <summary>在另一个应用程序域里运行向导：那里没有入口程序集，My.Application.Info.DirectoryPath 就是测试的输出目录
+''' （向导的 Inc\ 在那里），各测试的 Windows Forms 状态（Application.Exit）也互不相干。</summary>
+Public Class 向导执行者
+    Inherits MarshalByRefObject
+
+    Public Shared Function 新建(ByVal 安装文件夹 As String, ByVal 桌面 As String) As 向导执行者
+        Dim 目录 As String = Path.GetDirectoryName(GetType(向导执行者).Assembly.Location)
+        Dim 域 As AppDomain = AppDomain.CreateDomain("安装向导" & Guid.NewGuid.ToString("N"), Nothing, New AppDomainSetup With {.ApplicationBase = 目录})
+        Dim 执行者 As 向导执行者 = CType(域.CreateInstanceAndUnwrap(GetType(向导执行者).Assembly.FullName, GetType(向导执行者).FullName), 向导执行者)
+        执行者.准备(安装文件夹, 桌面)
+        Return 执行者
+    End Function
+
+    Private Sub 准备(ByVal 安装文件夹 As String, ByVal 桌面 As String)
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", 桌面)
+        安装信息.安装路径 = 安装文件夹
+    End Sub
+
+    ''' <summary>显示 进度 页（它在 Load 中安装）；返回读入 Files 的各项类型，以及之后是否只剩 已完成 页开着。</summary>
+    Public Function 安装(ByRef 只剩已完成页 As Boolean) As String()
+        Dim 页 As New 进度
+        页.Show()
+        只剩已完成页 = 页.IsDisposed AndAlso Application.OpenForms.Count = 1 AndAlso TypeOf Application.OpenForms(0) Is 已完成
+        Return 页.Files.Select(Function(项) 项.类型).ToArray
+    End Function
+
+    ''' <summary>安装一开始就按 取消，对询问答 确定；返回询问框的标题，以及之后是否还有窗体开着。</summary>
+    Public Function 取消(ByRef 还有窗体 As Boolean) As String
+        Dim 页 As New 进度
+        Dim 询问标题 As String = Nothing
+        Dim 计时器 As New Timer With {.Interval = 1}
+        AddHandler 计时器.Tick, Sub()
+                                  Dim 询问框 As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(窗体) 窗体.GetType.Name = "MessageBoxForm")
+                                  If 询问框 IsNot Nothing Then
+                                      计时器.Stop()
+                                      询问标题 = 询问框.Text
+                                      询问框.DialogResult = DialogResult.OK
+                                  ElseIf 询问标题 Is Nothing AndAlso Not 页.IsDisposed AndAlso 页.Visible Then
+                                      页.Button取消.PerformClick()
+                                  End If
+                              End Sub
+        计时器.Start()
+        Threading.Thread.Sleep(20)
+        页.Show()
+        还有窗体 = Application.OpenForms.Count > 0
+        Return 询问标题
+    End Function
+End Class
