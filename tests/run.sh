@@ -3,6 +3,8 @@
 set -euo pipefail
 cd "$(dirname "$0")/.."
 export MONO_IOMAP=all
+# one virtual X display for the whole run
+if [ -z "${DISPLAY:-}" ]; then exec xvfb-run -a -s "-screen 0 1280x1024x24" bash tests/run.sh "$@"; fi
 dotnet build pritevia.sln -nologo -clp:ErrorsOnly
 runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 dlls=()
@@ -12,7 +14,7 @@ done
 # each test assembly in a process of its own, so that no two share Windows Forms' state
 rc=0; : > /tmp/pritevia-tests.log
 for d in "${dlls[@]}"; do
-  xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$d" -noappdomain -parallel none 2>&1 | tee -a /tmp/pritevia-tests.log || rc=1
+  mono "$runner" "$d" -noappdomain -parallel none 2>&1 | tee -a /tmp/pritevia-tests.log || rc=1
 done
 awk '/Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+/ && !/GRAND TOTAL/ {
   gsub(/,/, ""); for (i = 1; i <= NF; i++) { if ($i == "Total:") t += $(i+1); if ($i == "Errors:") e += $(i+1); if ($i == "Failed:") f += $(i+1); if ($i == "Skipped:") s += $(i+1) } }

@@ -26,6 +26,8 @@ Public Class 编辑器
     ''' the control grows or shrinks.
     ''' </summary>
     Private Sub 编辑器_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
+        ' Mono raises SizeChanged while New creates the handle, before 页面窗口 is assigned.
+        If 页面窗口 Is Nothing Then Return
         If 页面窗口.窗口矩形.Width < Me.ClientRectangle.Width AndAlso 页面窗口.窗口矩形.Height < Me.ClientRectangle.Height Then
             页面窗口.窗口矩形 = Me.ClientRectangle
         Else

@@ -81,8 +81,10 @@ Friend Class 页面窗口
     ''' bound to this window.
     ''' </summary>
     Friend Sub 转向(Url As String)
-        Dim 临时文件路径 As String = My.Application.Info.DirectoryPath & "\临时文件\Pages\" & Guid.NewGuid.ToString
+        Dim 临时文件夹 As String = My.Application.Info.DirectoryPath & "\临时文件\Pages\"
+        Dim 临时文件路径 As String = 临时文件夹 & Guid.NewGuid.ToString
         ' The page at Url (a local file or an http address) is fetched into the temporary file.
+        My.Computer.FileSystem.CreateDirectory(临时文件夹)
         My.Computer.Network.DownloadFile(Url, 临时文件路径)
         Dim 文档源码 As String
         文档源码 = My.Computer.FileSystem.ReadAllText(临时文件路径, System.Text.Encoding.GetEncoding("GB2312"))

@@ -74,7 +74,7 @@ Public Class Form消息框
         ' The page opened here must end up last in 多页面, because its browser is handed back as the
         ' new window.
         Modu.MainForm.打开新页面(Url)
-        新WebBrowser = CType(Modu.MainForm.多页面.页面(Modu.MainForm.多页面.Count页面 - 1), Web浏览器页面窗体).BrowserObject
+        新WebBrowser = CType(Modu.MainForm.多页面.Item页面(Modu.MainForm.多页面.Count页面 - 1), Web浏览器页面窗体).BrowserObject
     End Sub
 
     Private Sub PicSizeRight_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PicSizeRight.MouseDown

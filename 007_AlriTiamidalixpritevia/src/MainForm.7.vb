@@ -85,7 +85,7 @@ Partial Public Class MainForm
                 Subjectconfig.LoadXml("<?xml version=""1.0"" encoding=""GB2312"" ?>" + vbCrLf + oclient.OuterXml)
                 Me.Version = oclient.Attributes.GetNamedItem("version").Value
                 Me.UpdateURL = oclient.Attributes.GetNamedItem("UpdateURL").Value
-                Dim lngFirstDot, lngSecondDot As Long
+                Dim lngFirstDot, lngSecondDot As Integer
                 lngFirstDot = InStr(1, Me.Version, ".")  '查找第一个“.”的位置
                 lngSecondDot = InStr(lngFirstDot + 1, Me.Version, ".")  '查找第二个“.”的位置
                 If Val(Mid(Me.Version, 1, lngFirstDot - 1)) > My.Application.Info.Version.Major Then

@@ -1,4 +1,4 @@
-﻿Imports AlriTia.midalix.浏览器.应用程序.pritevia应用程序控件接口类库
+Imports AlriTia.midalix.浏览器.应用程序.pritevia应用程序控件接口类库
 Imports System.Threading
 Imports AlriTia.midalix.浏览器.扩展部件.浏览器部件接口类库
 ''**********************************************************************************************************************************
@@ -313,7 +313,7 @@ Partial Friend Class 多页面控件
 
 
         Catch ex As Exception
-Console.WriteLine("ADD页面: " & ex.ToString)
+
         End Try
         Return t
 
@@ -1967,7 +1967,6 @@ Console.WriteLine("ADD页面: " & ex.ToString)
                 Return t.页面窗体
 
             Catch ex As Exception
-Console.WriteLine("ADD: " & ex.ToString)
                 Return Nothing
             End Try
 

@@ -71,6 +71,15 @@ Public Module Windows函数
         dc.字体 = hObject
     End Function
 
+    ''' <summary>
+    ''' 以 Integer 传来的字体句柄：64 位 Mono 上 Font.ToHfont 的句柄（GDI+ 字体的地址）放不进 32 位，截短后已不指向字体，
+    ''' 当作字体读会使进程崩溃，故此时抛出异常；调用方应以 IntPtr 保存和传递字体句柄。
+    ''' </summary>
+    Public Function SelectObject(ByVal hdc As Integer, ByVal hObject As Integer) As Integer
+        If IntPtr.Size > 4 Then Throw New ArgumentException("64 位进程中的字体句柄须以 IntPtr 传递。", NameOf(hObject))
+        Return SelectObject(hdc, New IntPtr(hObject)).ToInt32
+    End Function
+
     ''' <summary>ANSI 版函数读的是系统默认代码页下的前 字节数 个字节。</summary>
     Private Function 取ANSI文本(ByVal 文本 As String, ByVal 字节数 As Integer) As String
         Dim 字节() As Byte = System.Text.Encoding.Default.GetBytes(文本)

@@ -19,33 +19,36 @@ Public Class 向导执行者
         安装信息.安装路径 = 安装文件夹
     End Sub
 
-    ''' <summary>显示 进度 页（它在 Load 中安装）；返回读入 Files 的各项类型，以及之后是否只剩 已完成 页开着。</summary>
-    Public Function 安装(ByRef 只剩已完成页 As Boolean) As String()
+    ''' <summary>显示 进度 页（它在 Load 中安装）；返回读入 Files 的各项类型，以及之后是否 进度 页已关、已完成 页开着。</summary>
+    Public Function 安装(ByRef 转到已完成页 As Boolean) As String()
         Dim 页 As New 进度
         页.Show()
-        只剩已完成页 = 页.IsDisposed AndAlso Application.OpenForms.Count = 1 AndAlso TypeOf Application.OpenForms(0) Is 已完成
+        转到已完成页 = 页.IsDisposed AndAlso Application.OpenForms.OfType(Of 已完成).Single.Visible
         Return 页.Files.Select(Function(项) 项.类型).ToArray
     End Function
 
-    ''' <summary>安装一开始就按 取消，对询问答 确定；返回询问框的标题，以及之后是否还有窗体开着。</summary>
-    Public Function 取消(ByRef 还有窗体 As Boolean) As String
+    ''' <summary>安装一开始就按 取消，对询问答 确定；返回询问框的标题，以及之后向导是否还没停（进度 页未关，或已打开 已完成 页）。</summary>
+    Public Function 取消(ByRef 向导未停 As Boolean) As String
         Dim 页 As New 进度
         Dim 询问标题 As String = Nothing
-        Dim 计时器 As New Timer With {.Interval = 1}
-        AddHandler 计时器.Tick, Sub()
-                                  Dim 询问框 As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(窗体) 窗体.GetType.Name = "MessageBoxForm")
-                                  If 询问框 IsNot Nothing Then
-                                      计时器.Stop()
-                                      询问标题 = 询问框.Text
-                                      询问框.DialogResult = DialogResult.OK
-                                  ElseIf 询问标题 Is Nothing AndAlso Not 页.IsDisposed AndAlso 页.Visible Then
-                                      页.Button取消.PerformClick()
-                                  End If
+        Dim 按取消 As New Timer With {.Interval = 1}
+        Dim 答确定 As New Timer With {.Interval = 1}
+        AddHandler 按取消.Tick, Sub()
+                                  按取消.Stop()
+                                  答确定.Start()
+                                  页.Button取消.PerformClick()
                               End Sub
-        计时器.Start()
+        AddHandler 答确定.Tick, Sub()
+                                  Dim 询问框 As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(窗体) 窗体.GetType.Name = "MessageBoxForm")
+                                  If 询问框 Is Nothing Then Return
+                                  答确定.Stop()
+                                  询问标题 = 询问框.Text
+                                  询问框.DialogResult = DialogResult.OK
+                              End Sub
+        按取消.Start()
         Threading.Thread.Sleep(20)
         页.Show()
-        还有窗体 = Application.OpenForms.Count > 0
+        向导未停 = Not 页.IsDisposed OrElse Application.OpenForms.OfType(Of 已完成).Any
         Return 询问标题
     End Function
 End Class

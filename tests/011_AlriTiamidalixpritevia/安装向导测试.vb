@@ -21,10 +21,10 @@ Public Class 安装向导测试
 
     <Fact>
     Public Sub 按脚本复制注册并建快捷方式然后显示已完成()
-        Dim 只剩已完成页 As Boolean
+        Dim 转到已完成页 As Boolean
         ' 脚本中的注释被跳过，三项依次读入
-        Assert.Equal({"复制", "注册", "快捷方式"}, 向导.安装(只剩已完成页))
-        Assert.True(只剩已完成页)
+        Assert.Equal({"复制", "注册", "快捷方式"}, 向导.安装(转到已完成页))
+        Assert.True(转到已完成页)
 
         Dim 安装包 As String = Path.Combine(Path.GetDirectoryName(GetType(安装向导测试).Assembly.Location), "Inc", "Files")
         Assert.Equal(File.ReadAllBytes(Path.Combine(安装包, "说明.txt")), File.ReadAllBytes(Path.Combine(安装文件夹, "说明.txt")))
@@ -34,9 +34,9 @@ Public Class 安装向导测试
 
     <Fact>
     Public Sub 取消时先询问确定后不再安装()
-        Dim 还有窗体 As Boolean = True
-        Assert.NotNull(向导.取消(还有窗体))
-        Assert.False(还有窗体)
+        Dim 向导未停 As Boolean = True
+        Assert.NotNull(向导.取消(向导未停))
+        Assert.False(向导未停)
         Assert.False(Directory.Exists(安装文件夹))
         Assert.Empty(Directory.GetFiles(桌面))
     End Sub

@@ -50,7 +50,6 @@ Namespace 公共
                 Dim CP As New CreateParams
                 With CP
                     .ClassName = Nothing
-                    .Caption = ""
                     .Style = WS_CHILD Or WS_VISIBLE
                     .Parent = _父窗口句柄
                 End With

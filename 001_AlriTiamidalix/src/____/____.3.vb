@@ -90,6 +90,12 @@ Friend Class 图标按钮逻辑控件
         Public 渐变底色 As Color
     End Class
     ''' <summary>
+    ''' OnPaint 把传来的动画参数当作 图标按钮逻辑控件动画参数；第一次绘制时传来的是 OnLoad 之前的参数，所以一开始就用这个类型。
+    ''' </summary>
+    Friend Sub New()
+        Me.当前动画参数 = New 图标按钮逻辑控件动画参数
+    End Sub
+    ''' <summary>
     ''' 获取或设置控件文本的字体
     ''' </summary>
     ''' <value></value>

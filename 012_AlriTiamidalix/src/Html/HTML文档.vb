@@ -1,5 +1,3 @@
-Imports System.Text
-
 Namespace Html
     ''' <summary>
     ''' HTML文档的操作类。它是HTML元素的入口。（所有文档内容都属于HTML文档的子节点。）
