@@ -6,7 +6,7 @@
 Imports System.IO
 Imports System.Xml
 
-Public Class BookLibrary
+Friend Class BookLibrary
 
     Private ReadOnly Property 图书目录 As String
         Get

@@ -4,7 +4,7 @@
 ' 不在词表里的词：Translation 为 "Not Found"；空词：Translation 为 "WordKey Empty"（007 把这两种显示为“未找到”）。
 Imports System.IO
 
-Public Class EnglishChinese
+Friend Class EnglishChinese
 
     Public Function Translator(ByVal wordKey As String) As DataSet
         Dim 表 As New DataTable("Trans")

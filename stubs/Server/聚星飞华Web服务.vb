@@ -1,7 +1,7 @@
 ' 替身（stand-in）：SOAP 服务 聚星飞华Web服务（用户注册/登录、访问登记、建议、网页评论、图书馆计费）。
 ' 方法名和参数名就是 SOAP 消息里的元素名（客户端见 004_AlriTiamidalix/src/StarService/Reference.vb）；数据只在内存里。
 ' 计费只答未付费/已过期；只有测试自己的调用（服务器.vb 的 /test/paid）经 设为已付费 把某用户标为已付费。
-Public Class 聚星飞华Web服务
+Friend Class 聚星飞华Web服务
 
     Private Class 用户信息
         Public 密码, 昵称, Email As String

@@ -1,11 +1,26 @@
+Imports System.Reflection
 Imports AlriTia.midalix.浏览器.扩展部件.多页面扩展
 Imports Xunit
 
 Public Class 多页面控件测试
+    Implements IDisposable
 
-    ''' <summary>一边处理消息一边等待条件成立（页面在各自的线程上，消息要排到本线程处理）。</summary>
-    Friend Shared Sub 等待(ByVal 条件 As Func(Of Boolean), Optional ByVal 秒 As Integer = 10)
-        Dim 截止 = Now.AddSeconds(秒)
+    Private ReadOnly 窗体 As New Form With {.Width = 800, .Height = 600}
+    Private ReadOnly 多页面 As New 多页面控件 With {.Dock = DockStyle.Top}
+
+    Public Sub New()
+        窗体.Controls.Add(多页面)
+        多页面.应用程序信息集合.Add(New 多页面控件.应用程序信息 With {.名称 = "测试插件", .路径 = GetType(测试插件.测试插件聚星飞华应用接口).Assembly.Location, .Url = "app://test/"})
+        窗体.Show()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        窗体.Dispose()
+    End Sub
+
+    ''' <summary>一边处理消息一边等待条件成立（页面在各自的线程上，发来的消息要在本线程处理）。</summary>
+    Private Shared Sub 等待(ByVal 条件 As Func(Of Boolean))
+        Dim 截止 = Now.AddSeconds(10)
         While Not 条件() AndAlso Now < 截止
             Application.DoEvents()
             Threading.Thread.Sleep(10)
@@ -13,38 +28,111 @@ Public Class 多页面控件测试
         Assert.True(条件())
     End Sub
 
+    ''' <summary>像浏览器那样引发 Web浏览器 的事件（Mono 的 WebBrowser 没有引擎，自己不引发）。</summary>
+    Private Shared Sub 浏览器引发(ByVal 页面 As Web浏览器页面窗体, ByVal 方法 As String, ByVal e As EventArgs)
+        GetType(WebBrowser).GetMethod(方法, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(页面.Web浏览器, New Object() {e})
+    End Sub
+
+    Private Shared Sub 设置字段(ByVal 页面 As Web浏览器页面窗体, ByVal 字段 As String, ByVal 值 As Object)
+        GetType(Web浏览器页面窗体).GetField(字段, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(页面, 值)
+    End Sub
+
     <Fact>
     Public Sub 添加切换关闭网页与插件页()
-        Using 窗体 As New Form With {.Width = 800, .Height = 600}
-            Dim 多页面 As New 多页面控件 With {.Dock = DockStyle.Top}
-            窗体.Controls.Add(多页面)
-            多页面.应用程序信息集合.Add(New 多页面控件.应用程序信息 With {.名称 = "测试插件", .路径 = GetType(测试插件.测试插件聚星飞华应用接口).Assembly.Location, .Url = "app://test/"})
-            Dim 切换 As New List(Of 多页面控件.多页面控件事件参数)
-            Dim 关闭 As New List(Of 多页面控件.页面关闭事件参数)
-            AddHandler 多页面.页面切换, Sub(s, e) 切换.Add(e)
-            AddHandler 多页面.页面已关闭, Sub(s, e) 关闭.Add(e)
-            窗体.Show()
+        Dim 切换 As New List(Of 多页面控件.多页面控件事件参数)
+        Dim 关闭 As New List(Of 多页面控件.页面关闭事件参数)
+        AddHandler 多页面.页面切换, Sub(s, e) 切换.Add(e)
+        AddHandler 多页面.页面已关闭, Sub(s, e) 关闭.Add(e)
 
-            Dim 网页 = 多页面.Add页面("", "about:blank", True)
-            Dim 插件页 = 多页面.Add页面("", "APP://test/首页", True)
+        Dim 网页 = 多页面.Add页面("", "about:blank", True)
+        Dim 插件页 = 多页面.Add页面("", "APP://test/首页", True)
 
-            Assert.IsType(Of Web浏览器页面窗体)(网页)
-            Assert.IsType(Of 应用程序页面窗体)(插件页)
-            Assert.Equal(2, 多页面.Count页面)
-            Assert.Equal(2, 多页面.标签栏.Count标签)
-            Assert.Equal("测试插件", 插件页.所对应标签.Text)
-            等待(Function() 多页面.当前页面 Is 插件页)
+        Assert.IsType(Of Web浏览器页面窗体)(网页)
+        Assert.IsType(Of 应用程序页面窗体)(插件页)
+        Assert.Equal(2, 多页面.Count页面)
+        Assert.Equal(2, 多页面.标签栏.Count标签)
+        Assert.Equal("测试插件", 插件页.所对应标签.Text)
+        等待(Function() 多页面.当前页面 Is 插件页)
 
-            多页面.选择页面(网页)
-            等待(Function() 多页面.当前页面 Is 网页)
-            Assert.Equal("about:blank", 切换(切换.Count - 1).当前地址)
+        多页面.选择页面(网页)
+        等待(Function() 多页面.当前页面 Is 网页)
+        Assert.Equal("about:blank", 切换(切换.Count - 1).当前地址)
 
-            多页面.标签栏.通过标签关闭页面(Nothing, EventArgs.Empty, 插件页.所对应标签)
-            等待(Function() 关闭.Count = 1)
-            Assert.Equal("APP://test/首页", 关闭(0).Url)
-            Assert.Equal(1, 多页面.Count页面)
-            Assert.Equal(1, 多页面.标签栏.Count标签)
-        End Using
+        多页面.标签栏.通过标签关闭页面(Nothing, EventArgs.Empty, 插件页.所对应标签)
+        等待(Function() 关闭.Count = 1)
+        Assert.Equal("APP://test/首页", 关闭(0).Url)
+        Assert.Equal(1, 多页面.Count页面)
+        Assert.Equal(1, 多页面.标签栏.Count标签)
+    End Sub
+
+    <Fact>
+    Public Sub 插件不生成控件时不留页面也不挂起()
+        Dim 页面 = 多页面.Add页面("", "app://test/无控件", True)
+
+        Assert.Null(页面)
+        Assert.Equal(0, 多页面.Count页面)
+        Assert.Equal(0, 多页面.标签栏.Count标签)
+    End Sub
+
+    <Fact>
+    Public Sub 标签菜单添加到日程取当前页面()
+        Dim 日程 As Web浏览器页面窗体.添加到日程EventArgs = Nothing
+        AddHandler 多页面.标签菜单_添加到日程, Sub(s, e, 标签) 日程 = e
+        Dim 网页 = 多页面.Add页面("", "about:blank", True)
+        网页.Title = "空白页"
+        等待(Function() 多页面.当前页面 Is 网页)
+
+        网页.所对应标签.添加到日程ToolStripMenuItem.PerformClick()
+
+        Assert.Equal("空白页", 日程.Title)
+        Assert.Equal("about:blank", 日程.Url)
+    End Sub
+
+    <Fact>
+    Public Sub 浏览器事件经多页面控件转给主窗体()
+        Dim 转到 As WebBrowserNavigatedEventArgs = Nothing
+        Dim 完成的页面 As 页面窗体 = Nothing
+        AddHandler 多页面.Navigated, Sub(s, e, 页面) 转到 = e
+        AddHandler 多页面.DocumentCompleted, Sub(s, e, 页面) 完成的页面 = 页面
+        Dim 网页 As Web浏览器页面窗体 = 多页面.Add页面("新标签", "about:blank", True)
+        等待(Function() 多页面.当前页面 Is 网页)
+
+        浏览器引发(网页, "OnNavigated", New WebBrowserNavigatedEventArgs(New Uri("about:test")))
+        浏览器引发(网页, "OnDocumentCompleted", New WebBrowserDocumentCompletedEventArgs(New Uri("about:test")))
+        浏览器引发(网页, "OnDocumentTitleChanged", EventArgs.Empty)
+
+        Assert.Equal("about:test", 转到.Url.ToString)
+        Assert.Equal("about:test", 网页.UrlGoing)
+        Assert.Same(网页, 完成的页面)
+        Assert.Equal(网页.Web浏览器.DocumentTitle, 网页.所对应标签.Text)
+    End Sub
+
+    <Fact>
+    Public Sub 弹出窗口阻止程序拒绝阻止列表中的地址()
+        多页面.阻止弹出网址列表.LoadXml("<List><Item Url=""127.0.0.1:20080/ad"" /></List>")
+        多页面.是否打开弹出窗口阻止程序 = True
+        Dim 网页 As Web浏览器页面窗体 = 多页面.Add页面("", "about:blank", True)
+        设置字段(网页, "当前StatusText", "http://127.0.0.1:20080/ad/1.htm")
+        设置字段(网页, "弹出窗口开放开始时刻", Now)
+        Dim 新窗口 As New ComponentModel.CancelEventArgs
+
+        浏览器引发(网页, "OnNewWindow", 新窗口)
+
+        Assert.True(新窗口.Cancel)
+        Assert.Equal(1, 多页面.Count页面)
+    End Sub
+
+    <Fact>
+    Public Sub 新窗口在新标签中打开()
+        Dim 网页 As Web浏览器页面窗体 = 多页面.Add页面("", "about:blank", True)
+        设置字段(网页, "当前StatusText", "about:新窗口")
+        Dim 新窗口 As New ComponentModel.CancelEventArgs
+
+        浏览器引发(网页, "OnNewWindow", 新窗口)
+
+        Assert.True(新窗口.Cancel)
+        Assert.Equal(2, 多页面.Count页面)
+        Assert.Equal("about:新窗口", 多页面(1).UrlGoing)
     End Sub
 
 End Class

@@ -4,7 +4,9 @@ Imports AlriTia.midalix.浏览器.应用程序.pritevia应用程序控件接口�
 ''' 插件入口：生成控件 为地址生成页面上的控件。
 ''' </summary>
 Public Class 测试插件聚星飞华应用接口
+    ''' <summary>地址里带“无控件”时不生成控件。</summary>
     Public Shared Function 生成控件(ByVal Url As String) As Control
+        If Url.Contains("无控件") Then Return Nothing
         Return New 测试插件控件 With {.Text = Url}
     End Function
 End Class
