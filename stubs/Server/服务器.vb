@@ -41,6 +41,10 @@ Public Module 服务器
 
     Public Sub Main()
         启动()
+        If 监听器 Is Nothing Then
+            Console.WriteLine("端口 20080 已被占用（另一个替身服务器在运行？）")
+            Return
+        End If
         Console.WriteLine("pritevia 替身服务器：" & HTTP地址 & "，即时通迅 127.0.0.1:" & 即时通迅服务.端口)
         Thread.Sleep(Timeout.Infinite)
     End Sub

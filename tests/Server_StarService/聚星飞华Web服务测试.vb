@@ -54,7 +54,7 @@ Public Class 聚星飞华Web服务测试
         Assert.True(服务.检查图书馆用户付费是否过期(用户名))
 
         Using 客户 As New WebClient
-            Console.WriteLine(服务.Url & " " & 服务.确认用户开通图书馆(用户名, "", "", "") & " paid: " & 客户.DownloadString("http://127.0.0.1:20080/test/paid?user=" & Uri.EscapeDataString(用户名)) & " " & 用户名 & " " & 服务.确认用户开通图书馆(用户名, "", "", ""))
+            客户.DownloadString("http://127.0.0.1:20080/test/paid?user=" & Uri.EscapeDataString(用户名))
         End Using
         Assert.True(服务.确认用户开通图书馆(用户名, "空白书.book", "电脑", "127.0.0.1") > 0)
         Assert.False(服务.检查图书馆用户付费是否过期(用户名))
