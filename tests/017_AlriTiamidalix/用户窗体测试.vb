@@ -67,7 +67,7 @@ Public Class 用户窗体测试
             Assert.Equal(DialogResult.OK, f.DialogResult)
         End Using
         ' 替身服务器没有读出建议的 SOAP 操作，直接看本进程内它记下的建议
-        Dim 记录 As List(Of String()) = GetType(pritevia替身服务器.聚星飞华Web服务).GetField("建议记录", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        Dim 记录 As List(Of String()) = GetType(pritevia替身服务器.服务器).Assembly.GetType("pritevia替身服务器.聚星飞华Web服务").GetField("建议记录", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
         Assert.Contains(记录, Function(行) 行(0) = "a@b.example" AndAlso 行(1) = 内容 AndAlso 行(3) = "测试用户")
     End Sub
 
