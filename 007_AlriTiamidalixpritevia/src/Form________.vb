@@ -11,6 +11,6 @@ Public Class Form测试聚星飞华内核
     ''' Navigation starts as soon as the form loads.
     ''' </summary>
     Private Sub Form测试聚星飞华内核_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        浏览器1.转向("http://www.baidu.com")
+        浏览器1.转向("http://127.0.0.1:20080/AlriTia/news/rss.xml")
     End Sub
 End Class

@@ -584,18 +584,30 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub 剪切XToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 剪切XToolStripMenuItem.Click
-
+        页面编辑命令("Cut")
     End Sub
 
     Private Sub 复制CToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 复制CToolStripMenuItem.Click
-
+        页面编辑命令("Copy")
     End Sub
 
     Private Sub 粘贴VToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 粘贴VToolStripMenuItem.Click
-
+        页面编辑命令("Paste")
     End Sub
 
     Private Sub 删除DToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 删除DToolStripMenuItem.Click
+        页面编辑命令("Delete")
+    End Sub
 
+    ''' <summary>
+    ''' 对当前网页执行页面自己的编辑命令（同 全选）；其他页面类型不理会，错误忽略。
+    ''' </summary>
+    Private Sub 页面编辑命令(ByVal 命令 As String)
+        Try
+            If TypeOf 多页面.当前页面 Is Web浏览器页面窗体 Then
+                CType(多页面.当前页面, Web浏览器页面窗体).Document.ExecCommand(命令, False, Nothing)
+            End If
+        Catch ex As Exception
+        End Try
     End Sub
 End Class

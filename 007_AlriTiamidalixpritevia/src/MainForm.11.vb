@@ -147,11 +147,22 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub 全部停止APToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 全部停止APToolStripMenuItem.Click
-
+        向所有网页发送命令(WM_停止页面)
     End Sub
 
     Private Sub 全部刷新HToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 全部刷新HToolStripMenuItem.Click
+        向所有网页发送命令(WM_刷新页面)
+    End Sub
 
+    ''' <summary>
+    ''' 像 停止/刷新 对当前页面那样，把页面命令放进每个已有句柄的网页的消息队列。
+    ''' </summary>
+    Private Sub 向所有网页发送命令(ByVal 命令 As Integer)
+        For i As Integer = 0 To 多页面.Count页面() - 1
+            If TypeOf 多页面.Item页面(i) Is 扩展部件.多页面扩展.Web浏览器页面窗体 AndAlso 多页面.Item页面(i).IsHandleCreated Then
+                PostMessage(多页面.Item页面(i).Handle, 命令, 命令, 命令)
+            End If
+        Next
     End Sub
     ''' <summary>
     ''' Checked already holds the new state here. Checked means entering full screen, unchecked

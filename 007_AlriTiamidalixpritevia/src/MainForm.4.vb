@@ -347,7 +347,7 @@ Partial Public Class MainForm
     End Sub
 
     '当前页面开始加载
-    Private Sub 多页面_当前页面Navigated(ByVal sender As Object, ByVal e As System.EventArgs, ByVal 页面 As AlriTia.midalix.浏览器.扩展部件.多页面扩展.页面窗体)
+    Private Sub 多页面_当前页面Navigated(ByVal sender As Object, ByVal e As System.EventArgs, ByVal 页面 As AlriTia.midalix.浏览器.扩展部件.多页面扩展.页面窗体) Handles 多页面.Navigated
     End Sub
 
     '当前页面加载完成

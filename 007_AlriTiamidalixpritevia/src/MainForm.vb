@@ -158,14 +158,6 @@ Partial Public Class MainForm
 
 #Region "系统函数"
 
-    ''' <summary>
-    ''' This synthesizes a key press as if typed. Each key-down call must be followed by a call with
-    ''' KEYEVENTF_KEYUP (2) in dwFlags, or the system treats the key as still held down.
-    ''' </summary>
-    <DllImport("user32", EntryPoint:="keybd_event")> _
-    Private Shared Sub keybd_event(ByVal bVk As Byte, ByVal Scan As Byte, ByVal dwFlags As Long, ByVal dwExtraInfo As Long)
-    End Sub
-
 #End Region
 
 End Class

@@ -6,8 +6,7 @@ Friend Class 提示信息页面窗体
     Friend 是否打开 As Boolean = False
     Friend 多页面Parent As 多页面控件
 
-    Private Sub 提示信息页面窗体_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        e.Cancel = True
+    Friend Shadows Sub Close()
         Me.Hide()
     End Sub
 

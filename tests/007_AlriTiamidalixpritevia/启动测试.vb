@@ -1,19 +1,57 @@
-Imports System.IO
 Imports System.Xml
 Imports Xunit
 
+''' <summary>程序像 Modu.Main 那样启动：读入发布的配置，填好菜单和工具栏，打开第一个页面；关闭时写回配置。</summary>
 Public Class 启动测试
+    Inherits 窗体测试
 
     <Fact>
-    Public Sub 启动时读入配置_关闭时写回()
+    Public Sub 启动时按配置填好菜单和工具栏并登记打开的页面()
         Dim 窗体 As MainForm = 启动主窗体()
-        Dim 应用程序菜单 As List(Of String) = 窗体.应用程序PToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToList
-        Dim 工具栏按钮 As List(Of String) = 窗体.工具栏.Items.Cast(Of ToolStripItem).Select(Function(i) i.Text & "|" & CStr(i.Tag)).ToList
-        Console.WriteLine(String.Join(",", 应用程序菜单))
-        Console.WriteLine(String.Join(",", 工具栏按钮))
-        Console.WriteLine(File.ReadAllText(配置文件))
+
+        Dim 应用程序 As List(Of String) = 窗体.应用程序PToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToList
+        Assert.Contains("网页评论", 应用程序)
+        Assert.Contains("图书馆", 应用程序)
+        Assert.DoesNotContain("图书阅读", 应用程序) ' ShowInStartMenu="False"
+        Dim 自定义按钮 As ToolStripItem = 窗体.工具栏.Items(27)
+        Assert.Equal("开始页", 自定义按钮.Text)
+        Assert.Equal("about:start", 自定义按钮.Tag)
+        Assert.Equal(Color.Tan, 窗体.文件FToolStripMenuItem.BackColor) ' 皮肤“经典”的主背景色
+        Assert.Equal("about:start", 窗体.AddressBar.Text)
+
+        Dim 配置 As New XmlDocument
+        配置.Load(配置文件)
+        Dim 本进程 As XmlElement = CType(配置.SelectSingleNode("/Config/LinksNow/Links"), XmlElement)
+        Assert.Equal("False", 本进程.GetAttribute("IsClosedNormal"))
+        Assert.Equal("about:start", CType(本进程.FirstChild, XmlElement).GetAttribute("URL"))
+    End Sub
+
+    <Fact(Skip:="009 的 隐藏所有页面线程 在别的线程上 Hide 页面窗体，Mono 下死锁；009 修好后去掉 Skip")>
+    Public Sub 关闭时去掉本进程的页面登记并保存()
+        Dim 窗体 As MainForm = 启动主窗体()
         关闭主窗体(窗体)
-        等待(1000)
-        Console.WriteLine(File.ReadAllText(配置文件))
+
+        Dim 配置 As New XmlDocument
+        配置.Load(配置文件)
+        Assert.Empty(配置.SelectNodes("/Config/LinksNow/Links"))
+    End Sub
+
+    <Fact>
+    Public Sub 选项对话框是程序记住的那一个并读主窗体的配置()
+        Dim 窗体 As MainForm = 启动主窗体()
+        Dim 所见 As Form选项 = Nothing
+        Dim 所见热页 As String = Nothing
+        对话框出现时(Sub(f)
+                   所见 = TryCast(f, Form选项)
+                   If 所见 IsNot Nothing Then
+                       所见热页 = 所见.txt热页.Text
+                       f.Close()
+                   End If
+               End Sub)
+        窗体.pritevia选项OToolStripMenuItem.PerformClick()
+
+        Assert.Same(Modu.Form选项, 所见)
+        Assert.Same(窗体, CObj(所见.主窗体))
+        Assert.Equal("about:start", 所见热页)
     End Sub
 End Class

@@ -15,12 +15,13 @@ Friend Module 测试环境
     End Property
 
     ''' <summary>
-    ''' 程序从 My.Application.Info.DirectoryPath 读数据，而测试进程的入口程序集是测试运行器，
-    ''' 所以把程序的 Info 指向程序自己的程序集；再用发布时的配置覆盖上一个测试留下的。
+    ''' 程序从 My.Application.Info.DirectoryPath 读数据、从 My.Application.CommandLineArgs 读参数，而测试进程
+    ''' 的入口程序集是测试运行器，所以把这两样换成程序自己的程序集和给定的参数；再用发布时的配置覆盖上一个测试留下的。
     ''' </summary>
-    Friend Sub 准备程序目录()
-        Dim 应用 As ApplicationServices.ApplicationBase = Global.AlriTia.midalix.浏览器.pritevia.My.MyProject.Application
+    Friend Sub 准备程序目录(ByVal ParamArray 命令行参数() As String)
+        Dim 应用 As ApplicationServices.ConsoleApplicationBase = Global.AlriTia.midalix.浏览器.pritevia.My.MyProject.Application
         GetType(ApplicationServices.ApplicationBase).GetField("m_AssemblyInfo", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(应用, New ApplicationServices.AssemblyInfo(GetType(MainForm).Assembly))
+        GetType(ApplicationServices.ConsoleApplicationBase).GetField("arguments", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(应用, New ObjectModel.ReadOnlyCollection(Of String)(命令行参数))
         Dim 原始目录 As String = Path.Combine(程序目录, "原始配置")
         For Each 文件 As String In Directory.GetFiles(原始目录, "*", SearchOption.AllDirectories)
             File.Copy(文件, 程序目录 & 文件.Substring(原始目录.Length), True)
@@ -31,8 +32,8 @@ Friend Module 测试环境
     ''' Modu.Main 的做法：New MainForm 存入 Modu.MainForm 再显示。关闭时程序的 FormClosed 结束整个进程
     ''' （Environment.Exit），测试中去掉这一个处理程序，让测试运行器活下来。
     ''' </summary>
-    Friend Function 启动主窗体() As MainForm
-        准备程序目录()
+    Friend Function 启动主窗体(ByVal ParamArray 命令行参数() As String) As MainForm
+        准备程序目录(命令行参数)
         Modu.MainForm = New MainForm()
         Dim 键 As Object = GetType(Form).GetField("FormClosedEvent", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
         Dim 事件表 As ComponentModel.EventHandlerList = CType(GetType(ComponentModel.Component).GetProperty("Events", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Modu.MainForm), ComponentModel.EventHandlerList)
@@ -42,6 +43,21 @@ Friend Module 测试环境
         Return Modu.MainForm
     End Function
 
+    ''' <summary>
+    ''' 测试之后关掉程序开的窗体：页面窗体各在自己的前台线程上运行，收到 WM_CLOSE 才结束，否则测试进程退不出；
+    ''' 主窗体直接释放（程序正常关闭时由 Environment.Exit 结束进程）。
+    ''' </summary>
+    Friend Sub 关掉所有窗体()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            If TypeOf f Is MainForm Then
+                f.Dispose()
+            ElseIf f.IsHandleCreated Then
+                WinApi.PostMessage(CInt(f.Handle), &H10, 0, 0)
+            End If
+        Next
+        等待(500)
+    End Sub
+
     Friend Sub 等待(ByVal 毫秒 As Integer)
         Dim 计时 As Stopwatch = Stopwatch.StartNew
         While 计时.ElapsedMilliseconds < 毫秒
@@ -50,16 +66,33 @@ Friend Module 测试环境
         End While
     End Sub
 
-    ''' <summary>关闭主窗体，对“是否确定要退出”答“是”。</summary>
-    Friend Sub 关闭主窗体(ByVal 窗体 As MainForm)
+    ''' <summary>下一个模式对话框出现时（在它自己的消息循环里）把它交给处理。</summary>
+    Friend Sub 对话框出现时(ByVal 处理 As Action(Of Form))
         Dim 计时器 As New Timer With {.Interval = 100}
         AddHandler 计时器.Tick, Sub()
                                  For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-                                     If TypeOf f Is 扩展部件.公共扩展.Form信息框 Then f.AcceptButton.PerformClick()
+                                     If f.Modal AndAlso f.Visible Then
+                                         计时器.Stop()
+                                         处理(f)
+                                         Exit For
+                                     End If
                                  Next
                              End Sub
         计时器.Start()
+    End Sub
+
+    ''' <summary>关闭主窗体，对“是否确定要退出”答“是”。</summary>
+    Friend Sub 关闭主窗体(ByVal 窗体 As MainForm)
+        对话框出现时(Sub(f) f.AcceptButton.PerformClick())
         窗体.Close()
-        计时器.Stop()
     End Sub
 End Module
+
+''' <summary>打开程序窗体的测试类：每个测试之后关掉这些窗体。</summary>
+Public MustInherit Class 窗体测试
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        关掉所有窗体()
+    End Sub
+End Class

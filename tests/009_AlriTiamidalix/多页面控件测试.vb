@@ -63,6 +63,11 @@ Public Class 多页面控件测试
         Assert.Equal("APP://test/首页", 关闭(0).Url)
         Assert.Equal(1, 多页面.Count页面)
         Assert.Equal(1, 多页面.标签栏.Count标签)
+
+        多页面.标签栏.通过标签关闭页面(Nothing, EventArgs.Empty, 网页.所对应标签)
+        等待(Function() 关闭.Count = 2)
+        Assert.Equal(0, 多页面.标签栏.Count标签)
+        Assert.True(多页面.背景页面.Visible)
     End Sub
 
     <Fact>

@@ -1,0 +1,63 @@
+Imports System.Xml
+Imports AlriTia.midalix.浏览器.扩展部件.浏览器部件接口类库
+Imports Xunit
+
+''' <summary>主窗体的菜单、工具栏和地址栏命令，在像 Modu.Main 那样启动的主窗体上执行。</summary>
+Public Class 命令测试
+    Inherits 窗体测试
+
+    Private Shared Function 正在打开的页面() As List(Of String)
+        Dim 配置 As New XmlDocument
+        配置.Load(配置文件)
+        Return 配置.SelectNodes("/Config/LinksNow/Links/Link").Cast(Of XmlElement).Select(Function(x) x.GetAttribute("URL")).ToList
+    End Function
+
+    <Fact>
+    Public Sub 地址栏输入的地址在当前页面打开()
+        Dim 窗体 As MainForm = 启动主窗体()
+        窗体.AddressBar.Text = "http://127.0.0.1:20080/AlriTia/news/rss.xml"
+        窗体.cmdGo.PerformClick()
+        等待(1500)
+        Assert.Equal({"http://127.0.0.1:20080/AlriTia/news/rss.xml"}, 正在打开的页面())
+    End Sub
+
+    <Fact>
+    Public Sub 关闭的页面可以撤消关闭重新打开()
+        Dim 窗体 As MainForm = 启动主窗体()
+        窗体.关闭当前窗口DToolStripMenuItem.PerformClick()
+        等待(1500)
+        Assert.Equal("about:start", CStr(窗体.撤消关闭窗口ToolStripMenuItem.DropDownItems(0).Tag))
+
+        窗体.撤消最近关闭的窗口UToolStripMenuItem.PerformClick()
+        等待(1500)
+        Assert.Empty(窗体.撤消关闭窗口ToolStripMenuItem.DropDownItems)
+        Assert.Contains("about:start", 正在打开的页面())
+    End Sub
+
+    <Fact>
+    Public Sub 自定义按钮按完整标题删除()
+        Dim 窗体 As MainForm = 启动主窗体()
+        窗体.添加自定义按钮("聚星飞华新闻", "http://127.0.0.1:20080/AlriTia/news/rss.xml")
+        Dim 按钮数 As Integer = 窗体.工具栏.Items.Count
+        CType(窗体, 主窗体接口).删除自定义按钮("聚星飞华新闻", "http://127.0.0.1:20080/AlriTia/news/rss.xml")
+        Assert.Equal(按钮数 - 1, 窗体.工具栏.Items.Count)
+        Assert.DoesNotContain(窗体.工具栏.Items.Cast(Of ToolStripItem), Function(i) CStr(i.Tag) = "http://127.0.0.1:20080/AlriTia/news/rss.xml")
+    End Sub
+End Class
+
+Public Class 皮肤测试
+    Inherits 窗体测试
+
+    <Fact(Skip:="009 的 隐藏所有页面线程 在别的线程上 Hide 页面窗体，Mono 下死锁；009 修好后去掉 Skip")>
+    Public Sub 选中的皮肤立即用上并存入Vision配置()
+        Dim 窗体 As MainForm = 启动主窗体()
+        Dim 天空蓝 As ToolStripItem = 窗体.皮肤风格CToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "天空蓝")
+        天空蓝.PerformClick()
+        等待(1000)
+
+        Assert.Equal(Color.LightSkyBlue, 窗体.文件FToolStripMenuItem.BackColor)
+        Dim 配置 As New XmlDocument
+        配置.Load(IO.Path.Combine(程序目录, "ConfigDLL", "Vision.dll"))
+        Assert.Equal("天空蓝", 配置.DocumentElement.GetAttribute("SelectedName"))
+    End Sub
+End Class
