@@ -314,7 +314,7 @@ Partial Public Class MainForm
 
     Private Sub 新建浏览器窗口ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 新建浏览器窗口ToolStripMenuItem.Click
         ' This starts a separate process of the same executable and does not wait for it.
-        Shell(My.Application.Info.DirectoryPath & "\" & My.Application.Info.Title & ".exe", AppWinStyle.MaximizedFocus, False, -1)
+        Shell(IO.Path.Combine(My.Application.Info.DirectoryPath, My.Application.Info.Title & ".exe"), AppWinStyle.MaximizedFocus, False, -1)
     End Sub
 
 #End Region

@@ -431,10 +431,10 @@ Partial Public Class MainForm
             Case "_NewProcessNormal"
                 ' Starts another copy of this executable with the address as one quoted argument.
                 ' Wait is False, so the timeout of -1 has no effect and the call returns at once.
-                Shell(My.Application.Info.DirectoryPath & "\" & My.Application.Info.Title & ".exe " & 命令行参数(e.Url), AppWinStyle.MaximizedFocus, False, -1)
+                Shell(IO.Path.Combine(My.Application.Info.DirectoryPath, My.Application.Info.Title & ".exe") & " " & 命令行参数(e.Url), AppWinStyle.MaximizedFocus, False, -1)
             Case "_NewProcessPrivate"
                 '添加专用参数考虑隐私模式
-                Shell(My.Application.Info.DirectoryPath & "\" & My.Application.Info.Title & ".exe " & 命令行参数(e.Url) & " -p", AppWinStyle.MaximizedFocus, False, -1)
+                Shell(IO.Path.Combine(My.Application.Info.DirectoryPath, My.Application.Info.Title & ".exe") & " " & 命令行参数(e.Url) & " -p", AppWinStyle.MaximizedFocus, False, -1)
             Case Else
                 '刷新正在打开的网页列表
                 If e.Url.ToLower <> My.Resources.UrlAboutReOpen Then

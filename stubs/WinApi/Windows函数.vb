@@ -158,19 +158,12 @@ Public Module Windows函数
 
     ''' <summary>
     ''' user32 的 keybd_event：像按下（dwFlags 含 KEYEVENTF_KEYUP(2) 时为松开）虚拟键 bVk 一样，把这个键交给有焦点的窗口
-    ''' （没有时给活动窗口），与 SendKeys 同一途径，所以先按住的 Ctrl 等修饰键对后面的键有效。
+    ''' （没有时给活动窗口）：放进它的消息队列一个 WM_KEYDOWN（松开时 WM_KEYUP）。
     ''' </summary>
     Public Sub keybd_event(ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Long, ByVal dwExtraInfo As Long)
         Dim 窗口 As IntPtr = CType(XplatUI类型.GetMethod("GetFocus", BindingFlags.Static Or BindingFlags.NonPublic).Invoke(Nothing, Nothing), IntPtr)
         If 窗口 = IntPtr.Zero Then 窗口 = CType(XplatUI类型.GetMethod("GetActive", BindingFlags.Static Or BindingFlags.NonPublic).Invoke(Nothing, Nothing), IntPtr)
         If 窗口 = IntPtr.Zero Then Return
-        Dim MSG类型 As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.MSG")
-        Dim 消息 As Object = Activator.CreateInstance(MSG类型)
-        MSG类型.GetField("hwnd", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(消息, 窗口)
-        MSG类型.GetField("message", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(消息, [Enum].ToObject(Msg类型, If((dwFlags And 2) <> 0, &H101, &H100)))
-        MSG类型.GetField("wParam", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(消息, New IntPtr(bVk))
-        Dim 键 As New Queue
-        键.Enqueue(消息)
-        XplatUI类型.GetMethod("SendInput", BindingFlags.Static Or BindingFlags.NonPublic).Invoke(Nothing, New Object() {窗口, 键})
+        PostMessage(窗口.ToInt32, If((dwFlags And 2) <> 0, &H101, &H100), bVk, 0)
     End Sub
 End Module

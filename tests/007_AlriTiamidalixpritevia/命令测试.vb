@@ -6,12 +6,6 @@ Imports Xunit
 Public Class 命令测试
     Inherits 窗体测试
 
-    Private Shared Function 正在打开的页面() As List(Of String)
-        Dim 配置 As New XmlDocument
-        配置.Load(配置文件)
-        Return 配置.SelectNodes("/Config/LinksNow/Links/Link").Cast(Of XmlElement).Select(Function(x) x.GetAttribute("URL")).ToList
-    End Function
-
     <Fact>
     Public Sub 地址栏输入的地址在当前页面打开()
         Dim 窗体 As MainForm = 启动主窗体()
@@ -59,5 +53,49 @@ Public Class 皮肤测试
         Dim 配置 As New XmlDocument
         配置.Load(IO.Path.Combine(程序目录, "ConfigDLL", "Vision.dll"))
         Assert.Equal("天空蓝", 配置.DocumentElement.GetAttribute("SelectedName"))
+    End Sub
+End Class
+
+Public Class 栏目测试
+    Inherits 窗体测试
+
+    <Fact>
+    Public Sub 工具栏和状态栏可以隐藏再显示()
+        Dim 窗体 As MainForm = 启动主窗体()
+        Dim 原高度 As Integer = 窗体.PanelTop.Height
+        窗体.标准工具栏TToolStripMenuItem.PerformClick()
+        窗体.状态栏SToolStripMenuItem.PerformClick()
+        等待(500)
+        Assert.False(窗体.工具栏.Visible)
+        Assert.Equal(窗体.地址栏.Height, 窗体.PanelTop.Height)
+        Assert.False(窗体.StatusStrip.Visible)
+
+        窗体.标准工具栏TToolStripMenuItem.PerformClick()
+        窗体.状态栏SToolStripMenuItem.PerformClick()
+        等待(500)
+        Assert.Equal(原高度, 窗体.PanelTop.Height)
+        Assert.True(窗体.StatusStrip.Visible)
+    End Sub
+End Class
+
+Public Class 专题测试
+    Inherits 窗体测试
+
+    <Fact>
+    Public Sub 专题菜单的项打开本专题的链接()
+        ' 远程配置取不到（官方域名指向没有服务的端口）时，专题来自程序自带的 Subject.dll。
+        准备程序目录()
+        Dim 配置 As New XmlDocument
+        配置.Load(配置文件)
+        配置.DocumentElement.SetAttribute("Domain", "127.0.0.1:1")
+        配置.Save(配置文件)
+        Dim 窗体 As MainForm = 显示主窗体()
+        ' 程序在自己的线程上运行 LoadSubject；测试中别的线程的 My.Application 指着测试运行器的目录，所以在本线程上再运行一次。
+        GetType(MainForm).GetMethod("LoadSubject", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(窗体, Nothing)
+
+        Dim 本机新闻 As ToolStripMenuItem = 窗体.专题SToolStripMenuItem.DropDownItems.OfType(Of ToolStripMenuItem).Single(Function(i) i.Text = "本机新闻")
+        本机新闻.DropDownItems(0).PerformClick()
+        等待(1500)
+        Assert.Contains("http://127.0.0.1:20080/AlriTia/news/rss.xml", 正在打开的页面())
     End Sub
 End Class

@@ -14,6 +14,13 @@ Friend Module 测试环境
         End Get
     End Property
 
+    ''' <summary>配置里登记的本进程正在打开的页面地址。</summary>
+    Friend Function 正在打开的页面() As List(Of String)
+        Dim 配置 As New Xml.XmlDocument
+        配置.Load(配置文件)
+        Return 配置.SelectNodes("/Config/LinksNow/Links/Link").Cast(Of Xml.XmlElement).Select(Function(x) x.GetAttribute("URL")).ToList
+    End Function
+
     ''' <summary>
     ''' 程序从 My.Application.Info.DirectoryPath 读数据、从 My.Application.CommandLineArgs 读参数，而测试进程
     ''' 的入口程序集是测试运行器，所以把这两样换成程序自己的程序集和给定的参数；再用发布时的配置覆盖上一个测试留下的。
@@ -34,6 +41,11 @@ Friend Module 测试环境
     ''' </summary>
     Friend Function 启动主窗体(ByVal ParamArray 命令行参数() As String) As MainForm
         准备程序目录(命令行参数)
+        Return 显示主窗体()
+    End Function
+
+    ''' <summary>在已准备好的程序目录上建立并显示主窗体（见 启动主窗体）。</summary>
+    Friend Function 显示主窗体() As MainForm
         Modu.MainForm = New MainForm()
         Dim 键 As Object = GetType(Form).GetField("FormClosedEvent", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
         Dim 事件表 As ComponentModel.EventHandlerList = CType(GetType(ComponentModel.Component).GetProperty("Events", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Modu.MainForm), ComponentModel.EventHandlerList)

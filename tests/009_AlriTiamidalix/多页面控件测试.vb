@@ -14,7 +14,14 @@ Public Class 多页面控件测试
         窗体.Show()
     End Sub
 
+    ''' <summary>关掉留下的页面，等它们的线程结束（页面线程是前台线程）。</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
+        Dim 线程 As New List(Of Threading.Thread)
+        For i = 0 To 多页面.Count页面 - 1
+            线程.Add(多页面(i).所属线程.线程)
+        Next
+        多页面.关闭所有页面(False)
+        等待(Function() 线程.All(Function(t) Not t.IsAlive))
         窗体.Dispose()
     End Sub
 
