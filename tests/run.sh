@@ -14,7 +14,11 @@ done
 # each test assembly in a process of its own, so that no two share Windows Forms' state
 rc=0; : > /tmp/pritevia-tests.log
 for d in "${dlls[@]}"; do
-  mono "$runner" "$d" -noappdomain -parallel none 2>&1 | tee -a /tmp/pritevia-tests.log || rc=1
+  r=0; timeout 900 mono "$runner" "$d" -noappdomain -parallel none > /tmp/pritevia-test.log 2>&1 || r=$?
+  # a process that could not reach the X server ran nothing of its own: run it once more
+  if grep -q "Could not open display" /tmp/pritevia-test.log; then sleep 2; r=0; timeout 900 mono "$runner" "$d" -noappdomain -parallel none > /tmp/pritevia-test.log 2>&1 || r=$?; fi
+  cat /tmp/pritevia-test.log | tee -a /tmp/pritevia-tests.log
+  [ "$r" -eq 0 ] || rc=1
 done
 awk '/Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+/ && !/GRAND TOTAL/ {
   gsub(/,/, ""); for (i = 1; i <= NF; i++) { if ($i == "Total:") t += $(i+1); if ($i == "Errors:") e += $(i+1); if ($i == "Failed:") f += $(i+1); if ($i == "Skipped:") s += $(i+1) } }

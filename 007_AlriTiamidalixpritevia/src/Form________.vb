@@ -4,7 +4,7 @@ Public Class Form测试聚星飞华内核
 
     Private Sub Form测试聚星飞华内核_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Closing this form also closes the application's main form.
-        Modu.MainForm.Close()
+        Modu.MainForm?.Close()
     End Sub
 
     ''' <summary>

@@ -14,14 +14,15 @@ Public Class 多页面控件测试
         窗体.Show()
     End Sub
 
-    ''' <summary>关掉留下的页面，等它们的线程结束（页面线程是前台线程）。</summary>
+    ''' <summary>关掉留下的页面并等它们的线程结束（页面线程是前台线程），再关掉背景页面。</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         Dim 线程 As New List(Of Threading.Thread)
-        For i = 0 To 多页面.Count页面 - 1
+        For i = 多页面.Count页面 - 1 To 0 Step -1
             线程.Add(多页面(i).所属线程.线程)
+            多页面.Remove页面(多页面(i))
         Next
-        多页面.关闭所有页面(False)
         等待(Function() 线程.All(Function(t) Not t.IsAlive))
+        If 多页面.背景页面 IsNot Nothing Then 多页面.背景页面.Close()
         窗体.Dispose()
     End Sub
 
@@ -40,6 +41,7 @@ Public Class 多页面控件测试
         GetType(WebBrowser).GetMethod(方法, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(页面.Web浏览器, New Object() {e})
     End Sub
 
+    ''' <summary>代浏览器记下页面的状态（状态文字、最近一次点链接的时刻），Mono 上没有引擎报告它们。</summary>
     Private Shared Sub 设置字段(ByVal 页面 As Web浏览器页面窗体, ByVal 字段 As String, ByVal 值 As Object)
         GetType(Web浏览器页面窗体).GetField(字段, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(页面, 值)
     End Sub

@@ -46,16 +46,14 @@ Namespace 公共
             ' parent.
             If 父窗口句柄 <> IntPtr.Zero Then
                 _父窗口句柄 = 父窗口句柄
-                Dim 作为父窗口 As NativeWindow
-                Dim CP As New CreateParams
-                With CP
-                    .ClassName = Nothing
-                    .Style = WS_CHILD Or WS_VISIBLE
-                    .Parent = _父窗口句柄
-                End With
-                Me.CreateHandle(CP)
-
-                作为父窗口 = NativeWindow.FromHandle(父窗口句柄)
+                ' Mono's X11 driver takes every child window for a Control's, so a plain Control added to
+                ' the parent stands in for the window: this NativeWindow takes its handle and its messages.
+                Dim 承载控件 As New Control
+                Control.FromHandle(父窗口句柄).Controls.Add(承载控件)
+                AddHandler 承载控件.HandleDestroyed, Sub() ReleaseHandle()
+                Me.AssignHandle(承载控件.Handle)
+                ' The handle already exists, so no WM_CREATE arrives for it.
+                Call OnLoad(New System.EventArgs)
             Else
                 Throw New Exception("未设置父窗口！")
             End If
