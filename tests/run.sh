@@ -8,7 +8,7 @@ if [ -z "${DISPLAY:-}" ]; then exec xvfb-run -a -n $((100 + RANDOM % 800)) -s "-
 dotnet build pritevia.sln -nologo -clp:ErrorsOnly
 runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 dlls=()
-for p in $(dotnet sln pritevia.sln list | grep -E '^tests[/\\]' | tr '\\' '/'); do
+for p in $(dotnet sln pritevia.sln list | grep -E '^tests[/\\].*\.Tests\.vbproj$' | tr '\\' '/'); do
   dlls+=("$(dirname "$p")"/bin/Debug/net48/*.Tests.dll)
 done
 # each test assembly in a process of its own, so that no two share Windows Forms' state
@@ -18,7 +18,7 @@ for d in "${dlls[@]}"; do
   # a process that could not reach the X server ran nothing of its own: run it once more
   if grep -q "Could not open display" /tmp/pritevia-test.log; then sleep 2; r=0; timeout 900 mono "$runner" "$d" -noappdomain -parallel none > /tmp/pritevia-test.log 2>&1 || r=$?; fi
   cat /tmp/pritevia-test.log | tee -a /tmp/pritevia-tests.log
-  [ "$r" -eq 0 ] || rc=1
+  [ "$r" -eq 0 ] || { echo "tests: $d ended with exit code $r"; rc=1; }
 done
 awk '/Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+/ && !/GRAND TOTAL/ {
   gsub(/,/, ""); for (i = 1; i <= NF; i++) { if ($i == "Total:") t += $(i+1); if ($i == "Errors:") e += $(i+1); if ($i == "Failed:") f += $(i+1); if ($i == "Skipped:") s += $(i+1) } }
