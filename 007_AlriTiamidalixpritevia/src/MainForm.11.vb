@@ -374,7 +374,7 @@ Partial Public Class MainForm
 
     Private Sub 关闭所有窗口AToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 关闭所有窗口AToolStripMenuItem.Click
         ' Pages close only on a Yes answer.
-        If Form信息框.Show("确定要关闭所有页面吗？", 0) = DialogResult.Yes Then
+        If Form信息框.Show("确定要关闭所有页面吗？", 4) = DialogResult.Yes Then
             多页面.关闭所有页面(False)
         End If
     End Sub
