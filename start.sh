@@ -4,6 +4,8 @@
 set -u
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
+# Mono creates an X input-method context for each window; with a UI thread per page that races in Xlib and crashes
+export MONO_WINFORMS_XIM_STYLE=disabled
 server=$(ls stubs/Server/bin/Debug/net48/*.exe 2>/dev/null | head -n 1)
 if [ -n "$server" ]; then mono "$server" & server_pid=$!; trap 'kill $server_pid 2>/dev/null' EXIT; sleep 1; fi
 browser=$(ls 007_AlriTiamidalixpritevia/src/bin/Debug/net48/*.exe | head -n 1)

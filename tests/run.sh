@@ -3,6 +3,8 @@
 set -euo pipefail
 cd "$(dirname "$0")/.."
 export MONO_IOMAP=all
+# Mono creates an X input-method context for each window; with a UI thread per page that races in Xlib and crashes
+export MONO_WINFORMS_XIM_STYLE=disabled
 # one virtual X display for the whole run
 if [ -z "${DISPLAY:-}" ]; then exec xvfb-run -a -n $((100 + RANDOM % 800)) -s "-screen 0 1280x1024x24" bash tests/run.sh "$@"; fi
 dotnet build pritevia.sln -nologo -clp:ErrorsOnly

@@ -144,6 +144,8 @@ Public Class 页面窗体
     End Sub
 
     Private Sub 页面窗体_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        ' The page opens over the page area of 多页面控件.
+        刷新尺寸及位置()
     End Sub
 
     Private Sub 页面窗体_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed

@@ -551,7 +551,8 @@ Partial Friend Class 多页面控件
         End Try
 
         Try
-            页面.Visible = True
+            ' Shown on the page's own thread.
+            页面.BeginInvoke(New MethodInvoker(AddressOf 页面.Show))
         Catch ex As Exception
         End Try
 
@@ -577,7 +578,11 @@ Partial Friend Class 多页面控件
         Catch ex As Exception
         End Try
 
-        RaiseEvent 页面切换(Me, e)
+        Try
+            ' The host's handlers set its own controls: raised on this control's thread.
+            Me.BeginInvoke(New MethodInvoker(Sub() RaiseEvent 页面切换(Me, e)))
+        Catch ex As Exception
+        End Try
         Try
 
             ' Brought forward again after 页面切换, because host handlers may have activated another
@@ -597,7 +602,7 @@ Partial Friend Class 多页面控件
 
         Try
             If 页面.Visible = False Then
-                页面.Visible = True
+                页面.BeginInvoke(New MethodInvoker(AddressOf 页面.Show))
             End If
         Catch ex As Exception
         End Try
@@ -620,7 +625,11 @@ Partial Friend Class 多页面控件
             p当前页面 = 页面
         Catch ex As Exception
         End Try
-        RaiseEvent 页面切换(Me, e)
+        Try
+            ' The host's handlers set its own controls: raised on this control's thread.
+            Me.BeginInvoke(New MethodInvoker(Sub() RaiseEvent 页面切换(Me, e)))
+        Catch ex As Exception
+        End Try
         Try
 
             标签栏.PanelLine.Refresh()
@@ -745,7 +754,8 @@ Partial Friend Class 多页面控件
         For j = 0 To Count页面() - 1
             Try
 
-                Me.Item页面(j).Hide()
+                ' Each page runs on its own thread: its Hide is handed to that thread.
+                Me.Item页面(j).BeginInvoke(New MethodInvoker(AddressOf Me.Item页面(j).Hide))
                 Me.Item页面(j).已选择 = False
             Catch ex As Exception
             End Try
@@ -753,7 +763,7 @@ Partial Friend Class 多页面控件
 
         For j = 0 To 页面集合._隐藏页面集.Count - 1
             Try
-                页面集合._隐藏页面集(j).Hide()
+                页面集合._隐藏页面集(j).BeginInvoke(New MethodInvoker(AddressOf 页面集合._隐藏页面集(j).Hide))
                 页面集合._隐藏页面集(j).已选择 = False
             Catch ex As Exception
             End Try
@@ -762,7 +772,7 @@ Partial Friend Class 多页面控件
         Try
 
             If Modu.背景页面窗体.是否打开 Then
-                Modu.背景页面窗体.Hide()
+                Modu.背景页面窗体.BeginInvoke(New MethodInvoker(AddressOf Modu.背景页面窗体.Hide))
             End If
         Catch ex As Exception
         End Try

@@ -26,7 +26,7 @@ Public Class 启动测试
         Assert.Equal("about:start", CType(本进程.FirstChild, XmlElement).GetAttribute("URL"))
     End Sub
 
-    <Fact(Skip:="009 的 隐藏所有页面线程 在别的线程上 Hide 页面窗体，Mono 下死锁；009 修好后去掉 Skip")>
+    <Fact>
     Public Sub 关闭时去掉本进程的页面登记并保存()
         Dim 窗体 As MainForm = 启动主窗体()
         关闭主窗体(窗体)

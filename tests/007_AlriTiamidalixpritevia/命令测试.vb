@@ -42,7 +42,7 @@ End Class
 Public Class 皮肤测试
     Inherits 窗体测试
 
-    <Fact(Skip:="009 的 隐藏所有页面线程 在别的线程上 Hide 页面窗体，Mono 下死锁；009 修好后去掉 Skip")>
+    <Fact>
     Public Sub 选中的皮肤立即用上并存入Vision配置()
         Dim 窗体 As MainForm = 启动主窗体()
         Dim 天空蓝 As ToolStripItem = 窗体.皮肤风格CToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "天空蓝")

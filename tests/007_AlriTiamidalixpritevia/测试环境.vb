@@ -26,6 +26,9 @@ Friend Module 测试环境
     ''' 的入口程序集是测试运行器，所以把这两样换成程序自己的程序集和给定的参数；再用发布时的配置覆盖上一个测试留下的。
     ''' </summary>
     Friend Sub 准备程序目录(ByVal ParamArray 命令行参数() As String)
+        ' Mono 为每个窗口建 X 输入法上下文（XCreateIC），页面线程建窗口时主线程正在 XFilterEvent 里，Xlib 就会崩溃（SIGSEGV）：
+        ' 这是 Mono 自己的问题，测试进程在 Windows Forms 启动之前（每个测试都先到这里）关掉 X 输入法，避开它。
+        Environment.SetEnvironmentVariable("MONO_WINFORMS_XIM_STYLE", "disabled")
         Dim 应用 As ApplicationServices.ConsoleApplicationBase = Global.AlriTia.midalix.浏览器.pritevia.My.MyProject.Application
         GetType(ApplicationServices.ApplicationBase).GetField("m_AssemblyInfo", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(应用, New ApplicationServices.AssemblyInfo(GetType(MainForm).Assembly))
         GetType(ApplicationServices.ConsoleApplicationBase).GetField("arguments", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(应用, New ObjectModel.ReadOnlyCollection(Of String)(命令行参数))

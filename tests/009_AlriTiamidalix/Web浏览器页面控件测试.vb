@@ -4,6 +4,11 @@ Imports Xunit
 
 Public Class Web浏览器页面控件测试
 
+    ''' <summary>先于 多页面控件测试 运行时也关掉 X 输入法（见那里）。</summary>
+    Shared Sub New()
+        Environment.SetEnvironmentVariable("MONO_WINFORMS_XIM_STYLE", "disabled")
+    End Sub
+
     <Fact>
     Public Sub 新窗口交给宿主打开()
         Using 控件 As New Web浏览器页面控件 With {.Index = 3}

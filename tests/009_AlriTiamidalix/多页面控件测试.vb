@@ -6,10 +6,21 @@ Public Class 多页面控件测试
     Implements IDisposable
 
     Private ReadOnly 窗体 As New Form With {.Width = 800, .Height = 600}
+    Private ReadOnly 页面区 As New Panel With {.Dock = DockStyle.Fill}
     Private ReadOnly 多页面 As New 多页面控件 With {.Dock = DockStyle.Top}
 
+    ''' <summary>
+    ''' Mono 为每个窗口建 X 输入法上下文，页面线程建窗口时主线程正在 XFilterEvent 里，Xlib 就会崩溃（SIGSEGV）：
+    ''' 这是 Mono 自己的问题，测试进程在 Windows Forms 启动之前关掉 X 输入法，避开它。
+    ''' </summary>
+    Shared Sub New()
+        Environment.SetEnvironmentVariable("MONO_WINFORMS_XIM_STYLE", "disabled")
+    End Sub
+
+    ''' <summary>像主窗体那样：多页面控件在一块面板上方，页面盖住面板的其余部分。</summary>
     Public Sub New()
-        窗体.Controls.Add(多页面)
+        窗体.Controls.Add(页面区)
+        页面区.Controls.Add(多页面)
         多页面.应用程序信息集合.Add(New 多页面控件.应用程序信息 With {.名称 = "测试插件", .路径 = GetType(测试插件.测试插件聚星飞华应用接口).Assembly.Location, .Url = "app://test/"})
         窗体.Show()
     End Sub
@@ -64,7 +75,7 @@ Public Class 多页面控件测试
         等待(Function() 多页面.当前页面 Is 插件页)
 
         多页面.选择页面(网页)
-        等待(Function() 多页面.当前页面 Is 网页)
+        等待(Function() 多页面.当前页面 Is 网页 AndAlso 切换.Count >= 3 AndAlso 切换(切换.Count - 1).页面 Is 网页)
         Assert.Equal("about:blank", 切换(切换.Count - 1).当前地址)
 
         多页面.标签栏.通过标签关闭页面(Nothing, EventArgs.Empty, 插件页.所对应标签)
@@ -147,6 +158,26 @@ Public Class 多页面控件测试
         Assert.True(新窗口.Cancel)
         Assert.Equal(2, 多页面.Count页面)
         Assert.Equal("about:新窗口", 多页面(1).UrlGoing)
+    End Sub
+
+    <Fact>
+    Public Sub 页面开在标签栏下方的页面区域()
+        Dim 网页 = 多页面.Add页面("", "about:blank", True)
+        Dim 区域 As New Rectangle(窗体.PointToScreen(页面区.Location), 页面区.Size)
+
+        等待(Function() 网页.Bounds = Rectangle.FromLTRB(区域.Left, 区域.Top + 多页面.Height, 区域.Right, 区域.Bottom))
+        Assert.Equal(网页.Location, 多页面.页位置)
+    End Sub
+
+    <Fact>
+    Public Sub 隐藏所有页面后选择的页面重新显示()
+        Dim 网页 = 多页面.Add页面("", "about:blank", True)
+        等待(Function() 网页.Visible)
+
+        多页面.隐藏所有页面()
+        等待(Function() Not 网页.Visible)
+        多页面.选择页面(网页)
+        等待(Function() 网页.Visible)
     End Sub
 
 End Class
