@@ -1321,9 +1321,14 @@ Partial Friend Class 多页面控件
 
     Private Sub 页面集合_页面已关闭(页面 As 页面窗体, ByVal 是否需要关闭标签 As Boolean, ByVal pUrl As String, ByVal pTitle As String) Handles 页面集合.页面已关闭
         ' Both events get separate argument objects with the same URL and title, and 页面关闭 is
-        ' raised first.
-        RaiseEvent 页面关闭(Me, New 页面关闭事件参数(pUrl, pTitle))
-        RaiseEvent 页面已关闭(Me, New 页面关闭事件参数(pUrl, pTitle))
+        ' raised first, on this control's thread (the page closes on its own).
+        Try
+            Me.BeginInvoke(New MethodInvoker(Sub()
+                                                 RaiseEvent 页面关闭(Me, New 页面关闭事件参数(pUrl, pTitle))
+                                                 RaiseEvent 页面已关闭(Me, New 页面关闭事件参数(pUrl, pTitle))
+                                             End Sub))
+        Catch ex As Exception
+        End Try
     End Sub
 
     Private Sub 页面集合_翻译选定文字(sender As Object, 文字 As String, 鼠标绝对位置 As Point) Handles 页面集合.翻译选定文字
