@@ -169,6 +169,11 @@ Partial Public Class MainForm
     ''' means leaving it.
     ''' </summary>
     Private Sub 全屏NToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 全屏NToolStripMenuItem.Click
+        ' F11 while a page has the keyboard and the page menu's 全屏 arrive on the page's thread.
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New 新闻Click(AddressOf 全屏NToolStripMenuItem_Click), sender, e)
+            Exit Sub
+        End If
         If 全屏NToolStripMenuItem.Checked Then
             标准工具栏TToolStripMenuItem.Tag = 标准工具栏TToolStripMenuItem.Checked
             ' Each bar's visible state is saved in its Tag before it is hidden. Only bars that

@@ -268,6 +268,11 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub ShowUpdateMsg()
+        ' LoadSubject runs on a thread of its own: the question and the download window belong on the main window's thread.
+        If Me.InvokeRequired Then
+            Me.Invoke(New MethodInvoker(AddressOf ShowUpdateMsg))
+            Exit Sub
+        End If
         If Form信息框.Show(My.Resources.有新版本提示, 4) = DialogResult.Yes Then
             If Not Form下载升级包 Is Nothing Then
                 If Form下载升级包.IsHandleCreated = False Then
