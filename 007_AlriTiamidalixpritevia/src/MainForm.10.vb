@@ -438,14 +438,14 @@ Partial Public Class MainForm
                         加载连接列表(地址)
                         Exit Sub
                     ElseIf 地址.ToLower.EndsWith(".url") Then
-                        ' Shortcut files are read as GB2312. Everything after the first "url="
-                        ' (any case) is taken as the address.
+                        ' Shortcut files are read as GB2312. The rest of the line after the first
+                        ' "url=" (any case) is taken as the address.
                         Dim u As String = System.Text.Encoding.GetEncoding("GB2312").GetString(System.IO.File.ReadAllBytes(地址))
                         ' InStr is 1-based, so adding 3 and passing the result as a 0-based start
                         ' skips "url=". Example: "[InternetShortcut]" plus CRLF is 20 characters,
                         ' so "URL=" is at 21, and Substring(24) begins just after it. With no
                         ' "url=", InStr returns 0 and the text from its 4th character is used.
-                        Dim uu = u.Substring(InStr(1, u.ToLower, "url=") + 3)
+                        Dim uu = u.Substring(InStr(1, u.ToLower, "url=") + 3).Split(ControlChars.Cr, ControlChars.Lf)(0)
                         打开新页面(uu, True, "")
                     Else
                         打开新页面(地址, True, "")

@@ -225,12 +225,11 @@ Partial Public Class MainForm
     Private Sub 设置pritevia为默认浏览器ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 设置pritevia为默认浏览器ToolStripMenuItem.Click
         Try
             Dim K As Microsoft.Win32.RegistryKey
-            ' OpenSubKey returns Nothing when the key is missing, and the next SetValue then
-            ' throws. There is no Catch, so the exception leaves this handler after Finally runs.
-            K = My.Computer.Registry.ClassesRoot.OpenSubKey("http\shell", True)
+            ' CreateSubKey opens the key, or creates it where it is missing.
+            K = My.Computer.Registry.ClassesRoot.CreateSubKey("http\shell")
             K.SetValue("", "用pritevia打开")
 
-            K = My.Computer.Registry.ClassesRoot.OpenSubKey("http\shell\open\command", True)
+            K = My.Computer.Registry.ClassesRoot.CreateSubKey("http\shell\open\command")
             Dim key3 As Microsoft.Win32.RegistryKey = K
             Dim path3 As String = ""
             Dim strArray2() As String = New String(4) {}
@@ -263,10 +262,10 @@ Partial Public Class MainForm
             strArray4(4) = ".exe"" %1"
             key4.SetValue(path4, String.Concat(strArray4))
 
-            K = My.Computer.Registry.ClassesRoot.OpenSubKey("htmlfile\shell", True)
+            K = My.Computer.Registry.ClassesRoot.CreateSubKey("htmlfile\shell")
             K.SetValue("", "用pritevia打开")
 
-            K = My.Computer.Registry.ClassesRoot.OpenSubKey("htmlfile\shell\open\command", True)
+            K = My.Computer.Registry.ClassesRoot.CreateSubKey("htmlfile\shell\open\command")
             Dim key5 As Microsoft.Win32.RegistryKey = K
             Dim path5 As String = ""
             Dim strArray5() As String = New String(4) {}
@@ -325,11 +324,11 @@ Partial Public Class MainForm
     Private Sub 恢复IE为默认浏览器ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 恢复IE为默认浏览器ToolStripMenuItem.Click
         Try
             Dim K As Microsoft.Win32.RegistryKey
-            K = My.Computer.Registry.ClassesRoot.OpenSubKey("http\shell", True)
+            K = My.Computer.Registry.ClassesRoot.CreateSubKey("http\shell")
             K.SetValue("", "open")
-            K = My.Computer.Registry.ClassesRoot.OpenSubKey("htmlfile\shell", True)
+            K = My.Computer.Registry.ClassesRoot.CreateSubKey("htmlfile\shell")
             K.SetValue("", "opennew")
-            K = My.Computer.Registry.ClassesRoot.OpenSubKey("http\shell\open\command", True)
+            K = My.Computer.Registry.ClassesRoot.CreateSubKey("http\shell\open\command")
             K.SetValue("", """" & System.Environment.GetFolderPath(System.Environment.SpecialFolder.ProgramFiles) & "\Internet Explorer\iexplore.exe"" %1")
         Finally
             My.Computer.Registry.ClassesRoot.Close()

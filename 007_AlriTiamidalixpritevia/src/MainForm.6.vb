@@ -43,6 +43,18 @@ Partial Public Class MainForm
     Private WithEvents p日程表 As 日程控制器
 
 
+    ''' <summary>
+    ''' 运行本程序的进程数。Mono 下每个程序的进程都叫 mono/mono-sgen，所以也按进程命令行（/proc/进程号/cmdline）里的程序文件找。
+    ''' </summary>
+    Private Function 本程序进程数() As Integer
+        Dim 进程号 As List(Of Integer) = System.Diagnostics.Process.GetProcessesByName(My.Application.Info.Title).Concat(System.Diagnostics.Process.GetProcessesByName(My.Application.Info.Title & ".vshost")).Select(Function(p) p.Id).ToList
+        For Each p As System.Diagnostics.Process In System.Diagnostics.Process.GetProcesses
+            Dim 命令行 As String = "/proc/" & p.Id & "/cmdline"
+            If Not 进程号.Contains(p.Id) AndAlso File.Exists(命令行) AndAlso File.ReadAllText(命令行).Contains(My.Application.Info.Title & ".exe") Then 进程号.Add(p.Id)
+        Next
+        Return 进程号.Count
+    End Function
+
     ''' <summary>读取配置文档</summary>
     Private Sub LoadConfig()
 
@@ -83,7 +95,7 @@ Partial Public Class MainForm
             ' Recover pages only when this is the only running process (the .vshost host counts
             ' too). Entries marked as not closed normally belong to a crashed window: their pages
             ' go into FalseLinks and the entry is removed. Entries without attributes are dropped.
-            If System.Diagnostics.Process.GetProcessesByName(My.Application.Info.Title).Length + System.Diagnostics.Process.GetProcessesByName(My.Application.Info.Title & ".vshost").Length = 1 Then
+            If 本程序进程数() = 1 Then
                 ' Iterate over a copied list, because RemoveChild on the live ChildNodes
                 ' collection during the loop would skip the node after each one removed.
                 For Each ChildNode As XmlNode In XML.DocumentElement.GetElementsByTagName("LinksNow")(0).ChildNodes.Cast(Of XmlNode)().ToList()
@@ -236,7 +248,7 @@ Partial Public Class MainForm
 
             ' Only the first running instance starts the reminder timer, so extra windows do not
             ' raise the same reminders again.
-            If System.Diagnostics.Process.GetProcessesByName(My.Resources.priteviaEXE文件名).Length <= 1 Then
+            If 本程序进程数() <= 1 Then
                 p日程表.开始计时(60000)
             End If
 

@@ -29,6 +29,34 @@ Public Class 命令测试
     End Sub
 
     <Fact>
+    Public Sub 打开的url文件只取URL那一行作地址()
+        Dim 文件 As String = IO.Path.Combine(IO.Path.GetTempPath, "链接测试.url")
+        IO.File.WriteAllText(文件, "[InternetShortcut]" & vbCrLf & "URL=http://127.0.0.1:20080/AlriTia/news/rss.xml" & vbCrLf & "IconIndex=0" & vbCrLf)
+        Dim 窗体 As MainForm = 启动主窗体()
+        对话框出现时(Sub(f)
+                   f.Controls.OfType(Of ComboBox).Single(Function(c) c.Text = "").Text = 文件 ' 文件名
+                   f.AcceptButton.PerformClick()
+               End Sub)
+        窗体.打开OToolStripMenuItem.PerformClick()
+        等待(1500)
+        Assert.Contains("http://127.0.0.1:20080/AlriTia/news/rss.xml", 正在打开的页面())
+    End Sub
+
+    <Fact>
+    Public Sub 默认浏览器命令写入注册表()
+        Dim 窗体 As MainForm = 启动主窗体()
+        Microsoft.Win32.Registry.ClassesRoot.DeleteSubKeyTree("http", False)
+        Microsoft.Win32.Registry.ClassesRoot.DeleteSubKeyTree("htmlfile", False)
+        窗体.设置pritevia为默认浏览器ToolStripMenuItem.PerformClick()
+        Assert.Equal("用pritevia打开", Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("htmlfile\shell").GetValue(""))
+        Assert.EndsWith("AlriTia.midalix.浏览器.pritevia.exe"" %1", CStr(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("http\shell\open\command").GetValue("")))
+
+        Microsoft.Win32.Registry.ClassesRoot.DeleteSubKeyTree("http", False)
+        窗体.恢复IE为默认浏览器ToolStripMenuItem.PerformClick()
+        Assert.Equal("open", Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("http\shell").GetValue(""))
+    End Sub
+
+    <Fact>
     Public Sub 自定义按钮按完整标题删除()
         Dim 窗体 As MainForm = 启动主窗体()
         窗体.添加自定义按钮("聚星飞华新闻", "http://127.0.0.1:20080/AlriTia/news/rss.xml")

@@ -45,4 +45,29 @@ Public Class 新窗口测试
         Next
         Assert.Single(新进程)
     End Sub
+
+    <Fact>
+    Public Sub 第二个窗口保留第一个窗口的页面登记()
+        准备程序目录()
+        Dim 登记数达到 As Func(Of Integer, Boolean) = Function(数)
+                                                      Dim 计时 As Stopwatch = Stopwatch.StartNew
+                                                      Do
+                                                          等待(500)
+                                                          Dim 配置 As New XmlDocument
+                                                          配置.Load(配置文件)
+                                                          If 配置.SelectNodes("/Config/LinksNow/Links").Count = 数 Then Return True
+                                                      Loop While 计时.ElapsedMilliseconds < 30000
+                                                      Return False
+                                                  End Function
+        ' 两个窗口都是本程序的进程，像“新建浏览器窗口”那样启动
+        Dim 窗口 As New List(Of Process)
+        Try
+            窗口.Add(Process.GetProcessById(Shell(Path.Combine(程序目录, "AlriTia.midalix.浏览器.pritevia.exe"), AppWinStyle.NormalFocus, False, -1)))
+            Assert.True(登记数达到(1))
+            窗口.Add(Process.GetProcessById(Shell(Path.Combine(程序目录, "AlriTia.midalix.浏览器.pritevia.exe"), AppWinStyle.NormalFocus, False, -1)))
+            Assert.True(登记数达到(2))
+        Finally
+            窗口.ForEach(Sub(p) p.Kill())
+        End Try
+    End Sub
 End Class
