@@ -11,8 +11,7 @@ Public Class 进度
             Application.Exit()
         End If
     End Sub
-    Private Sub 进度_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.Show()
+    Private Sub 进度_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         Dim 实际 As String
         Dim 路径 As String = ""
         实际 = ""
@@ -24,7 +23,7 @@ Public Class 进度
         ' Comments and other non-element nodes carry no attributes and are skipped.
         For Each FileXML As XmlNode In xml.DocumentElement.ChildNodes.Item(0)
             If FileXML.NodeType <> XmlNodeType.Element Then Continue For
-            ' Lets the cancel button respond during the long load.
+            ' Lets the cancel button respond during the install.
             Application.DoEvents()
             If FileXML.Attributes.GetNamedItem("类型").Value = "快捷方式" Then
                 路径 = 转换路径(FileXML.Attributes.GetNamedItem("本地文件地址").Value)

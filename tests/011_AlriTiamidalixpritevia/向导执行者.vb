@@ -19,7 +19,7 @@ Public Class 向导执行者
         安装信息.安装路径 = 安装文件夹
     End Sub
 
-    ''' <summary>显示 进度 页（它在 Load 中安装）；返回读入 Files 的各项类型，以及之后是否 进度 页已关、已完成 页开着。</summary>
+    ''' <summary>显示 进度 页（它在 Shown 中安装）；返回读入 Files 的各项类型，以及之后是否 进度 页已关、已完成 页开着。</summary>
     Public Function 安装(ByRef 转到已完成页 As Boolean) As String()
         Dim 页 As New 进度
         页.Show()
@@ -50,5 +50,27 @@ Public Class 向导执行者
         页.Show()
         向导未停 = Not 页.IsDisposed OrElse Application.OpenForms.OfType(Of 已完成).Any
         Return 询问标题
+    End Function
+
+    ''' <summary>安装一开始就让窗口画片刻，再看屏幕上 进度 页空白处是否是页的背景色。</summary>
+    Public Function 安装时页在屏幕上() As Boolean
+        Dim 页 As New 进度
+        Dim 在屏幕上 As Boolean
+        Dim 看屏幕 As New Timer With {.Interval = 1}
+        AddHandler 看屏幕.Tick, Sub()
+                                  看屏幕.Stop()
+                                  For 次 As Integer = 1 To 20
+                                      Application.DoEvents()
+                                      Threading.Thread.Sleep(5)
+                                  Next
+                                  Using 截图 As New Bitmap(1, 1), g As Graphics = Graphics.FromImage(截图)
+                                      g.CopyFromScreen(页.PointToScreen(New Point(250, 250)), Point.Empty, 截图.Size)
+                                      在屏幕上 = 截图.GetPixel(0, 0).ToArgb = 页.BackColor.ToArgb
+                                  End Using
+                              End Sub
+        看屏幕.Start()
+        Threading.Thread.Sleep(20)
+        页.Show()
+        Return 在屏幕上
     End Function
 End Class

@@ -40,4 +40,9 @@ Public Class 安装向导测试
         Assert.False(Directory.Exists(安装文件夹))
         Assert.Empty(Directory.GetFiles(桌面))
     End Sub
+
+    <Fact>
+    Public Sub 安装时进度页已在屏幕上()
+        Assert.True(向导.安装时页在屏幕上())
+    End Sub
 End Class
