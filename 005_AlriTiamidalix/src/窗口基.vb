@@ -14,13 +14,14 @@ Friend MustInherit Class 窗口基
     Friend ReadOnly 子元素集 As New List(Of 窗口基)
 
     ''' <summary>
-    ''' 作为父窗口（句柄所属的控件）的子窗口创建窗口。
+    ''' 作为父窗口（句柄所属的控件）的子窗口创建窗口；像新建的 Windows 子窗口一样放在最上面。
     ''' </summary>
     Protected Sub 创建窗口(父窗口句柄 As IntPtr)
         If 父窗口句柄 = IntPtr.Zero Then Throw New Exception("未设置父窗口！")
         承载控件 = New Control
         AddHandler 承载控件.Paint, Sub(sender, e) 触发WM_PAINT()
         Control.FromHandle(父窗口句柄).Controls.Add(承载控件)
+        承载控件.BringToFront()
     End Sub
 
     ''' <summary>

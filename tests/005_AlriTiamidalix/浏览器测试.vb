@@ -44,6 +44,16 @@ Public Class 浏览器测试
     End Sub
 
     <Fact>
+    Public Sub 再次转向时新页面的窗口在旧页面之上()
+        Dim 页面 As 浏览器 = 新浏览器()
+        页面.转向(写入页面("<html><body><p>旧</p></body></html>"))
+        页面.转向(写入页面("<html><body><div>新</div></body></html>"))
+        Dim 新html As Html元素控件 = Assert.IsType(Of Html元素控件)(页面.页面窗口.子元素集(1))
+        Dim 页面窗口控件 As Control = Control.FromHandle(页面.页面窗口.Handle)
+        Assert.Equal(新html.Handle, 页面窗口控件.GetChildAtPoint(New Point(10, 10)).Handle)
+    End Sub
+
+    <Fact>
     Public Sub 转向http地址取回网页()
         Dim 端口 As Integer = 20000 + New Random().Next(10000)
         Using 服务器 As New HttpListener
