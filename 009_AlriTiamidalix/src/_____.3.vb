@@ -305,7 +305,9 @@ Partial Friend Class 多页面控件
                     End If
                 End If
             Else
-                If t.Index = 页面集合.Count - 1 Then
+                If 隐藏 Then
+                    选择页面(t, True)
+                ElseIf t.Index = 页面集合.Count - 1 Then
                     '未知原因所致，新加的页面不能自动显示
                     选择页面(t)
                 End If

@@ -17,7 +17,7 @@ Public Class Form安装管理
     End Sub
 
     Private Sub DataGridView_DefaultValuesNeeded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs) Handles DataGridView.DefaultValuesNeeded
-        e.Row.Cells(Column开始菜单.Index).Value = "False"
+        e.Row.Cells(Column开始菜单.Index).Value = False
     End Sub
 
     Private Sub Button确定_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button确定.Click

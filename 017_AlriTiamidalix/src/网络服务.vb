@@ -53,7 +53,9 @@ Friend Module 网络服务
         For Each 元素 As XmlElement In 父元素.ChildNodes.OfType(Of XmlElement)()
             Dim 行 As DataGridViewRow = 表格.Rows(表格.Rows.Add())
             For Each 列 As DataGridViewColumn In 表格.Columns
-                行.Cells(列.Index).Value = 元素.GetAttribute(列.Name)
+                Dim 值 As String = 元素.GetAttribute(列.Name)
+                ' 勾选框列放 Boolean，像主窗体读 ShowInStartMenu 那样解析
+                If TypeOf 列 Is DataGridViewCheckBoxColumn Then 行.Cells(列.Index).Value = Boolean.Parse(值) Else 行.Cells(列.Index).Value = 值
             Next
         Next
     End Sub

@@ -180,4 +180,17 @@ Public Class 多页面控件测试
         等待(Function() 网页.Visible)
     End Sub
 
+    <Fact>
+    Public Sub 下载中心一次就选中隐藏的下载页()
+        Dim 网页 = 多页面.Add页面("", "about:blank", True)
+        等待(Function() 多页面.当前页面 Is 网页)
+        Dim 下载页 = 多页面.Add页面("", "about:download", True)
+        Try
+            等待(Function() 多页面.当前页面 Is 下载页)
+        Finally
+            下载页.BeginInvoke(New MethodInvoker(AddressOf 下载页.Close))
+            等待(Function() Not 下载页.所属线程.线程.IsAlive)
+        End Try
+    End Sub
+
 End Class

@@ -31,7 +31,8 @@ Public Class 设置窗体测试
         Using f As New Form安装管理 With {.主窗体 = 主窗体}
             f.Show()
             Assert.Equal(3, f.DataGridView.Rows.Count) ' 两个应用程序和一个新行
-            f.DataGridView.Rows(0).Cells(f.Column开始菜单.Index).Value = "False"
+            Assert.Equal(CObj(True), f.DataGridView.Rows(0).Cells(f.Column开始菜单.Index).Value) ' 勾选框里是配置的 True
+            f.DataGridView.Rows(0).Cells(f.Column开始菜单.Index).Value = False
             f.DataGridView.Rows.RemoveAt(1)
             f.Button确定.PerformClick()
         End Using
