@@ -107,10 +107,15 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' The blocker takes the item's Checked value as it stands after the click; nothing is
-    ''' toggled here.
+    ''' toggled here. The value is saved as Enabled in PreventConfig.dll, as Options saves it.
     ''' </summary>
     Private Sub 阻止弹出窗口ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 阻止弹出窗口ToolStripMenuItem.Click
         多页面.是否打开弹出窗口阻止程序 = 阻止弹出窗口ToolStripMenuItem.Checked
+        Try
+            多页面.阻止弹出网址列表.DocumentElement.Attributes.GetNamedItem("Enabled").Value = 阻止弹出窗口ToolStripMenuItem.Checked.ToString
+            多页面.阻止弹出网址列表.Save(My.Application.Info.DirectoryPath + "\ConfigDLL\PreventConfig.dll")
+        Catch ex As Exception
+        End Try
     End Sub
 
 #Region "阻止弹窗按钮事件"

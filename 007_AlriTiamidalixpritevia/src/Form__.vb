@@ -56,8 +56,8 @@ Public Class Form选项
                     End If
                 Next
                 If xe IsNot Nothing Then
-                    XmlV.DocumentElement.Attributes.Item("当前版本名称").Value = xe.GetAttribute("名称")
-                    XmlV.DocumentElement.Attributes.Item("Text").Value = xe.GetAttribute("Text")
+                    XmlV.DocumentElement.Attributes.GetNamedItem("当前版本名称").Value = xe.GetAttribute("名称")
+                    XmlV.DocumentElement.Attributes.GetNamedItem("Text").Value = xe.GetAttribute("Text")
                     XmlV.Save(My.Application.Info.DirectoryPath + "\版本配置.xml")
                 End If
             End If

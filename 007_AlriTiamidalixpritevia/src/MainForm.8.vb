@@ -278,6 +278,9 @@ Partial Public Class MainForm
 
         Try
             多页面.阻止弹出网址列表.Load(My.Application.Info.DirectoryPath & "\ConfigDLL\PreventConfig.dll")
+            ' 阻止弹出窗口的开关随保存的 Enabled
+            阻止弹出窗口ToolStripMenuItem.Checked = Boolean.Parse(多页面.阻止弹出网址列表.DocumentElement.GetAttribute("Enabled"))
+            多页面.是否打开弹出窗口阻止程序 = 阻止弹出窗口ToolStripMenuItem.Checked
         Catch ex As Exception
 
         End Try

@@ -127,3 +127,43 @@ Public Class 专题测试
         Assert.Contains("http://127.0.0.1:20080/AlriTia/news/rss.xml", 正在打开的页面())
     End Sub
 End Class
+
+Public Class 选项测试
+    Inherits 窗体测试
+
+    <Fact>
+    Public Sub 选项里选的内容模版存入版本配置()
+        Dim 版本配置 As String = IO.Path.Combine(程序目录, "版本配置.xml")
+        Dim 原有 As String = IO.File.ReadAllText(版本配置)
+        Try
+            IO.File.WriteAllText(版本配置, 原有.Replace("</版本配置>", "<版本 名称=""测试版"" Text=""测试版"" /></版本配置>"))
+            Dim 窗体 As MainForm = 启动主窗体()
+            对话框出现时(Sub(f)
+                       CType(f, Form选项).Combo模版.SelectedItem = "测试版"
+                       CType(f, Form选项).OK_Button.PerformClick()
+                   End Sub)
+            窗体.pritevia选项OToolStripMenuItem.PerformClick()
+            Dim 配置 As New XmlDocument
+            配置.Load(版本配置)
+            Assert.Equal("测试版", 配置.DocumentElement.GetAttribute("当前版本名称"))
+        Finally
+            IO.File.WriteAllText(版本配置, 原有)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 阻止弹出窗口的开关随保存的设置并存回()
+        Dim 窗体 As MainForm = 启动主窗体() ' 发布的 PreventConfig.dll 里 Enabled="True"
+        Dim 非公共 As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim 多页面 As Object = GetType(MainForm).GetProperty("多页面", 非公共).GetValue(窗体)
+        Dim 阻止程序开着 As Func(Of Boolean) = Function() CBool(多页面.GetType.GetProperty("是否打开弹出窗口阻止程序", 非公共).GetValue(多页面))
+        Assert.True(窗体.阻止弹出窗口ToolStripMenuItem.Checked)
+        Assert.True(阻止程序开着())
+
+        窗体.阻止弹出窗口ToolStripMenuItem.PerformClick()
+        Assert.False(阻止程序开着())
+        Dim 配置 As New XmlDocument
+        配置.Load(IO.Path.Combine(程序目录, "ConfigDLL", "PreventConfig.dll"))
+        Assert.Equal("False", 配置.DocumentElement.GetAttribute("Enabled"))
+    End Sub
+End Class
