@@ -180,15 +180,17 @@ Partial Public Class MainForm
             收藏夹FToolStripMenuItem.DropDownItems.Add("-")
             Dim AddressCount As Integer = 0
 
-            Dim CountX As Integer = XMLAddress.DocumentElement.ChildNodes.Count
+            ' Only the categories (Class) become menu items; a page saved at the book's root has no name.
+            Dim 类别 As List(Of XmlElement) = XMLAddress.DocumentElement.ChildNodes.OfType(Of XmlElement).Where(Function(x) x.Name = "Class").ToList
+            Dim CountX As Integer = 类别.Count
 
             For i As Integer = 1 To CountX
-                AddressCount = AddressCount + XMLAddress.DocumentElement.ChildNodes(i - 1).ChildNodes.Count
+                AddressCount = AddressCount + 类别(i - 1).ChildNodes.Count
             Next
 
 
             For i As Integer = 1 To CountX
-                收藏夹FToolStripMenuItem.DropDownItems.Add(XMLAddress.DocumentElement.ChildNodes(i - 1).Attributes.GetNamedItem("name").Value, Nothing, AddressOf 收藏夹分项菜单_Click)
+                收藏夹FToolStripMenuItem.DropDownItems.Add(类别(i - 1).Attributes.GetNamedItem("name").Value, Nothing, AddressOf 收藏夹分项菜单_Click)
 
                 收藏夹FToolStripMenuItem.DropDownItems(2 + i).Tag = i
             Next

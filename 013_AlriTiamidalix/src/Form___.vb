@@ -526,6 +526,8 @@ Friend Class Form收藏夹
             If e.被选中的节点.ImageIndex = 0 Then
                 Directory.CreateDirectory(Replace(e.被选中的节点.FullPath, 聚星飞华收藏夹, IE收藏夹目录) & "\")
             ElseIf e.被选中的节点.ImageIndex = 1 Then
+                ' A link cut on its own lands in its category's folder, which may not exist yet.
+                Directory.CreateDirectory(Replace(e.被选中的节点.Parent.FullPath, 聚星飞华收藏夹, IE收藏夹目录) & "\")
                 My.Computer.FileSystem.WriteAllText(Replace(e.被选中的节点.FullPath, 聚星飞华收藏夹, IE收藏夹目录) & ".url", "[DEFAULT]" & vbCrLf & "BASEURL=" & e.被选中的节点.Tag & vbCrLf & "[InternetShortcut]" & vbCrLf & "URL=" & e.被选中的节点.Tag, False)
             End If
         Catch ex As Exception

@@ -27,6 +27,17 @@ Public Class 启动测试
     End Sub
 
     <Fact>
+    Public Sub 地址簿根上的网页不妨碍启动和收藏夹菜单()
+        准备程序目录()
+        Dim 地址簿 As String = IO.Path.Combine(程序目录, "ConfigDLL", "标准版", "AddressBook.dll")
+        IO.File.WriteAllText(地址簿, IO.File.ReadAllText(地址簿).Replace("</AddressBook>", "<Address URL=""about:blank"" Comment=""根上的页"" /></AddressBook>"))
+        Dim 窗体 As MainForm = 显示主窗体()
+        Dim 应用程序 As ToolStripItem = 窗体.收藏夹FToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "应用程序")
+        Assert.Same(应用程序, 窗体.收藏夹FToolStripMenuItem.DropDownItems(2 + CInt(应用程序.Tag))) ' 收藏夹分项菜单_Click 按 Tag 找回它
+        Assert.NotEmpty(窗体.皮肤风格CToolStripMenuItem.DropDownItems) ' 配置读完了
+    End Sub
+
+    <Fact>
     Public Sub 关闭时去掉本进程的页面登记并保存()
         Dim 窗体 As MainForm = 启动主窗体()
         关闭主窗体(窗体)

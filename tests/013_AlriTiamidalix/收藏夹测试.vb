@@ -23,7 +23,7 @@ Public Class 收藏夹测试
 
     Public Sub Dispose() Implements IDisposable.Dispose
         IO.Directory.Delete(目录, True)
-        IO.File.Delete(IO.Path.Combine(IE目录, "测试新闻.url"))
+        If IO.Directory.Exists(IO.Path.Combine(IE目录, "工作")) Then IO.Directory.Delete(IO.Path.Combine(IE目录, "工作"), True)
         If IO.Directory.Exists(IO.Path.Combine(IE目录, "测试夹")) Then IO.Directory.Delete(IO.Path.Combine(IE目录, "测试夹"), True)
     End Sub
 
@@ -93,13 +93,13 @@ Public Class 收藏夹测试
     <Fact>
     Public Sub 从地址簿剪切粘贴到IE收藏夹()
         Dim 收藏夹 = 打开收藏夹()
-        收藏夹.Tree.SelectedNode = 收藏夹.Tree.Nodes(Form收藏夹.聚星飞华收藏夹).Nodes("测试新闻")
+        收藏夹.Tree.SelectedNode = 收藏夹.Tree.Nodes(Form收藏夹.聚星飞华收藏夹).Nodes("工作").Nodes("周报")
         收藏夹.剪切XToolStripMenuItem.PerformClick()
         收藏夹.Tree.SelectedNode = 收藏夹.Tree.Nodes(Form收藏夹.IE收藏夹)
         测试主窗体.引发(收藏夹.ContextMenuList, "OnOpening", New ComponentModel.CancelEventArgs)
         收藏夹.粘贴VToolStripMenuItem.PerformClick()
-        Assert.Contains("URL=http://127.0.0.1:20080/n", IO.File.ReadAllLines(IO.Path.Combine(IE目录, "测试新闻.url")))
-        Assert.Null(地址簿.SelectSingleNode("//Address[@Comment='测试新闻']"))
+        Assert.Contains("URL=http://127.0.0.1:20080/w", IO.File.ReadAllLines(IO.Path.Combine(IE目录, "工作", "周报.url"))) ' 类别的文件夹先建好
+        Assert.Null(地址簿.SelectSingleNode("//Address[@Comment='周报']"))
         收藏夹.Close()
     End Sub
 
