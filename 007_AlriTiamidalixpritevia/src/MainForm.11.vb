@@ -517,7 +517,10 @@ Partial Public Class MainForm
             .Tree.CollapseAll()
             ' If no node has the key 工具栏自定义按钮, SelectedNode is Nothing and ExpandAll throws.
             .Tree.SelectedNode = .Tree.Nodes("工具栏自定义按钮")
+            ' Held so Mono repaints the tree instead of scrolling it, which can hang while pages run.
+            .Tree.BeginUpdate()
             .Tree.SelectedNode.ExpandAll()
+            .Tree.EndUpdate()
         End With
     End Sub
 

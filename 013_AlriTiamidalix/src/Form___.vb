@@ -91,6 +91,9 @@ Friend Class Form收藏夹
     End Function
 
     Private Sub Form收藏夹_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        ' Held while filled and expanded: Mono then repaints the tree once instead of scrolling it,
+        ' which can hang all UI threads while the pages' threads run.
+        Tree.BeginUpdate()
         加载内容()
         Try
             If 自定义按钮 = False Then
@@ -102,6 +105,7 @@ Friend Class Form收藏夹
         Catch ex As Exception
 
         End Try
+        Tree.EndUpdate()
         ' Y is one sixth of the working-area height, e.g. 1080 gives 180; X follows the pointer.
         Me.Location = New Point(MousePosition.X, CInt(Screen.GetWorkingArea(Me).Height / 6))
     End Sub
@@ -461,12 +465,14 @@ Friend Class Form收藏夹
                             CutTreeNode.Remove()
                             CutXmlNode.ParentNode.RemoveChild(CutXmlNode)
                             XMLAddress.Save(My.Application.Info.DirectoryPath & "\ConfigDLL\" & 主窗体.当前版本名称 & "\AddressBook.dll")
+                            Tree.BeginUpdate()
                             加载内容()
                             Try
                                 Tree.SelectedNode = Tree.Nodes(IE收藏夹).Nodes(0)
                             Catch ex As Exception
 
                             End Try
+                            Tree.EndUpdate()
                         Case IE收藏夹
                             CutTreeNode.Remove()
                             If Tree.SelectedNode.ImageIndex = 0 Then
