@@ -42,6 +42,8 @@ Friend Class Form添加文件
         Dim di As New IO.DirectoryInfo(My.Application.Info.DirectoryPath & "\Resource\")
         Dim tn, tn根 As TreeNode
         tn根 = Nothing
+        ' Held and expanded node by node, as in Form资源存档中心.刷新分类, so Mono does not scroll the tree.
+        Tree.BeginUpdate()
         Tree.Nodes.Clear()
 
         For Each d As IO.DirectoryInfo In di.GetDirectories
@@ -55,7 +57,10 @@ Friend Class Form添加文件
         Next
         ' Selects 根分类 only if that folder exists; otherwise nothing is selected.
         Tree.SelectedNode = tn根
-        Tree.ExpandAll()
+        For Each tn In Tree.Nodes
+            tn.ExpandAll()
+        Next
+        Tree.EndUpdate()
     End Sub
 
     Private Sub Panel4_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel4.Resize

@@ -120,6 +120,9 @@ Friend Class Form资源存档中心
         Dim Info As New System.IO.DirectoryInfo(My.Application.Info.DirectoryPath & "\Resource\")
         '开始修改分类树
         Dim TreeNode As System.Windows.Forms.TreeNode, DirectoryInfo As System.IO.DirectoryInfo, TreeNode2 As System.Windows.Forms.TreeNode = Nothing
+        ' Held while refilled: Mono then repaints the tree once instead of scrolling it, which can
+        ' hang all UI threads while the pages' threads run.
+        Tree.BeginUpdate()
         Tree.Nodes.Clear()
         For Each DirectoryInfo In Info.GetDirectories
             ' The node text is the bare folder name, e.g. "根分类" for "C:\App\Resource\根分类".
@@ -132,7 +135,11 @@ Friend Class Form资源存档中心
         ' If no top-level "根分类" folder exists, the selection is cleared and the file list is left
         ' as it was.
         Tree.SelectedNode = TreeNode2
-        Tree.ExpandAll() '展开所有节点
+        ' Node by node: Mono's TreeView.ExpandAll scrolls a tree that already has a scroll bar.
+        For Each TreeNode In Tree.Nodes
+            TreeNode.ExpandAll() '展开所有节点
+        Next
+        Tree.EndUpdate()
     End Sub
 
 #Region ":新建分类"

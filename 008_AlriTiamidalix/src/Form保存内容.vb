@@ -11,13 +11,18 @@ Friend Class Form保存内容
     Public 内容 As String
 
     Private Sub Form保存内容_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Held and expanded node by node, as in Form资源存档中心.刷新分类, so Mono does not scroll the tree.
+        Tree.BeginUpdate()
         Tree.Nodes.Clear()
         For Each d As IO.DirectoryInfo In New IO.DirectoryInfo(My.Application.Info.DirectoryPath & "\Resource\").GetDirectories
             Dim tn As TreeNode = Tree.Nodes.Add(d.Name)
             Form添加文件.读取分类(tn)
             If tn.Text = "根分类" Then Tree.SelectedNode = tn
         Next
-        Tree.ExpandAll()
+        For Each tn As TreeNode In Tree.Nodes
+            tn.ExpandAll()
+        Next
+        Tree.EndUpdate()
     End Sub
 
     ''' <summary>
