@@ -197,6 +197,8 @@ Partial Public Class 阅读控件
         '
         'Text转至页码
         '
+        ' Mono lays an empty tool-strip text box out 1 pixel wide, and creating it then scrolls it.
+        Me.Text转至页码.TextBox.MinimumSize = New System.Drawing.Size(40, 0)
         Me.Text转至页码.Name = "Text转至页码"
         Me.Text转至页码.Size = New System.Drawing.Size(40, 25)
         '

@@ -110,4 +110,11 @@ Public Class 图书馆测试
         Next
         IO.File.Delete(文件)
     End Sub
+
+    '空的转到页码框在 Mono 下曾被排成 1 像素宽，建立时就滚动（Mono 的 ScrollWindow 在页面线程并行时会卡死）
+    <Fact>
+    Public Sub 转到页码框按设计宽度排开()
+        Dim 阅读 As New 阅读控件 With {.本地阅读 = True}
+        显示(阅读, Sub() Assert.Equal(40, 阅读.Text转至页码.TextBox.Width))
+    End Sub
 End Class
