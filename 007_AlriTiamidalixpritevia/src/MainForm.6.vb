@@ -95,7 +95,8 @@ Partial Public Class MainForm
             ' Recover pages only when this is the only running process (the .vshost host counts
             ' too). Entries marked as not closed normally belong to a crashed window: their pages
             ' go into FalseLinks and the entry is removed. Entries without attributes are dropped.
-            If 本程序进程数() = 1 Then
+            Dim 进程数 As Integer = 本程序进程数()
+            If 进程数 = 1 Then
                 ' Iterate over a copied list, because RemoveChild on the live ChildNodes
                 ' collection during the loop would skip the node after each one removed.
                 For Each ChildNode As XmlNode In XML.DocumentElement.GetElementsByTagName("LinksNow")(0).ChildNodes.Cast(Of XmlNode)().ToList()
@@ -250,7 +251,7 @@ Partial Public Class MainForm
 
             ' Only the first running instance starts the reminder timer, so extra windows do not
             ' raise the same reminders again.
-            If 本程序进程数() <= 1 Then
+            If 进程数 <= 1 Then
                 p日程表.开始计时(60000)
             End If
 
