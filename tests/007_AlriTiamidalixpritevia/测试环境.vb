@@ -54,7 +54,12 @@ Friend Module 测试环境
         Dim 事件表 As ComponentModel.EventHandlerList = CType(GetType(ComponentModel.Component).GetProperty("Events", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Modu.MainForm), ComponentModel.EventHandlerList)
         事件表.RemoveHandler(键, 事件表(键))
         Modu.MainForm.Show()
-        等待(2000)
+        ' 第一个页面在它自己的线程上打开：等到它成为当前页面（慢的机器上要久一些），最多 30 秒
+        Dim 计时 As Stopwatch = Stopwatch.StartNew
+        While Modu.MainForm.多页面.当前页面 Is Nothing AndAlso 计时.ElapsedMilliseconds < 30000
+            等待(100)
+        End While
+        等待(500)
         Return Modu.MainForm
     End Function
 
