@@ -38,6 +38,14 @@ Public Class 启动测试
     End Sub
 
     <Fact>
+    Public Sub 启动时打开的应用程序页面盖住标签栏下面的页面区()
+        Dim 窗体 As MainForm = 启动主窗体("app:view")
+        Dim 页面区 As Rectangle = 窗体.PanelContent.RectangleToScreen(窗体.PanelContent.ClientRectangle)
+        Dim 标签栏高 As Integer = 窗体.多页面.标签栏.Height
+        Assert.Equal(New Rectangle(页面区.X, 页面区.Y + 标签栏高, 页面区.Width, 页面区.Height - 标签栏高), 窗体.多页面.当前页面.Bounds)
+    End Sub
+
+    <Fact>
     Public Sub 关闭时去掉本进程的页面登记并保存()
         Dim 窗体 As MainForm = 启动主窗体()
         关闭主窗体(窗体)
