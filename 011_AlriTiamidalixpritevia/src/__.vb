@@ -6,9 +6,11 @@ Public Class 进度
 #End Region
     ''' <summary>布署脚本读出的各项。</summary>
     Friend Files As New List(Of 文件信息)
+    ''' <summary>取消 was answered OK: the install loop stops there and ends the wizard.</summary>
+    Private 已取消 As Boolean
     Private Sub Button取消_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button取消.Click
         If MessageBox.Show("确定要退出安装程序？", My.Application.Info.Title, MessageBoxButtons.OKCancel) = Windows.Forms.DialogResult.OK Then
-            Application.Exit()
+            已取消 = True
         End If
     End Sub
     Private Sub 进度_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
@@ -34,8 +36,13 @@ Public Class 进度
             Files.Add(New 文件信息 With {.安装包中的位置 = 路径, .目标位置 = 实际, .类型 = FileXML.Attributes.GetNamedItem("类型").Value})
         Next
         For i = 0 To Files.Count - 1
-            ' After cancel, Application.Exit has closed this form and nothing more is installed.
-            If IsDisposed Then Return
+            ' After cancel nothing more is installed. The form is closed here and not in the click,
+            ' which runs inside DoEvents: DoEvents would take the quit message, and the message loop
+            ' would keep running with no form open.
+            If 已取消 Then
+                Me.Close()
+                Return
+            End If
             ' Any failure, including an unknown type, is swallowed and that entry is skipped.
             Try
                 当前类型 = GetPath(Files(i).目标位置)

@@ -27,28 +27,35 @@ Public Class 向导执行者
         Return 页.Files.Select(Function(项) 项.类型).ToArray
     End Function
 
-    ''' <summary>安装一开始就按 取消，对询问答 确定；返回询问框的标题，以及之后向导是否还没停（进度 页未关，或已打开 已完成 页）。</summary>
-    Public Function 取消(ByRef 向导未停 As Boolean) As String
-        Dim 页 As New 进度
+    ''' <summary>
+    ''' 像程序那样运行向导（My.MyApplication.Main，命令行给安装文件夹），进度 页读入布署脚本的第一项时按 取消，对询问答 确定；
+    ''' 返回询问框的标题，以及 Main 是否在 10 秒内返回（进程随之结束）。
+    ''' </summary>
+    Public Function 取消(ByRef 程序已结束 As Boolean) As String
         Dim 询问标题 As String = Nothing
-        Dim 按取消 As New Timer With {.Interval = 1}
-        Dim 答确定 As New Timer With {.Interval = 1}
-        AddHandler 按取消.Tick, Sub()
-                                  按取消.Stop()
-                                  答确定.Start()
-                                  页.Button取消.PerformClick()
-                              End Sub
-        AddHandler 答确定.Tick, Sub()
-                                  Dim 询问框 As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(窗体) 窗体.GetType.Name = "MessageBoxForm")
-                                  If 询问框 Is Nothing Then Return
-                                  答确定.Stop()
-                                  询问标题 = 询问框.Text
-                                  询问框.DialogResult = DialogResult.OK
-                              End Sub
-        按取消.Start()
-        Threading.Thread.Sleep(20)
-        页.Show()
-        向导未停 = Not 页.IsDisposed OrElse Application.OpenForms.OfType(Of 已完成).Any
+        Dim 线程 As New Threading.Thread(
+            Sub()
+                Dim 按取消 As New Timer With {.Interval = 1}
+                Dim 答确定 As New Timer With {.Interval = 1}
+                AddHandler 按取消.Tick, Sub()
+                                          Dim 页 As 进度 = Application.OpenForms.OfType(Of 进度).FirstOrDefault
+                                          If 页 Is Nothing OrElse 页.Files.Count = 0 Then Return
+                                          按取消.Stop()
+                                          答确定.Start()
+                                          页.Button取消.PerformClick()
+                                      End Sub
+                AddHandler 答确定.Tick, Sub()
+                                          Dim 询问框 As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(窗体) 窗体.GetType.Name = "MessageBoxForm")
+                                          If 询问框 Is Nothing Then Return
+                                          答确定.Stop()
+                                          询问标题 = 询问框.Text
+                                          询问框.DialogResult = DialogResult.OK
+                                      End Sub
+                按取消.Start()
+                Global.AlriTia.midalix.浏览器.pritevia安装向导.My.MyApplication.Main({安装信息.安装路径})
+            End Sub) With {.IsBackground = True}
+        线程.Start()
+        程序已结束 = 线程.Join(10000)
         Return 询问标题
     End Function
 

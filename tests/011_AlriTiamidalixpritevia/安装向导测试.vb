@@ -33,10 +33,10 @@ Public Class 安装向导测试
     End Sub
 
     <Fact>
-    Public Sub 取消时先询问确定后不再安装()
-        Dim 向导未停 As Boolean = True
-        Assert.NotNull(向导.取消(向导未停))
-        Assert.False(向导未停)
+    Public Sub 取消时先询问确定后不再安装并结束程序()
+        Dim 程序已结束 As Boolean
+        Assert.NotNull(向导.取消(程序已结束))
+        Assert.True(程序已结束)
         Assert.False(Directory.Exists(安装文件夹))
         Assert.Empty(Directory.GetFiles(桌面))
     End Sub
