@@ -28,7 +28,7 @@ Public Class 向导执行者
     End Function
 
     ''' <summary>
-    ''' 像程序那样运行向导（My.MyApplication.Main，命令行给安装文件夹），进度 页读入布署脚本的第一项时按 取消，对询问答 确定；
+    ''' 像程序那样运行向导（My.MyApplication.Main，命令行给安装文件夹），进度 页一开始安装（计时器最早在它的 DoEvents 里走）就按 取消，对询问答 确定；
     ''' 返回询问框的标题，以及 Main 是否在 10 秒内返回（进程随之结束）。
     ''' </summary>
     Public Function 取消(ByRef 程序已结束 As Boolean) As String
@@ -39,7 +39,7 @@ Public Class 向导执行者
                 Dim 答确定 As New Timer With {.Interval = 1}
                 AddHandler 按取消.Tick, Sub()
                                           Dim 页 As 进度 = Application.OpenForms.OfType(Of 进度).FirstOrDefault
-                                          If 页 Is Nothing OrElse 页.Files.Count = 0 Then Return
+                                          If 页 Is Nothing Then Return
                                           按取消.Stop()
                                           答确定.Start()
                                           页.Button取消.PerformClick()
