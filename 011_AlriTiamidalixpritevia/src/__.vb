@@ -36,13 +36,8 @@ Public Class 进度
             Files.Add(New 文件信息 With {.安装包中的位置 = 路径, .目标位置 = 实际, .类型 = FileXML.Attributes.GetNamedItem("类型").Value})
         Next
         For i = 0 To Files.Count - 1
-            ' After cancel nothing more is installed. The form is closed here and not in the click,
-            ' which runs inside DoEvents: DoEvents would take the quit message, and the message loop
-            ' would keep running with no form open.
-            If 已取消 Then
-                Me.Close()
-                Return
-            End If
+            ' After cancel nothing more is installed.
+            If 已取消 Then Exit For
             ' Any failure, including an unknown type, is swallowed and that entry is skipped.
             Try
                 当前类型 = GetPath(Files(i).目标位置)
@@ -81,7 +76,9 @@ Public Class 进度
             Progress.Value = Int((100 * (i + 1)) / Files.Count)
             Application.DoEvents()
         Next
-        已完成.Show()
+        ' 进度 is closed here and not in the click, which runs inside DoEvents: DoEvents would take
+        ' the quit message, and the message loop would keep running with no form open.
+        If Not 已取消 Then 已完成.Show()
         Me.Close()
     End Sub
     ''' <summary>

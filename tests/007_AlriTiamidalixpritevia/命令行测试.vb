@@ -54,7 +54,11 @@ Public Class 新窗口测试
                                                       Do
                                                           等待(500)
                                                           Dim 配置 As New XmlDocument
-                                                          配置.Load(配置文件)
+                                                          Try
+                                                              配置.Load(配置文件)
+                                                          Catch ex As XmlException
+                                                              Continue Do ' 程序正在写这个文件
+                                                          End Try
                                                           If 配置.SelectNodes("/Config/LinksNow/Links").Count = 数 Then Return True
                                                       Loop While 计时.ElapsedMilliseconds < 30000
                                                       Return False
