@@ -16,9 +16,9 @@ done
 # each test assembly in a process of its own, so that no two share Windows Forms' state
 rc=0; : > /tmp/pritevia-tests.log
 for d in "${dlls[@]}"; do
-  r=0; timeout 900 mono "$runner" "$d" -noappdomain -parallel none > /tmp/pritevia-test.log 2>&1 || r=$?
+  r=0; timeout -k 30 900 mono "$runner" "$d" -noappdomain -parallel none > /tmp/pritevia-test.log 2>&1 || r=$?
   # a process that could not reach the X server ran nothing of its own: run it once more
-  if grep -q "Could not open display" /tmp/pritevia-test.log; then sleep 2; r=0; timeout 900 mono "$runner" "$d" -noappdomain -parallel none > /tmp/pritevia-test.log 2>&1 || r=$?; fi
+  if grep -q "Could not open display" /tmp/pritevia-test.log; then sleep 2; r=0; timeout -k 30 900 mono "$runner" "$d" -noappdomain -parallel none > /tmp/pritevia-test.log 2>&1 || r=$?; fi
   cat /tmp/pritevia-test.log | tee -a /tmp/pritevia-tests.log
   [ "$r" -eq 0 ] || { echo "tests: $d ended with exit code $r"; rc=1; }
 done

@@ -1626,7 +1626,7 @@ Partial Class MainForm
         '多页面
         '
         Me.多页面.BackColor = System.Drawing.Color.White
-        Me.多页面.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.多页面.Dock = System.Windows.Forms.DockStyle.Top
         Me.多页面.Location = New System.Drawing.Point(0, 0)
         Me.多页面.Name = "多页面"
         Me.多页面.Size = New System.Drawing.Size(932, 25)

@@ -176,12 +176,11 @@ Public Class 页面窗体
             If Not Me.多页面Parent Is Nothing Then
                 ' The page covers the container, shifted below the tab bar when the bar is shown.
                 ' For example, a 600-high container with a 30-high bar gives a 570-high page at
-                ' Y+30. The bar's own height is used: the control, docked to fill the container,
-                ' can be left as high as the container after a layout (Mono).
+                ' Y+30.
                 Dim s As New Drawing.Point(Me.多页面Parent.ParentForm.PointToScreen(Me.多页面Parent.Parent.Location))
                 If Me.多页面Parent.标签栏显示 Then
-                    Me.Location = New Drawing.Point(s.X, s.Y + Me.多页面Parent.标签栏.Height)
-                    Me.Size = New Drawing.Size(Me.多页面Parent.Parent.Width, Me.多页面Parent.Parent.Height - Me.多页面Parent.标签栏.Height)
+                    Me.Location = New Drawing.Point(s.X, s.Y + Me.多页面Parent.Height)
+                    Me.Size = New Drawing.Size(Me.多页面Parent.Parent.Width, Me.多页面Parent.Parent.Height - Me.多页面Parent.Height)
                 Else
                     Me.Location = New Drawing.Point(s.X, s.Y)
                     Me.Size = New Drawing.Size(Me.多页面Parent.Parent.Width, Me.多页面Parent.Parent.Height)

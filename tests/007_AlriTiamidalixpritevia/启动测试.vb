@@ -42,6 +42,7 @@ Public Class 启动测试
         Dim 窗体 As MainForm = 启动主窗体("app:view")
         Dim 页面区 As Rectangle = 窗体.PanelContent.RectangleToScreen(窗体.PanelContent.ClientRectangle)
         Dim 标签栏高 As Integer = 窗体.多页面.标签栏.Height
+        Assert.Equal(标签栏高, 窗体.多页面.Height) ' 标签控件只有标签栏那么高
         Assert.Equal(New Rectangle(页面区.X, 页面区.Y + 标签栏高, 页面区.Width, 页面区.Height - 标签栏高), 窗体.多页面.当前页面.Bounds)
     End Sub
 
