@@ -37,6 +37,7 @@ Namespace 公共
                 If disposing AndAlso components IsNot Nothing Then
                     components.Dispose()
                 End If
+                If disposing Then 菜单体.Dispose()
             Finally
                 MyBase.Dispose(disposing)
             End Try
