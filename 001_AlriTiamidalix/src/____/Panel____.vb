@@ -85,11 +85,12 @@ Namespace 水晶控件
                     If 背景笔刷 Is Nothing Then
                         ' Both gradient stops use the same colour, so this is a solid BackColor
                         ' fill at the animation's 临时不透明度.
-                        Dim 背景笔刷 As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Point(绝对位置.Left + 0, 绝对位置.Top + 0), _
+                        Using 背景笔刷 As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Point(绝对位置.Left + 0, 绝对位置.Top + 0), _
                                                                                                  New Point(绝对位置.Left + 0, 绝对位置.Top + 0 + Me.Height), _
                                                                                                  Color.FromArgb(动画参数.临时不透明度, Me.BackColor.R, Me.BackColor.G, Me.BackColor.B), _
                                                                                                  Color.FromArgb(动画参数.临时不透明度, Me.BackColor.R, Me.BackColor.G, Me.BackColor.B))
                         缓存区.FillRectangle(背景笔刷, 绝对位置.Left + 0, 绝对位置.Top + 0, Me.Width - 1, Me.Height - 1)
+                        End Using
                     Else
                         缓存区.FillRectangle(Me.背景笔刷, 绝对位置.Left + 0, 绝对位置.Top + 0, Me.Width - 1, Me.Height - 1)
                     End If
@@ -110,6 +111,7 @@ Namespace 水晶控件
                     Me.竖滚动条.大步长 = Math.Max(1, Me.竖滚动条.MaxValue / 10)
                 Else
                     Me.竖滚动条.Visible = False
+                    Me.竖滚动条.Value = 0
                 End If
                 ' Value 0 shows the top, and Value = MaxValue shifts by the whole overflow so the
                 ' lowest child's bottom meets the panel's bottom. Example: 300 and 100 with Value
