@@ -14,11 +14,12 @@ Namespace 水晶控件
             Try
                 ' Both stops share one colour, so this paints solid BackColor at the animation's
                 ' 临时不透明度.
-                Dim 背景笔刷 As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Point(绝对位置.Left + 0, 绝对位置.Top + 0), _
+                Using 背景笔刷 As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Point(绝对位置.Left + 0, 绝对位置.Top + 0), _
                                                                                          New Point(绝对位置.Left + 0, 绝对位置.Top + 0 + Me.Height), _
                                                                                          Color.FromArgb(动画参数.临时不透明度, Me.BackColor.R, Me.BackColor.G, Me.BackColor.B), _
                                                                                          Color.FromArgb(动画参数.临时不透明度, Me.BackColor.R, Me.BackColor.G, Me.BackColor.B))
                 缓存区.FillRectangle(背景笔刷, 绝对位置.Left + 0, 绝对位置.Top + 0, Me.Width - 1, Me.Height - 1)
+                End Using
 
             Catch ex As Exception
 
