@@ -80,6 +80,11 @@ Public Module Windows函数
         Return SelectObject(hdc, New IntPtr(hObject)).ToInt32
     End Function
 
+    ''' <summary>Mono 上 Font.ToHfont 的句柄就是该 Font 自己的 GDI+ 字体，随 Font 释放，这里没有另外的对象可删。</summary>
+    Public Function DeleteObject(ByVal hObject As IntPtr) As Boolean
+        Return True
+    End Function
+
     ''' <summary>ANSI 版函数读的是系统默认代码页下的前 字节数 个字节。</summary>
     Private Function 取ANSI文本(ByVal 文本 As String, ByVal 字节数 As Integer) As String
         Dim 字节() As Byte = System.Text.Encoding.Default.GetBytes(文本)
