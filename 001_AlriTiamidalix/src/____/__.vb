@@ -9,7 +9,7 @@ Friend Class 按钮逻辑控件
     Private p临时Cursor As Cursor
     Private p文本Size As Size
     Private pFontHandle As IntPtr
-    Private pForeColorBrush As Brush = New Pen(MyBase.ForeColor).Brush
+    Private pForeColorBrush As Brush = New SolidBrush(MyBase.ForeColor)
     ''' <summary>
     ''' 获取或设置控件文本的字体
     ''' </summary>
@@ -22,6 +22,7 @@ Friend Class 按钮逻辑控件
         End Get
         Set(ByVal value As Font)
             MyBase.Font = value
+            If Me.pFontHandle <> IntPtr.Zero Then DeleteObject(Me.pFontHandle)
             Me.pFontHandle = MyBase.Font.ToHfont
         End Set
     End Property
@@ -37,7 +38,9 @@ Friend Class 按钮逻辑控件
         End Get
         Set(ByVal value As Color)
             MyBase.ForeColor = value
-            Me.pForeColorBrush = New Pen(MyBase.ForeColor).Brush
+            Dim 旧画刷 As Brush = Me.pForeColorBrush
+            Me.pForeColorBrush = New SolidBrush(MyBase.ForeColor)
+            If 旧画刷 IsNot Nothing Then 旧画刷.Dispose()
         End Set
     End Property
     ''' <summary>
@@ -52,7 +55,7 @@ Friend Class 按钮逻辑控件
         Dim GDI_Plus_绘制对象 As Graphics = GDI_Plus_缓存参数.Graphics
         Dim GDI_Plus_剪裁矩形 As Rectangle = GDI_Plus_缓存参数.ClipRectangle
         GDI_Plus_绘制对象.SetClip(Me.父控件.ClipRectangle)
-        Dim 渐变画刷 As Brush
+        Dim 渐变画刷 As Brush = Nothing
         Try
             渐变画刷 = New Drawing2D.LinearGradientBrush(New Point(GDI_Plus_剪裁矩形.Left + 0, GDI_Plus_剪裁矩形.Top + 0), New Point(GDI_Plus_剪裁矩形.Left + 0, GDI_Plus_剪裁矩形.Top + 0 + Me.Height), Color.FromArgb(动画参数.临时不透明度, BackColor.R, BackColor.G, BackColor.B), Color.FromArgb(动画参数.临时不透明度, BackColor.R, BackColor.G, BackColor.B))
             GDI_Plus_绘制对象.FillRectangle(渐变画刷, GDI_Plus_剪裁矩形.Left + 0, GDI_Plus_剪裁矩形.Top + 0, Me.Width - 1, Me.Height - 1)
@@ -62,6 +65,8 @@ Friend Class 按钮逻辑控件
             GDI_Plus_绘制对象.DrawString(Me.Text, Me.Font, Me.pForeColorBrush, New Point(GDI_Plus_剪裁矩形.Left + (Me.Width - 4 - Me.p文本Size.Width) / 2.0, GDI_Plus_剪裁矩形.Top + (Me.Height - 4 - Me.p文本Size.Height) / 2.0))
         Catch ex As Exception
 
+        Finally
+            If 渐变画刷 IsNot Nothing Then 渐变画刷.Dispose()
         End Try
     End Sub
     ''' <summary>
@@ -109,6 +114,7 @@ Friend Class 按钮逻辑控件
     Friend Overrides Sub OnLoad(ByVal e As EventArgs)
         MyBase.OnLoad(e)
         ' Creates the font handle for controls whose Font setter was never called.
+        If Me.pFontHandle <> IntPtr.Zero Then DeleteObject(Me.pFontHandle)
         Me.pFontHandle = Me.Font.ToHfont
     End Sub
 End Class
