@@ -109,6 +109,7 @@ Friend Class 图标按钮逻辑控件
             MyBase.Font = value
             ' The GDI font handle is refreshed on every Font change, because text measurement in
             ' OnPaint uses this handle rather than the Font object.
+            If Me.pFontHandle <> IntPtr.Zero Then DeleteObject(Me.pFontHandle)
             Me.pFontHandle = MyBase.Font.ToHfont
         End Set
     End Property
@@ -124,7 +125,8 @@ Friend Class 图标按钮逻辑控件
         End Get
         Set(ByVal value As Color)
             MyBase.ForeColor = value
-            Me.pForeColorBrush = New Pen(MyBase.ForeColor).Brush
+            If Me.pForeColorBrush IsNot Nothing Then Me.pForeColorBrush.Dispose()
+            Me.pForeColorBrush = New SolidBrush(MyBase.ForeColor)
         End Set
     End Property
     ''' <summary>
@@ -138,7 +140,8 @@ Friend Class 图标按钮逻辑控件
         MyBase.OnPaint(GDI_Plus_缓存参数, 动画参数)
         Dim GDI_Plus_绘制对象 As Graphics = GDI_Plus_缓存参数.Graphics
         Dim GDI_Plus_剪裁矩形 As Rectangle = GDI_Plus_缓存参数.ClipRectangle
-        Dim 渐变画刷 As Brush
+        Dim 渐变画刷 As Brush = Nothing
+        Dim 圆角路径 As Drawing2D.GraphicsPath = Nothing
         ' The parameter must be a 图标按钮逻辑控件动画参数 (OnLoad creates one), or this cast throws outside
         ' the Try. If Nothing is passed, building the brush throws inside the Try, so nothing past
         ' the base paint is drawn.
@@ -159,14 +162,16 @@ Friend Class 图标按钮逻辑控件
                 Case 图标按钮样式.菜单按钮
                     ' Corner radius is a fifth of the height, e.g. Height 30 gives radius 6.
                     ' Width-1 and Height-1 keep the outline inside the control.
-                    GDI_Plus_绘制对象.FillPath(渐变画刷, 画圆角矩形(Me.Height / 5.0, New Rectangle(GDI_Plus_剪裁矩形.Left + 0, GDI_Plus_剪裁矩形.Top + 0, Me.Width - 1, Me.Height - 1)))
+                    圆角路径 = 画圆角矩形(Me.Height / 5.0, New Rectangle(GDI_Plus_剪裁矩形.Left + 0, GDI_Plus_剪裁矩形.Top + 0, Me.Width - 1, Me.Height - 1))
+                    GDI_Plus_绘制对象.FillPath(渐变画刷, 圆角路径)
                     ' The icon is drawn as a Height×Height square at the left. The text starts
                     ' just after it, centred vertically, e.g. Height 30 and text height 16 give
                     ' offset 7.
                     GDI_Plus_绘制对象.DrawImage(Me.Icon, New Rectangle(GDI_Plus_剪裁矩形.Left + 0, GDI_Plus_剪裁矩形.Top + 0, Me.Height, Me.Height))
                     GDI_Plus_绘制对象.DrawString(Me.Text, Me.Font, Me.pForeColorBrush, New Point(GDI_Plus_剪裁矩形.Left + Me.Height, GDI_Plus_剪裁矩形.Top + (Me.Height - Me.p文本Size.Height) / 2.0))
                 Case 图标按钮样式.工具栏按钮
-                    GDI_Plus_绘制对象.FillPath(渐变画刷, 画圆角矩形(Me.Height / 5.0, New Rectangle(GDI_Plus_剪裁矩形.Left + 0, GDI_Plus_剪裁矩形.Top + 0, Me.Width - 1, Me.Height - 1)))
+                    圆角路径 = 画圆角矩形(Me.Height / 5.0, New Rectangle(GDI_Plus_剪裁矩形.Left + 0, GDI_Plus_剪裁矩形.Top + 0, Me.Width - 1, Me.Height - 1))
+                    GDI_Plus_绘制对象.FillPath(渐变画刷, 圆角路径)
                     ' The icon-plus-text block is centred in Width-4 by Height-4. Centring uses
                     ' the icon's own size, but it is always drawn 32×32. Example: Height 64, icon
                     ' 32, text 16 gives icon top (64-4-48)/2 = 6 and text top 38.
@@ -174,6 +179,9 @@ Friend Class 图标按钮逻辑控件
                     GDI_Plus_绘制对象.DrawString(Me.Text, Me.Font, Me.pForeColorBrush, New Point(GDI_Plus_剪裁矩形.Left + (Me.Width - 4 - Me.p文本Size.Width) / 2.0, GDI_Plus_剪裁矩形.Top + (Me.Height - 4 - (Me.Icon.Height + Me.p文本Size.Height)) / 2.0 + Me.Icon.Height))
             End Select
         Catch ex As Exception
+        Finally
+            If 渐变画刷 IsNot Nothing Then 渐变画刷.Dispose()
+            If 圆角路径 IsNot Nothing Then 圆角路径.Dispose()
 
         End Try
     End Sub
@@ -230,6 +238,7 @@ Friend Class 图标按钮逻辑控件
         ' OnPaint and the mouse handlers cast and update this object. It starts with the normal
         ' colours.
         Me.当前动画参数 = New 图标按钮逻辑控件动画参数 With {.渐变顶色 = Me.正常渐变顶色, .渐变底色 = Me.正常渐变底色}
+        If Me.pFontHandle <> IntPtr.Zero Then DeleteObject(Me.pFontHandle)
         Me.pFontHandle = Me.Font.ToHfont
     End Sub
 End Class
