@@ -19,6 +19,11 @@ Namespace 水晶控件
                     行 = 行集合(循环行数 - 1)
                     行.闭锁布局()
                     行.Height = 行高
+                    For Each 现有单元格 As 单元格逻辑控件 In 行.单元格集合
+                        现有单元格.闭锁布局()
+                        现有单元格.Height = 行.Height
+                        现有单元格.开放布局()
+                    Next
                     行.开放布局()
                     ' Moves the following row so the gap stays the same after the height change.
                     If 行.后一行 IsNot Nothing Then
