@@ -27,7 +27,9 @@ Friend Class 界面页窗口
             ' A background image wins over the brush, and the brush wins over BackColor.
             If 背景图片 Is Nothing Then
                 If 背景笔刷 Is Nothing Then
-                    g.FillRectangle(New Pen(BackColor).Brush, 窗口矩形)
+                    Using 底色笔刷 As New SolidBrush(BackColor)
+                        g.FillRectangle(底色笔刷, 窗口矩形)
+                    End Using
                 Else
                     g.FillRectangle(背景笔刷, 窗口矩形)
                 End If
@@ -56,7 +58,7 @@ Friend Class 界面页窗口
             ' Maps the scroll value to a pixel shift of the overflow. Example: content bottom
             ' 600, page height 400, Value 50, MaxValue 100 gives -100, so children draw 100
             ' pixels higher.
-            Top偏移 = (0 - (BottomMax - Height)) * 竖滚动条.Value / 竖滚动条.MaxValue
+            Top偏移 = If(BottomMax > Height, (0 - (BottomMax - Height)) * 竖滚动条.Value / 竖滚动条.MaxValue, 0)
 
             '修改如下:
             For Each obj As 逻辑控件 In 子控件集
@@ -123,8 +125,8 @@ Friend Class 界面页窗口
         Try
             ' Requires sender.父控件 to be a 界面页控件. Each frame is composed off-screen over the
             ' parent's background, then copied to g in one draw.
-            Dim 临时图 As New Bitmap(CType(sender.父控件, 界面页控件).Width, CType(sender.父控件, 界面页控件).Height)
-            Dim 临时Graphics As Graphics = Graphics.FromImage(临时图)
+            Using 临时图 As New Bitmap(CType(sender.父控件, 界面页控件).Width, CType(sender.父控件, 界面页控件).Height)
+            Using 临时Graphics As Graphics = Graphics.FromImage(临时图)
             ' Runs 变化速率 + 1 frames, from 0 to 变化速率 inclusive. Example: Left 0, target X 100,
             ' rate 10 gives dx 10. With 放大倍数 2, frame 5 is at x 50 with scale 1.5.
             For i As Single = 0 To 变化速率
@@ -132,7 +134,7 @@ Friend Class 界面页窗口
                 ' the control keeps its starting bounds.
                 If Not sender.终止变化 Then
                     临时Graphics.Clear(CType(sender.父控件, 界面页控件).BackColor)
-                    临时Graphics.DrawImage(CType(sender.父控件, 界面页控件).BackgroundImage, 0, 0)
+                    If CType(sender.父控件, 界面页控件).BackgroundImage IsNot Nothing Then 临时Graphics.DrawImage(CType(sender.父控件, 界面页控件).BackgroundImage, 0, 0)
                     dx = (结束位置.X - sender.Left) / 变化速率
                     dy = (结束位置.Y - sender.Top) / 变化速率
                     dz = (放大倍数 - 1) / 变化速率
@@ -147,17 +149,21 @@ Friend Class 界面页窗口
                     w = sender.Width * z
                     h = sender.Height * z
                     l = 初始Alpha + da * i
-                    Dim temp As New Bitmap(w, h)
-                    Dim 临时临时Graphics As Graphics = Graphics.FromImage(temp)
+                    Using temp As New Bitmap(w, h)
+                    Using 临时临时Graphics As Graphics = Graphics.FromImage(temp)
                     临时临时Graphics.ScaleTransform(1 + dz * i, 1 + dz * i)
                     sender.绘制外观(New PaintEventArgs(临时临时Graphics, New Rectangle(0, 0, sender.Width, sender.Height)), Nothing)
                     临时Graphics.DrawImage(temp, New Point(x2, y2))
+                    End Using
+                    End Using
                     g.DrawImage(临时图, New Point(0, 0))
                 Else
                     sender.终止变化 = False
                     Exit Sub
                 End If
             Next
+            End Using
+            End Using
         Catch ex As Exception
 
         End Try
@@ -383,9 +389,9 @@ Friend Class 界面页窗口
         ' The wheel does nothing while the page scrollbar is hidden. The page scrolls only
         ' when no hit child is a Panel showing its own scrollbar.
         If 竖滚动条.Visible Then
+            已滚动 = False
             For Each obj As 逻辑控件 In 子控件集
                 If 绘制图形.点在矩形内部(e.Location, New Rectangle(obj.Left, obj.Top + Top偏移 * IIf(obj Is 竖滚动条, 0, 1), obj.Width, obj.Height)) Then '需要显示滚动条活动！
-                    已滚动 = False
 
                     If Not TypeOf obj Is 水晶控件.竖滚动条逻辑控件 Then
                         obj.OnMouseWheel(e)
