@@ -39,7 +39,9 @@ Partial Public Class 界面页控件
             g.SetClip(Parent.DisplayRectangle)
             If 背景图片 Is Nothing Then
                 If 背景笔刷 Is Nothing Then
-                    g.FillRectangle(New Pen(Me.BackColor).Brush, Me.DisplayRectangle)
+                    Using 底色笔刷 As New SolidBrush(Me.BackColor)
+                        g.FillRectangle(底色笔刷, Me.DisplayRectangle)
+                    End Using
                 Else
                     g.FillRectangle(背景笔刷, Me.DisplayRectangle)
                 End If
@@ -64,6 +66,7 @@ Partial Public Class 界面页控件
                 竖滚动条.大步长 = Math.Max(1, 竖滚动条.MaxValue / 10)
             Else
                 竖滚动条.Visible = False '设置滚动条
+                竖滚动条.Value = 0
             End If
             ' This maps the scroll value onto the hidden height. For example, BottomMax 900,
             ' Height 300, Value 45 and MaxValue 90 give an offset of -300.
@@ -127,13 +130,13 @@ Partial Public Class 界面页控件
         '-----
         Try
             bmp = New Bitmap(CType(sender.父控件, 界面页控件).Width, CType(sender.父控件, 界面页控件).Height)
-            Dim g2 As Graphics = Graphics.FromImage(bmp)
+            Using g2 As Graphics = Graphics.FromImage(bmp)
             ' 终止变化 is checked every frame. When set, it is cleared and the method returns before
             ' the final position and size are written back.
             For j As Single = 0 To 变化速率
                 If Not sender.终止变化 Then
                     g2.Clear(CType(sender.父控件, 界面页控件).BackColor)
-                    g2.DrawImage(CType(sender.父控件, 界面页控件).BackgroundImage, 0, 0)
+                    If CType(sender.父控件, 界面页控件).BackgroundImage IsNot Nothing Then g2.DrawImage(CType(sender.父控件, 界面页控件).BackgroundImage, 0, 0)
 
                     速率 = (结束位置.X - sender.Left) / 变化速率
                     纵向速率 = (结束位置.Y - sender.Top) / 变化速率
@@ -158,6 +161,8 @@ Partial Public Class 界面页控件
                     g3.ScaleTransform(1 + 放大倍数速率 * j, 1 + 放大倍数速率 * j)
                     sender.绘制外观(New PaintEventArgs(g3, New Rectangle(0, 0, sender.Width, sender.Height)), Nothing)
                     g2.DrawImage(TMPg, New Point(目前Left, 目前Top))
+                    g3.Dispose()
+                    TMPg.Dispose()
 
                     ' Every frame is copied straight to g with no wait, so the animation speed
                     ' depends on drawing speed.
@@ -167,8 +172,14 @@ Partial Public Class 界面页控件
                     Exit Sub
                 End If
             Next
+            End Using
 
-        Catch ex As Exception : End Try
+        Catch ex As Exception
+            Exit Sub
+        Finally
+            If TMPg IsNot Nothing Then TMPg.Dispose()
+            If bmp IsNot Nothing Then bmp.Dispose()
+        End Try
 
         ' The final size uses 放大倍数 directly rather than the rounded per-frame values.
         sender.Left = 目前Left
@@ -335,6 +346,7 @@ Partial Public Class 界面页控件
     Private Sub 界面页控件_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseWheel
         If 竖滚动条.Visible Then
             Dim 逻辑控件 As 逻辑控件
+            容器判断是否允许鼠标滚轮事件冒泡 = False
             For Each 逻辑控件 In 子控件集
                 If 绘制图形.点在矩形内部(e.Location, New Rectangle(逻辑控件.Left, 逻辑控件.Top + Top偏移 * IIf(逻辑控件 Is 竖滚动条, 0, 1), 逻辑控件.Width, 逻辑控件.Height)) Then
                     容器判断是否允许鼠标滚轮事件冒泡 = False

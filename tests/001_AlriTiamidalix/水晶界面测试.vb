@@ -91,6 +91,9 @@ Public Class 水晶界面测试
         Dim 次数 = 计数Click(表格(2, 2))
         单击(160, 100)
         Assert.Equal(1, 次数())
+        ' 再设规格时，已有的行连同其单元格一起改高
+        表格.设置表格规格(3, 5, 40, 49)
+        Assert.Equal(40, 表格(0, 0).Height)
     End Sub
 
     <Fact>
@@ -110,6 +113,10 @@ Public Class 水晶界面测试
         Assert.Equal(0, 次数())
         单击(50, 80)
         Assert.Equal(1, 次数())
+        ' 内容缩回界面页之内：滚动条隐去，内容回到原位
+        设置(面板, 0, 0, 280, 150)
+        单击(50, 102)
+        Assert.Equal(2, 次数())
     End Sub
 
     <Fact>
