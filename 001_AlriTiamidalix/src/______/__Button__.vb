@@ -20,6 +20,7 @@ Namespace 经典风格控件
             Set(ByVal Value As System.Drawing.Font)
                 MyBase.Font = Value
                 ' The native font handle is renewed whenever the font changes.
+                If pFontHandle <> IntPtr.Zero Then DeleteObject(pFontHandle)
                 pFontHandle = Font.ToHfont
             End Set
         End Property
@@ -29,7 +30,8 @@ Namespace 经典风格控件
             End Get
             Set(ByVal value As System.Drawing.Color)
                 MyBase.ForeColor = value
-                pForeColorBrush = New Drawing.Pen(ForeColor).Brush
+                If pForeColorBrush IsNot Nothing Then pForeColorBrush.Dispose()
+                pForeColorBrush = New SolidBrush(ForeColor)
             End Set
         End Property
         Friend Overrides Sub OnPaint(ByVal GDI_Plus_缓存参数 As System.Windows.Forms.PaintEventArgs, Optional ByVal 动画参数 As 控件动画参数 = Nothing)
@@ -77,6 +79,7 @@ Namespace 经典风格控件
         Friend Overrides Sub OnLoad(ByVal e As System.EventArgs)
             MyBase.OnLoad(e)
             ' The font handle is created on load because the Font setter may never run.
+            If pFontHandle <> IntPtr.Zero Then DeleteObject(pFontHandle)
             pFontHandle = Font.ToHfont
         End Sub
     End Class
