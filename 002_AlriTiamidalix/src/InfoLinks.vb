@@ -75,7 +75,7 @@ Public Class InfoLinks
         List.Remove(vntIndexKey)
     End Sub
 
-    Public ReadOnly Property NewEnum() As [Enum]
+    Public ReadOnly Property NewEnum() As IEnumerator
         Get
             NewEnum = List.GetEnumerator
         End Get
