@@ -267,7 +267,7 @@ Public Class 页标签控件
 
     Private Sub 页标签RePaint()
         Dim gp As New GraphicsPath
-        Dim autoGP As LinearGradientBrush
+        Dim autoGP As LinearGradientBrush = Nothing
         Dim CTRLGraphics As Graphics
         Try
             ' When no Graphics can be obtained from the panel, nothing is drawn.
@@ -300,6 +300,7 @@ Public Class 页标签控件
             End If
         Catch ex As Exception
         End Try
+        If autoGP IsNot Nothing Then autoGP.Dispose()
         Try
             With gp
                 .AddLine(0, Me.Height, 0, 0)
@@ -309,9 +310,13 @@ Public Class 页标签控件
                 ' Only the last tab draws its right edge.
                 If 是否最后一个 Then .AddLine(Me.Width - 1, 7, Me.Width - 1, Me.Height)
             End With
-            CTRLGraphics.DrawPath(New Pen(标签栏边框色), gp)
+            Using borderPen As New Pen(标签栏边框色)
+                CTRLGraphics.DrawPath(borderPen, gp)
+            End Using
         Catch ex As Exception
         End Try
+        gp.Dispose()
+        CTRLGraphics.Dispose()
     End Sub
 
     Private Sub 页标签控件_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
