@@ -35,13 +35,14 @@ Friend Class 页面窗口
         ' painting is left to it.
         If 子元素集.Count = 0 Then
             e.Graphics.Clear(_背景色)
-            ' Centered on the clip rectangle, offset by 50,20. For a 400x300 clip, the point is
-            ' (150,130). On a partial repaint, the clip is only the invalidated area, so the text
-            ' lands elsewhere.
-            e.Graphics.DrawString("pritevia内核" & vbNewLine & "   " & "正在打开页面！", _
-                             _容器控件.Font, New LinearGradientBrush(New Point(0, 0), New Point(100, 30), _
-                                                                     Color.Red, Color.Blue), _
-                             New Point(e.ClipRectangle.Width / 2 - 50, e.ClipRectangle.Height / 2 - 20))
+            ' Centered on the window rectangle, offset by 50,20. For a 400x300 window, the point is
+            ' (150,130), also on a partial repaint.
+            Using 画刷 As New LinearGradientBrush(New Point(0, 0), New Point(100, 30), _
+                                                                     Color.Red, Color.Blue)
+                e.Graphics.DrawString("pritevia内核" & vbNewLine & "   " & "正在打开页面！", _
+                                 _容器控件.Font, 画刷, _
+                                 New Point(窗口矩形.Width / 2 - 50, 窗口矩形.Height / 2 - 20))
+            End Using
         End If
     End Sub
     ''' <summary>
