@@ -13,7 +13,9 @@ Friend Class Body元素控件
     Friend Overrides Sub 绘制外观(ByVal 父窗口Graphics As System.Drawing.Graphics, Optional ByVal 是否需要刷新布局 As Boolean = True)
         Try
             父窗口Graphics.FillRectangle(Brushes.Pink, Me.窗口矩形)
-            父窗口Graphics.DrawString("pritevia内核" & vbCrLf & "   这是body元素", New Font("宋体", 9), New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(100, 30), Color.Red, Color.Blue), New Point(宽 / 2 - 50, 高 / 2 - 20))
+            Using 字体 As New Font("宋体", 9), 画刷 As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(100, 30), Color.Red, Color.Blue)
+                父窗口Graphics.DrawString("pritevia内核" & vbCrLf & "   这是body元素", 字体, 画刷, New Point(宽 / 2 - 50, 高 / 2 - 20))
+            End Using
         Catch ex As Exception
         End Try
         MyBase.绘制外观(父窗口Graphics, 是否需要刷新布局)
