@@ -42,7 +42,9 @@ Friend Class Html元素控件
         ' top-left.
         If Me.子元素集.Count = 0 Then
             父窗口Graphics.Clear(Color.Pink)
-            父窗口Graphics.DrawString("html", New Font("宋体", 9), New LinearGradientBrush(New Point(0, 0), New Point(100, 30), Color.Red, Color.Blue), New Point(左, 顶))
+            Using 字体 As New Font("宋体", 9), 画刷 As New LinearGradientBrush(New Point(0, 0), New Point(100, 30), Color.Red, Color.Blue)
+                父窗口Graphics.DrawString("html", 字体, 画刷, New Point(左, 顶))
+            End Using
         End If
         MyBase.绘制外观(父窗口Graphics, 是否需要刷新布局)
     End Sub
