@@ -96,8 +96,8 @@ Public Class 图书馆控件
         End If
     End Sub
     Public Sub 初始化远程信息()
-        ' A Static local is kept per instance, so only the first call fetches; later calls,
-        ' including the refresh button, return at once.
+        ' A Static local is kept per instance and stays set while a fetch runs, so a call made
+        ' during that fetch returns at once.
         Static First As Boolean = False
         If First = False Then
             First = True
@@ -114,6 +114,7 @@ Public Class 图书馆控件
             ' writing it.
             Me.显示目录()
             Me.取消提示正在获取数据()
+            First = False
         End If
     End Sub
     Private Function 获取特定目录下的图书列表(ByVal TreeNode As System.Windows.Forms.TreeNode) As ObjectModel.Collection(Of String)

@@ -50,6 +50,10 @@ Public Class 图书馆测试
                     Dim 书 = 馆.List图书.Items.Cast(Of ListViewItem).Single(Function(项) 项.Text = "空白书.book")
                     书.Selected = True
                     GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(馆.List图书, {EventArgs.Empty})
+                    ' 更新目录再取一次目录
+                    馆.Tree目录.Nodes.Clear()
+                    馆.ToolStripButton更新目录.PerformClick()
+                    Assert.Single(馆.Tree目录.Nodes.Cast(Of TreeNode))
                 End Sub)
         Assert.Equal({"book://示例/空白书.book"}, 打开的)
     End Sub
