@@ -33,8 +33,10 @@ Partial Public Class MainForm
             ' Draws a one-pixel line in the inverted colour and, beside it, one in 主背景色, inset
             ' 4 px at top and bottom. With a clip of X 0, Y 0, 20 by 30, the lines sit at x 10
             ' and 11 and run from y 4 to 26.
-            e.Graphics.FillRectangle(反色刷(主背景色), CType((e.ClipRectangle.Width - e.ClipRectangle.X) / 2.0, Single), e.ClipRectangle.Y + 4, 1.0!, e.ClipRectangle.Height - 8)
-            e.Graphics.FillRectangle(New Pen(主背景色).Brush, CType((e.ClipRectangle.Width - e.ClipRectangle.X) / 2.0 + 1, Single), e.ClipRectangle.Y + 4, 1.0!, e.ClipRectangle.Height - 8)
+            Using 反色 As Brush = 反色刷(主背景色), 主色刷 As New SolidBrush(主背景色)
+                e.Graphics.FillRectangle(反色, CType(e.ClipRectangle.X + e.ClipRectangle.Width / 2.0, Single), e.ClipRectangle.Y + 4, 1.0!, e.ClipRectangle.Height - 8)
+                e.Graphics.FillRectangle(主色刷, CType(e.ClipRectangle.X + e.ClipRectangle.Width / 2.0 + 1, Single), e.ClipRectangle.Y + 4, 1.0!, e.ClipRectangle.Height - 8)
+            End Using
         Catch ex As Exception
 
         End Try
@@ -45,8 +47,8 @@ Partial Public Class MainForm
     ''' 225, 111, 0).
     ''' </summary>
     Private Function 反色刷(ByVal 主色 As Color) As Brush
-        Dim 反色 As New Pen(System.Drawing.Color.FromArgb(主色.A, 255 - 主色.R, 255 - 主色.G, 255 - 主色.B))
-        Return 反色.Brush
+        Dim 反色 As New SolidBrush(System.Drawing.Color.FromArgb(主色.A, 255 - 主色.R, 255 - 主色.G, 255 - 主色.B))
+        Return 反色
     End Function
 
     Private Sub Tool提建议_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Tool提建议.Paint
@@ -198,6 +200,7 @@ Partial Public Class MainForm
     Private Sub TimerIcon_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerIcon.Tick
         ' Static keeps the frame index between ticks. It cycles 0 to 8 over the icons a to i.
         Static Num As Integer = 0
+        Static 上一图标 As Icon = Nothing
 
         Try
             Select Case Num
@@ -222,6 +225,8 @@ Partial Public Class MainForm
                     ' Set to -1 so the increment below wraps the index back to 0.
                     Num = -1
             End Select
+            If 上一图标 IsNot Nothing AndAlso 上一图标 IsNot Me.Icon Then 上一图标.Dispose()
+            上一图标 = Me.Icon
         Catch ex As Exception
 
         End Try

@@ -593,16 +593,20 @@ Partial Public Class MainForm
 
     Private Sub 画背景(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
         Try
-            e.Graphics.FillRectangle(New Pen(主背景色).Brush, e.ClipRectangle)
+            Using 底色刷 As New SolidBrush(主背景色)
+                e.Graphics.FillRectangle(底色刷, e.ClipRectangle)
+            End Using
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub 画菜单背景(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
         ' 菜单辅色 fills the 24-pixel icon strip and the separator line. 主背景色 fills the rest.
-        Dim B As Brush = New Pen(菜单辅色).Brush
+        Using B As New SolidBrush(菜单辅色)
         If TypeOf sender Is ToolStripSeparator Then
-            e.Graphics.FillRectangle(New Pen(主背景色).Brush, e.ClipRectangle)
+            Using 底色刷 As New SolidBrush(主背景色)
+                e.Graphics.FillRectangle(底色刷, e.ClipRectangle)
+            End Using
             ' Drawn from x = -9 and 31 wide, the strip covers x 0 to 22 on separators.
             e.Graphics.FillRectangle(B, New RectangleF(-9, 0, 31, 24))
             ' The line starts at x 28, half-way down the separator.
@@ -623,6 +627,7 @@ Partial Public Class MainForm
                 End Try
             End If
         End If
+        End Using
     End Sub
 #End Region
 
