@@ -105,7 +105,7 @@ Public Class Form测试水晶界面
             .ForeColor = Color.Blue
             .Font = New Font("宋体", 9)
             .不透明度 = 180
-            .Name = "工具栏"
+            .Name = "列表栏"
             .开放布局(True)
         End With
         With 表格
