@@ -331,24 +331,28 @@ Partial Public Class MainForm
 
             ' Registration happens only when the .lto key can't be opened. Any registry
             ' failure is swallowed by the Catch and the association is left as it is.
-            If Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(strTypeName, Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, System.Security.AccessControl.RegistryRights.FullControl) Is Nothing Then
+            Dim 检查键 As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(strTypeName, Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, System.Security.AccessControl.RegistryRights.FullControl)
+            If 检查键 Is Nothing Then
 
                 addKey = Microsoft.Win32.Registry.ClassesRoot.CreateSubKey(strNickname, Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, 注册表安全设置)
                 addKey.SetValue("", sDescribe)  '说明文字
-                addKey = addKey.CreateSubKey("shell", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, 注册表安全设置)
-                addKey = addKey.CreateSubKey("open", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, 注册表安全设置)
-                addKey = addKey.CreateSubKey("command", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, 注册表安全设置)
-                addKey.SetValue("", String.Format("{0} %1", strEXEname)) '加入执行路径及传入参数;使用%1表示将用户双击的文件路径传入注册的exe中。其它参数可以增加%2、%3....
+                addKey = 替换子键(addKey, addKey.CreateSubKey("shell", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, 注册表安全设置))
+                addKey = 替换子键(addKey, addKey.CreateSubKey("open", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, 注册表安全设置))
+                addKey = 替换子键(addKey, addKey.CreateSubKey("command", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, 注册表安全设置))
+                addKey.SetValue("", String.Format("""{0}"" ""%1""", strEXEname)) '加入执行路径及传入参数;使用%1表示将用户双击的文件路径传入注册的exe中。其它参数可以增加%2、%3....
                 ' addKey now points at the command subkey, so the ProgID key is reopened
                 ' writable to add DefaultIcon.
-                addKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(strNickname, True)
-                addKey = addKey.CreateSubKey("DefaultIcon", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, 注册表安全设置)
+                addKey = 替换子键(addKey, Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(strNickname, True))
+                addKey = 替换子键(addKey, addKey.CreateSubKey("DefaultIcon", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, 注册表安全设置))
                 addKey.SetValue("", String.Format("{0},0", strEXEname)) '默认图标
 
                 '再创建扩展名的注册表项，指向前面创建的注册表项
-                addKey = Microsoft.Win32.Registry.ClassesRoot.CreateSubKey(strTypeName, Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, 注册表安全设置)
+                addKey = 替换子键(addKey, Microsoft.Win32.Registry.ClassesRoot.CreateSubKey(strTypeName, Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, 注册表安全设置))
                 addKey.SetValue("", strNickname)
+                addKey.Close()
 
+            Else
+                检查键.Close()
             End If
         Catch ex As System.Exception
         End Try
@@ -588,6 +592,12 @@ Partial Public Class MainForm
         ' name.
         Me.XML.Load(My.Application.Info.DirectoryPath & My.Resources.相对地址_ConfigXML.Replace("$当前版本名称$", 当前版本名称))
     End Sub
+
+    '关闭旧注册表项并返回新项
+    Private Function 替换子键(ByVal 旧键 As Microsoft.Win32.RegistryKey, ByVal 新键 As Microsoft.Win32.RegistryKey) As Microsoft.Win32.RegistryKey
+        旧键.Close()
+        Return 新键
+    End Function
 
 
 #End Region
