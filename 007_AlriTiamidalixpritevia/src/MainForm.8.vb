@@ -266,6 +266,8 @@ Partial Public Class MainForm
             Dim M1 As New Region(rt)
             Dim M2 = New Region(多页面.当前页面.Bounds)
             M1.Xor(M2)
+            M2.Dispose()
+            M1.Translate(-Me.Left, -Me.Top)
             Me.Region = M1
         Catch ex As Exception
 
@@ -354,7 +356,8 @@ Partial Public Class MainForm
 
     End Function
     ''' <summary>
-    ''' Returns the first node whose ProcessNum matches. Returns Nothing when none matches.
+    ''' Returns the first node whose ProcessNum matches, or one without ProcessNum, whose failed read
+    ''' goes on into the If (LoadConfig finds its new entry this way). Returns Nothing when none matches.
     ''' </summary>
     Private Shared Function GetLinksByProcessNum(ByVal nProcessNum As Long, ByRef XMLHere As XmlDocument) As XmlNode
         For Each xnx As XmlNode In XMLHere.DocumentElement.GetElementsByTagName("LinksNow")(0).ChildNodes

@@ -22,10 +22,14 @@ Public Class 命令测试
         等待(1500)
         Assert.Equal("about:start", CStr(窗体.撤消关闭窗口ToolStripMenuItem.DropDownItems(0).Tag))
 
+        ' 窗口不在屏幕原点时，切换页面后窗体区域仍从窗口左上角算起
+        窗体.WindowState = FormWindowState.Normal
+        窗体.Location = New Point(60, 40)
         窗体.撤消最近关闭的窗口UToolStripMenuItem.PerformClick()
         等待(1500)
         Assert.Empty(窗体.撤消关闭窗口ToolStripMenuItem.DropDownItems)
         Assert.Contains("about:start", 正在打开的页面())
+        Assert.True(窗体.Region.IsVisible(5, 5))
     End Sub
 
     <Fact>
