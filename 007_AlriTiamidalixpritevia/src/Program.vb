@@ -75,7 +75,7 @@ Public Class 脚本执行器
             cps.ReferencedAssemblies.Add(obj)
         Next
         cr = cp.CompileAssemblyFromSource(cps, New String() {源代码})
-        If cr.Errors.Count > 0 Then
+        If cr.Errors.HasErrors Then
             For Each ce In cr.Errors
                 RaiseEvent 出现错误("编译错误：" & ce.ErrorText & vbCrLf, Nothing)
             Next
@@ -96,6 +96,7 @@ Public Class 脚本执行器
         Dim ctx As System.Xml.XmlParserContext
         Dim tmp As String
         Try
+            源代码 = ""
             引用列表 = New ArrayList
             _脚本设置 = New 脚本设置
             从配置文件中加载默认设置()
@@ -113,7 +114,7 @@ Public Class 脚本执行器
                         _脚本设置.默认脚本语言 = parser.GetAttribute("name")
                         If parser.AttributeCount = 2 Then
                             tmp = parser.GetAttribute("entryPoint")
-                            If tmp.Length > 0 Then
+                            If Not String.IsNullOrEmpty(tmp) Then
                                 _脚本设置.程序入口点 = tmp
                             End If
                         End If
@@ -167,6 +168,7 @@ Public Class 脚本执行器
             If 脚本代码.Length > 0 Then
                 Try
                     创建程序集生成器(脚本代码)
+                    If _程序集 Is Nothing Then Return False
                 Catch ex As Exception
                     RaiseEvent 出现错误("错误：脚本编译错误！", ex)
                     Return False
@@ -186,6 +188,7 @@ Public Class 脚本执行器
             If sr.Length > 0 Then
                 Try
                     创建程序集生成器(sr)
+                    If _程序集 Is Nothing Then Return False
                 Catch ex As Exception
                     RaiseEvent 出现错误("错误：脚本编译错误！", ex)
                     Return False

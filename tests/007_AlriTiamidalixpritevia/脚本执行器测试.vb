@@ -17,6 +17,9 @@ Public Class 脚本执行器测试
         Dim 执行器 As 脚本执行器 = 新执行器()
         Assert.True(执行器.从字符串加载脚本("<script><language name=""C#"" entryPoint=""相加"" /><scriptCode><![CDATA[public static class 脚本 { public static int 相加(int a, int b) { return a + b; } }]]></scriptCode></script>"))
         Assert.Equal(5, 执行器.运行脚本(Nothing, 2, 3))
+        ' 只有警告（未用的变量）的脚本照样加载
+        Assert.True(执行器.从字符串加载脚本("<script><language name=""C#"" entryPoint=""相减"" /><scriptCode><![CDATA[public static class 脚本 { public static int 相减(int a, int b) { int 未用; return a - b; } }]]></scriptCode></script>"))
+        Assert.Equal(-1, 执行器.运行脚本(Nothing, 2, 3))
         Assert.Empty(错误)
     End Sub
 
