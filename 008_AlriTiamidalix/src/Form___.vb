@@ -12,6 +12,7 @@ Public Shared Function Show(ByVal 信息 As String, ByRef 值 As String, Optiona
     If Show = Windows.Forms.DialogResult.OK Then
         值 = aForm.txt值.Text
     End If
+    aForm.Dispose()
 End Function
 
 
