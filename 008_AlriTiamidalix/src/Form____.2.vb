@@ -28,7 +28,7 @@ Friend Class Form添加文件
             ' FullPath joins node texts with backslashes, so it matches the folder path: a.txt
             ' under 根分类 > 图片 goes to Resource\根分类\图片\a.txt. An existing target file or no selected
             ' category ends in the catch, which shows the message and keeps the form open.
-            My.Computer.FileSystem.CopyFile(txtFile.Text, My.Application.Info.DirectoryPath & "\Resource\" & Tree.SelectedNode.FullPath & "\" & OpenFile.SafeFileName)
+            My.Computer.FileSystem.CopyFile(txtFile.Text, My.Application.Info.DirectoryPath & "\Resource\" & Tree.SelectedNode.FullPath & "\" & IO.Path.GetFileName(txtFile.Text))
             Modu.Form资源存档中心.刷新分类()
             公共扩展.Form信息框.Show("保存成功！", 0)
             Me.Close()
@@ -84,7 +84,7 @@ Friend Class Form添加文件
     Private Sub Button新建分类_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button新建分类.Click
         Dim Text As String
         Text = InputBox("新建分类名称：")
-        If Text <> "" Then
+        If Text <> "" AndAlso Tree.SelectedNode IsNot Nothing Then
             ' The new folder goes under the selected category and is added as a child node without
             ' rereading the tree.
             If IO.Directory.Exists(My.Application.Info.DirectoryPath & "\Resource\" & Tree.SelectedNode.FullPath & "\" & Text) = False Then
