@@ -152,6 +152,7 @@ Friend Class Form资源存档中心
         ' The form is TopMost, so it is hidden while the input box is open and shown again
         ' afterwards.
         Me.Hide()
+        Try
         If Form输入框.Show("新建分类名称：", Path, 0) = Windows.Forms.DialogResult.OK Then
             If Path <> "" Then
                 ' The new folder goes under the selected node, e.g. Resource\根分类\Notes.
@@ -167,7 +168,11 @@ Friend Class Form资源存档中心
                 AlriTia.midalix.浏览器.扩展部件.公共扩展.Form信息框.Show("分类名称不能为空！", 0)
             End If
         End If
-        Me.Show()
+        Catch ex As Exception
+            AlriTia.midalix.浏览器.扩展部件.公共扩展.Form信息框.Show(ex.Message, 0)
+        Finally
+            Me.Show()
+        End Try
     End Sub
 
 #Region ":读取分类（递归函数）"
@@ -199,13 +204,13 @@ Friend Class Form资源存档中心
                 If AlriTia.midalix.浏览器.扩展部件.公共扩展.Form信息框.Show("再次确认要永久删除分类吗？", 4) = Windows.Forms.DialogResult.Yes Then
                     Dim DirectoryInfo As New System.IO.DirectoryInfo(My.Application.Info.DirectoryPath & "\Resource\" & Tree.SelectedNode.FullPath & "\")
                     ' Deletes the folder and everything in it. The node is removed only if this
-                    ' succeeds; errors are ignored silently.
+                    ' succeeds; errors are shown to the user.
                     DirectoryInfo.Delete(True)
                     Tree.SelectedNode.Remove()
                 End If
             End If
         Catch ex As Exception
-
+            AlriTia.midalix.浏览器.扩展部件.公共扩展.Form信息框.Show(ex.Message, 0)
         End Try
     End Sub
 
@@ -223,7 +228,7 @@ Friend Class Form资源存档中心
                 列表框.Remove(列表框.SelectedItem)
             End If
         Catch ex As Exception
-
+            AlriTia.midalix.浏览器.扩展部件.公共扩展.Form信息框.Show(ex.Message, 0)
         End Try
     End Sub
 
@@ -280,7 +285,9 @@ Friend Class Form资源存档中心
     ''' Opens the selected item, as a double-click does.
     ''' </summary>
     Private Sub 打开OToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 打开OToolStripMenuItem.Click
-        列表框_DoubleClick(列表框.SelectedItem, Nothing)
+        If 列表框.SelectedItem IsNot Nothing Then
+            列表框_DoubleClick(列表框.SelectedItem, Nothing)
+        End If
     End Sub
 
     Private Sub 高级自定义ToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 高级自定义ToolStripButton.Click
