@@ -21,6 +21,7 @@ Module ModuDownload
             fs = New System.IO.FileStream(sFile, System.IO.FileMode.Create)    '创建一个新文件
             sLeng = 0
         End If
+        Dim WebS As System.IO.Stream = Nothing
         Try
             Dim Req As Net.HttpWebRequest
 
@@ -34,7 +35,7 @@ Module ModuDownload
                 Req.AddRange(CInt(sLeng))
             End If
             '获取请求的响应。
-            Dim WebS As System.IO.Stream = Req.GetResponse.GetResponseStream() '取得响应流
+            WebS = Req.GetResponse.GetResponseStream() '取得响应流
             '创建缓冲区
             Dim by(512) As Byte
             '实际收到字节数
@@ -52,6 +53,7 @@ Module ModuDownload
             MsgBox("下载完成")
         Catch ex As Exception
             fs.Close() '关闭输入流
+            If WebS IsNot Nothing Then WebS.Close()   '关闭WEB流
             MsgBox("下载过程中出现错误:" + ex.ToString())
         End Try
     End Sub
