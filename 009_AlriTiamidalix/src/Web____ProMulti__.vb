@@ -71,8 +71,12 @@ Partial Public Class Web浏览器页面窗体
         Catch ex As Exception
         End Try
 
-        ' These flags are only ever set here. Apart from ClickA above, they stay True until
-        ' BodyRightClick_Closing clears them.
+        ' These flags are only ever set here. Apart from ClickA above, they are cleared first so
+        ' they describe this click alone, and BodyRightClick_Closing clears them as well.
+        ClickImg = False
+        ClickArea = False
+        ClickObject = False
+        ClickText = False
         Try
             If 当前进入元素.TagName.ToLower = "img" Then
                 ClickImg = True
@@ -523,8 +527,9 @@ Partial Public Class Web浏览器页面窗体
     Friend ReadOnly Property DocumentHtml() As String
         Get
             Try
-                Dim 对象 As IO.StreamReader = New System.IO.StreamReader(Web浏览器.DocumentStream, System.Text.Encoding.GetEncoding(Web浏览器.Document.Encoding))
-                Return 对象.ReadToEnd()
+                Using 对象 As IO.StreamReader = New System.IO.StreamReader(Web浏览器.DocumentStream, System.Text.Encoding.GetEncoding(Web浏览器.Document.Encoding))
+                    Return 对象.ReadToEnd()
+                End Using
             Catch ex As Exception
                 Return ""
             End Try
@@ -628,7 +633,7 @@ Partial Public Class Web浏览器页面窗体
                 ' outer Catch then leaves the submenu empty.
                 Dim 扩展菜单项目Key As Microsoft.Win32.RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Internet Explorer\MenuExt")
                 Dim 扩展菜单项目 As String
-                Dim Key As Microsoft.Win32.RegistryKey
+                Dim Key As Microsoft.Win32.RegistryKey = Nothing
                 Dim Contexts As String
                 Dim Url As String
                 Dim 菜单项 As ToolStripMenuItem
@@ -666,8 +671,11 @@ Partial Public Class Web浏览器页面窗体
                             菜单项.Visible = ((Contexts And 1) = 1)
                         End If
                     Catch ex As Exception
+                    Finally
+                        If Key IsNot Nothing Then Key.Close()
                     End Try
                 Next
+                扩展菜单项目Key.Close()
             End If
             菜单样式设置(扩展功能ToolStripMenuItem, False)
 
