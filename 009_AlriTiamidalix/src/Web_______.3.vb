@@ -140,7 +140,9 @@ Partial Public Class Web浏览器页面窗体
         Dim bc As Brush = pc.Brush
 
         If TypeOf sender Is ToolStripSeparator Then
-            e.Graphics.FillRectangle(New Pen(主背景色).Brush, e.ClipRectangle)
+            Using 底色刷 As New SolidBrush(主背景色)
+                e.Graphics.FillRectangle(底色刷, e.ClipRectangle)
+            End Using
             e.Graphics.FillRectangle(bc, New RectangleF(-9, 0, 31, 24))
             e.Graphics.FillRectangle(bc, New RectangleF(28, e.ClipRectangle.Height / 2, e.ClipRectangle.Width - 24, 1))
         Else
@@ -165,6 +167,8 @@ Partial Public Class Web浏览器页面窗体
                 End Try
             End If
         End If
+        bc.Dispose()
+        pc.Dispose()
 
 
     End Sub
