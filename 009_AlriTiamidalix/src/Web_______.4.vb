@@ -36,10 +36,15 @@ Partial Public Class Web浏览器页面窗体
         Public ReadOnly Property button() As Integer Implements IHTMLEventObj.button
 
             Get
-                ' This returns the raw MouseButtons flag value. For example, Left gives
-                ' 1048576 (&H100000), Left plus Right gives 3145728 (&H300000), and None gives
-                ' 0.
-                Return CInt(Me.当前HtmlElementEventArgs.MouseButtonsPressed)
+                ' This maps the MouseButtons flags to script button values. For example, Left
+                ' gives 1, Right gives 2, Middle gives 4, Left plus Right gives 3, and None
+                ' gives 0.
+                Dim pressed As MouseButtons = Me.当前HtmlElementEventArgs.MouseButtonsPressed
+                Dim result As Integer = 0
+                If (pressed And MouseButtons.Left) <> 0 Then result = result Or 1
+                If (pressed And MouseButtons.Right) <> 0 Then result = result Or 2
+                If (pressed And MouseButtons.Middle) <> 0 Then result = result Or 4
+                Return result
             End Get
 
         End Property
@@ -86,7 +91,8 @@ Partial Public Class Web浏览器页面窗体
 
             Get
                 ' Reading DomElement needs a FromElement. When FromElement is Nothing, this
-                ' line raises NullReferenceException.
+                ' returns Nothing.
+                If Me.当前HtmlElementEventArgs.FromElement Is Nothing Then Return Nothing
                 Return CType(Me.当前HtmlElementEventArgs.FromElement.DomElement, IHTMLElement)
             End Get
 
@@ -153,10 +159,8 @@ Partial Public Class Web浏览器页面窗体
         Public ReadOnly Property screenX() As Integer Implements IHTMLEventObj.screenX
 
             Get
-                ' This takes the bounds of the display that contains point (0,0), not anything
-                ' from the event arguments. The value is therefore the same for every event,
-                ' and because the primary display starts at (0,0) it is normally 0.
-                Return (Screen.FromPoint(New Point(0, 0)).Bounds.X)
+                ' This takes the pointer's current position in screen coordinates.
+                Return Cursor.Position.X
             End Get
 
         End Property
@@ -164,8 +168,8 @@ Partial Public Class Web浏览器页面窗体
         Public ReadOnly Property screenY() As Integer Implements IHTMLEventObj.screenY
 
             Get
-                ' This works the same way as screenX, using the Y of that display's bounds.
-                Return (Screen.FromPoint(New Point(0, 0)).Bounds.Y)
+                ' This works the same way as screenX, using the Y of the pointer's position.
+                Return Cursor.Position.Y
             End Get
 
         End Property
@@ -443,7 +447,7 @@ Partial Public Class Web浏览器页面窗体
         ''' <param name="lFlags">具有下列值的标识。<br/><br/>01：以区分大小写的搜索检索与给定名称完全匹配的属性名称。<br/><br/>02：请按照给定名称检索属性，不考虑大小写，而保持 all 集合中的原有属性。<br/><br/>04：属性以小写还是大写的形式返回，取决于浏览器的文档模式。</param>
         ''' <returns></returns>
         Public Function removeAttribute(strAttributeName As String, Optional lFlags As Integer = 1) As Boolean Implements IHTMLEventObj2.removeAttribute
-            Return "备用"
+            Return False
         End Function
 
         Public Property repeat() As Boolean Implements IHTMLEventObj2.repeat
