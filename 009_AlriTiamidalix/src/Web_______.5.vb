@@ -917,14 +917,15 @@ Partial Public Class Web浏览器页面窗体
 
         ''' <summary>
         ''' Every read builds a new wrapper, so two reads never return the same object and an Is
-        ''' comparison between them is False. The result is never Nothing. At the top of the tree
-        ''' the wrapped parent is Nothing, and the first member used on that wrapper throws
-        ''' NullReferenceException. Only this member wraps its result; offsetParent, parentTextEdit
+        ''' comparison between them is False. At the top of the tree the parent is Nothing and
+        ''' Nothing is returned. Only this member wraps its result; offsetParent, parentTextEdit
         ''' and the other element-returning members hand back the raw page object.
         ''' </summary>
         Public ReadOnly Property parentElement As mshtml.IHTMLElement Implements mshtml.IHTMLElement.parentElement
             Get
-                Return New priteviaElement扩展对象(_element.parentElement)
+                Dim p As mshtml.IHTMLElement = _element.parentElement
+                If p Is Nothing Then Return Nothing
+                Return New priteviaElement扩展对象(p)
             End Get
         End Property
 
