@@ -53,7 +53,11 @@ Public Class 页面窗体
     End Sub
 
     Private Sub Timer终结延时器_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles Timer终结延时器.Elapsed
-        Me.Close()
+        Try
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
+        Catch ex As Exception
+
+        End Try
     End Sub
 
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
@@ -154,6 +158,8 @@ Public Class 页面窗体
             ' close.
             Timer状态更改器.Stop()
             Timer状态更改器.Dispose()
+            Timer终结延时器.Stop()
+            Timer终结延时器.Dispose()
         Catch ex As Exception
 
         End Try
