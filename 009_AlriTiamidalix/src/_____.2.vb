@@ -295,12 +295,14 @@ Public Class 页标签控件
         Try
             g = 标签文字.CreateGraphics
         Catch ex As Exception
+            GP.Dispose()
             Exit Sub
         End Try
 
         Try
-            Dim LB As New LinearGradientBrush(p色彩方案.PointA, p色彩方案.PointB, p色彩方案.ColorA, p色彩方案.ColorB)
-            g.FillRectangle(LB, 标签文字.DisplayRectangle)
+            Using LB As New LinearGradientBrush(p色彩方案.PointA, p色彩方案.PointB, p色彩方案.ColorA, p色彩方案.ColorB)
+                g.FillRectangle(LB, 标签文字.DisplayRectangle)
+            End Using
             If _显示图标 Then
                 ' The icon is vertically centered and nudged up one pixel. With Height 23,
                 ' CInt(3.5) rounds to 4, minus 1 gives y = 3. The text then starts at x = Height -
@@ -333,10 +335,14 @@ Public Class 页标签控件
                     .AddLine(Me.Width - 1, 7, Me.Width - 1, Me.Height)
                 End If
             End With
-            g.DrawPath(New Pen(标签栏边框色), GP)
+            Using borderPen As New Pen(标签栏边框色)
+                g.DrawPath(borderPen, GP)
+            End Using
         Catch ex As Exception
 
         End Try
+        GP.Dispose()
+        g.Dispose()
     End Sub
     ''' <summary>
     ''' Painting is skipped while the owning bar has 挂起布局 set. A tab with no owning bar always
