@@ -329,7 +329,7 @@ Friend Class 标签栏控件
             ' share the free width equally and the last one takes whatever is left. With Width
             ' 609, button 23, menu 38 at Left 0 and 3 tabs, 548/3 rounds to 183, so the tabs sit
             ' at 38, 221 and 404, and the last one is 609-23-404 = 182 wide.
-            If 标签集合.Count * 153 >= Me.Width - cmd新增页面.Width Then
+            If 标签集合.Count * 153 >= Me.Width - cmd新增页面.Width - 标签栏菜单.Width - 标签栏菜单.Left Then
                 ' The "/" here is floating division and the result is rounded into the Integer, so
                 ' the last tab can end up one pixel wider or narrower than the others.
                 i标签宽度 = (Me.Width - Me.cmd新增页面.Width - 标签栏菜单.Width - 标签栏菜单.Left) / 标签集合.Count
@@ -427,6 +427,7 @@ Friend Class 标签栏控件
                 .标签鼠标移动色渐变尾色 = Me.标签鼠标移动色渐变尾色
                 .标签按下色渐变头色 = Me.标签按下色渐变头色
                 .标签按下色渐变尾色 = Me.标签按下色渐变尾色
+                .标签栏边框色 = Me.标签栏边框色
                 .所属标签栏 = Me._所属标签栏
             End With
             Add = a标签
@@ -561,19 +562,21 @@ Friend Class 标签栏控件
     Private Sub PanelLine_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PanelLine.Paint
         ' The top line leaves a gap under the selected tab so that it looks open toward the page.
         ' When tabs exist but none is selected, no top line is drawn.
-        If 标签集合.Count > 0 Then
-            '绘制Line左边的部分
-            If 标签集合.当前标签 IsNot Nothing Then '<>null表示有标签处于选中状态
-                ''画出该标签左边的边框
-                e.Graphics.DrawLine(New Pen(标签栏边框色), 0, 0, 标签集合.当前标签.Left - 1, 0)
-                ''画出该标签右边的边框
-                e.Graphics.DrawLine(New Pen(标签栏边框色), 标签集合.当前标签.Right, 0, PanelLine.Width, 0)
+        Using 边框笔 As New Pen(标签栏边框色)
+            If 标签集合.Count > 0 Then
+                '绘制Line左边的部分
+                If 标签集合.当前标签 IsNot Nothing Then '<>null表示有标签处于选中状态
+                    ''画出该标签左边的边框
+                    e.Graphics.DrawLine(边框笔, 0, 0, 标签集合.当前标签.Left - 1, 0)
+                    ''画出该标签右边的边框
+                    e.Graphics.DrawLine(边框笔, 标签集合.当前标签.Right, 0, PanelLine.Width, 0)
+                End If
+            Else '标签集合 =0时
+                e.Graphics.DrawLine(边框笔, 0, 0, PanelLine.Width, 0)
             End If
-        Else '标签集合 =0时
-            e.Graphics.DrawLine(New Pen(标签栏边框色), 0, 0, PanelLine.Width, 0)
-        End If
-        ' The bottom line is always drawn, whatever the tab state.
-        e.Graphics.DrawLine(New Pen(标签栏边框色), 0, PanelLine.Height - 1, PanelLine.Width, PanelLine.Height - 1)
+            ' The bottom line is always drawn, whatever the tab state.
+            e.Graphics.DrawLine(边框笔, 0, PanelLine.Height - 1, PanelLine.Width, PanelLine.Height - 1)
+        End Using
     End Sub
 End Class
 #End Region

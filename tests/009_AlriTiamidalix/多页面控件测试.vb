@@ -91,6 +91,18 @@ Public Class 多页面控件测试
     End Sub
 
     <Fact>
+    Public Sub 标签放不下时平分宽度_新页面按钮留在栏内()
+        Dim 栏 = 多页面.标签栏
+        ' 五个 153 宽的标签只在不算左边菜单时放得下
+        窗体.ClientSize = New Size(5 * 153 + 栏.cmd新增页面.Width + 栏.标签栏菜单.Right - 10, 600)
+        等待(Function() 栏.Width = 窗体.ClientSize.Width)
+        For i = 1 To 5
+            多页面.Add页面("", "about:blank", True)
+        Next
+        Assert.Equal(栏.Width, 栏.cmd新增页面.Right)
+    End Sub
+
+    <Fact>
     Public Sub 插件不生成控件时不留页面也不挂起()
         Dim 页面 = 多页面.Add页面("", "app://test/无控件", True)
 
