@@ -123,6 +123,7 @@ Class 背景页面窗体
         页面渐变背景Rect.Y = Const_顶部渐变区Height
         页面渐变背景Rect.Width = DisplayRectangle.Width
         页面渐变背景Rect.Height = DisplayRectangle.Height
+        If 页面渐变笔刷 IsNot Nothing Then 页面渐变笔刷.Dispose()
         页面渐变笔刷 = New Drawing2D.LinearGradientBrush(New Point(0, 158), New Point(0, DisplayRectangle.Height), Color.FromArgb(255, 21, 112, 188), Color.FromArgb(180, 212, 229, 243))
     End Sub
     ''' <summary>
@@ -163,6 +164,7 @@ Class 背景页面窗体
         With Panel图片
             ' Cases match on tab Text, so renaming a tab needs the same change here. A missing
             ' picture throws, because nothing here catches it.
+            Dim 旧图片 As Image = .BackgroundImage
             Select Case Tabs.TabPages(Tabs.SelectedIndex).Text
 
                 Case "关于"
@@ -202,6 +204,7 @@ Class 背景页面窗体
                     .BackgroundImage = Image.FromFile(My.Application.Info.DirectoryPath & "\System\Introduction\意见建议.jpg")
                     '意见建议的介绍插图
             End Select
+            If 旧图片 IsNot Nothing AndAlso 旧图片 IsNot .BackgroundImage Then 旧图片.Dispose()
         End With
     End Sub
 
