@@ -22,7 +22,18 @@ Friend Class 应用程序页面窗体
         End Get
         Set(ByVal value As Windows.Forms.Control)
             ' The old control is removed before the new one is added.
+            Dim old As Windows.Forms.Control = _应用程序控件
             Me.Controls.Remove(_应用程序控件)
+            If Not old Is Nothing AndAlso Not old Is value Then
+                Dim otemp As 聚星飞华控件接口基 = old
+                If TypeOf otemp Is 聚星飞华控件接口Version_1_0 Then
+                    RemoveHandler CType(otemp, 聚星飞华控件接口Version_1_0).关闭本页面, AddressOf 应用程序页面窗体_关闭本页面
+                    RemoveHandler CType(otemp, 聚星飞华控件接口Version_1_0).更新页面地址, AddressOf 应用程序页面窗体_更新页面地址
+                Else
+                    RemoveHandler otemp.关闭本页面, AddressOf 应用程序页面窗体_关闭本页面
+                End If
+                old.Dispose()
+            End If
             _应用程序控件 = value
             Dim ctemp As 聚星飞华控件接口基 = _应用程序控件
             ' Version 1.0 controls also report address changes. Base controls only request
