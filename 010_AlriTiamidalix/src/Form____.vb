@@ -105,8 +105,11 @@ Partial Friend Class Form显示词意
         gjx.AddLine(0, Me.Height - 15, 0, 15)
         ' The region clips the window to the rounded outline. With a width of 120, the top edge
         ' runs from 15 to 105, joining the two arc ends.
+        Dim 旧区域 As Region = Me.Region
         Me.Region = New Region(gjx)
+        If 旧区域 IsNot Nothing Then 旧区域.Dispose()
 
+        If g IsNot Nothing Then g.Dispose()
         g = Me.CreateGraphics()
         g.Clear(Color.LightYellow)
 
@@ -118,6 +121,8 @@ Partial Friend Class Form显示词意
         g.DrawArc(huabT, Me.Width - 圆角直径 - ltyb, Me.Height - 圆角直径 - ltyb, 圆角直径, 圆角直径, 0, 90)
         g.DrawLine(huabT, Me.Width - 15, Me.Height - ltyb, 15, Me.Height - ltyb)
         g.DrawArc(huabT, ltyb, Me.Height - 圆角直径 - ltyb, 圆角直径, 圆角直径, 90, 90)
+        huabT.Dispose()
+        gjx.Dispose()
     End Sub
 
     ''' <summary>
@@ -133,7 +138,7 @@ Partial Friend Class Form显示词意
         If DirectCast(主窗体, Form).WindowState = FormWindowState.Minimized Then
             DirectCast(主窗体, Form).WindowState = FormWindowState.Maximized
         End If
-        主窗体.打开新页面("http://dict.youdao.com/search?q=" & 单词.Text & "&ue=utf8&keyfrom=dict.index", True, "")
+        主窗体.打开新页面("http://dict.youdao.com/search?q=" & Uri.EscapeDataString(单词.Text) & "&ue=utf8&keyfrom=dict.index", True, "")
         Me.Close()
     End Sub
 
