@@ -49,4 +49,24 @@ Public Class Html测试
         Assert.Contains("<!-- 说明 -->", 外部代码)
         Assert.Contains("<a href=""b.htm"">", 外部代码)
     End Sub
+
+    <Fact>
+    Public Sub 未加引号的属性值和文本里的小于号都能读完()
+        Dim 文档 As New HTML文档
+        Dim 读入 As New Threading.Thread(Sub() 文档.加载Html源码("<p>1 < 2<a href=x>链</a></p>"))
+        读入.IsBackground = True
+        读入.Start()
+        Assert.True(读入.Join(5000))
+        Dim a As HTML节点 = 文档.首节点("a")
+        Assert.Equal("x", CType(a.属性集(0), HTML属性).值)
+        Assert.Contains("< 2", 文档.首节点.内部代码)
+    End Sub
+
+    <Fact>
+    Public Sub 设置内部代码换掉原有的子节点()
+        Dim 文档 As New HTML文档
+        文档.加载Html源码("<div><p>旧</p></div>")
+        文档.首节点.内部代码 = "<b>新</b>"
+        Assert.Equal("b", Assert.Single(文档.首节点.子节点集.Cast(Of HTML节点)).名称)
+    End Sub
 End Class

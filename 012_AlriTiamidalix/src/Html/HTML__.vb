@@ -185,12 +185,13 @@ Namespace Html
             End Get
             Set(ByVal value As String)
                 ' Setting code on an attribute is ignored. On other non-text nodes the code is
-                ' parsed and the result is appended as children.
+                ' parsed and the result replaces the existing children.
                 If TypeOf Me Is HTML文本 Then
                     CType(Me, HTML文本).值 = value
                 ElseIf TypeOf Me Is HTML属性 Then
                     Return
                 Else
+                    除移所有()
                     解析(value)
                 End If
 
@@ -260,7 +261,7 @@ Namespace Html
             End If
 
             属性集 = 获取属性集合(获取整个标记头(e.被选中的节点数据.节点))
-            ' A text chunk holds no "<", so its header and dictionary are empty. This means 属性集,
+            ' A text chunk has no tag name, so its dictionary is empty. This means 属性集,
             ' which is Nothing for non-elements, is never touched.
             For Each KV In 属性集
                 节点附加对象.属性集.追加属性(所属文档.创建属性(KV.Key, KV.Value, True))
@@ -404,7 +405,7 @@ Namespace Html
 
             ' Attribute scanning starts at name length + 2, the 1-based position just after
             ' "<name". For "<a href=x>" that is 3.
-            If 标记名称 = "!--" Then Return 属性集合 '注释节点没有属性集
+            If 标记名称 = "!--" OrElse 标记名称 = "" Then Return 属性集合 '注释节点没有属性集
             开始位置 = 标记名称.Length + 2
             一个属性 = 获取一个属性(一个完整标记头, 开始位置)
             ' Stops on the first empty key. For a duplicate name, Add throws ArgumentException,
@@ -472,11 +473,11 @@ Namespace Html
                         If 当前字符 = """" Then
                             If 属性名左引号已出现 Then 属性名左引号已出现 = False
                         End If
-                        If 字符是否空位(当前字符) AndAlso Not 属性名左引号已出现 Then
+                        If (字符是否空位(当前字符) OrElse 当前字符 = ">") AndAlso Not 属性名左引号已出现 Then
                         ElseIf 当前字符 <> """" Then
                             Continue For
                         End If
-                        ' A value ends at its closing quote, or at whitespace when unquoted. Its
+                        ' A value ends at its closing quote, or at whitespace or ">" when unquoted. Its
                         ' last 1-based position is one before that character.
                         If 属性值起始标记 AndAlso Not 检查到属性范围 Then 检查到属性范围 = True : 属性值结束位置 = 当前字符位置 - 1 : 开始位置 = 当前字符位置 + 1 : Exit For
                     End If
@@ -553,6 +554,7 @@ Namespace Html
 
             If 标记名称 = "" Then '文本
                 Dim tpos As Integer = InStr(WholeStr, "<") - 1
+                If tpos = 0 Then tpos = InStr(2, WholeStr, "<") - 1
                 If tpos >= 0 Then
                     Return WholeStr.Substring(0, tpos)
                 Else
