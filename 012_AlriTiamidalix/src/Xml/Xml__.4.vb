@@ -170,7 +170,7 @@ Namespace Xml
             Dim 成功匹配到起始部分 As Boolean = False
             ' Source shorter than "<?xml?>" (7 characters) is treated as having no declaration.
             If 源码.Length >= "<?xml?>".Length Then
-                ' Each "<?" moves the start. The first "<" not followed by "?" ends the scan.
+                ' The first "<?" sets the start and ends the scan. A "<" not followed by "?" also ends it.
                 For 计数 As Integer = 0 To 源码.Length - 1
                     Dim 单个字符 As String = 源码.Substring(计数, 1)
                     '查找文档声明的开始部分：<?，表示Xml处理指令
@@ -179,6 +179,7 @@ Namespace Xml
                             '到此说明存在文档声明，没有继续往下则说明没有文档声明
                             成功匹配到起始部分 = True
                             搜索起始位置 = 计数
+                            Exit For
                         Else
                             '不存在文档声明（文档类型定义）后退出
                             Exit For
