@@ -104,6 +104,9 @@ Namespace 公共
                     ' Pairs with the root on iStack, so both stacks always have equal height.
                     iIndexCounter.Push(0)
                 End If
+            Else
+                iStack.Push(New 遍历树选中节点事件参数.节点数据(_根节点, Nothing))
+                iIndexCounter.Push(0)
             End If
             GoTo checkLayer
 nextLayer:
@@ -356,11 +359,15 @@ checkLayer:
         ''' <returns></returns>
         ''' <remarks></remarks>
         Public Function 获取文件扩展名(ByVal Url As String) As String
-            ' Returns the text after the last dot, so "page.html" gives "html". The result is
-            ' empty when Url is empty, ends in a dot or has no dot. A Nothing Url fails here.
+            ' Returns the text after the last dot of the last path segment, ignoring any query or
+            ' fragment, so "page.html" gives "html". The result is empty when that segment is
+            ' empty, ends in a dot or has no dot. A Nothing Url fails here.
+            Dim q As Int32 = Url.IndexOfAny(New Char() {"?"c, "#"c})
+            If q >= 0 Then Url = Url.Substring(0, q)
             Dim u As Int32 = Url.Length
             If u > 0 AndAlso Not Url.Substring(u - 1, 1) = "." Then
                 For i As Int32 = u - 1 To 0 Step -1
+                    If Url.Substring(i, 1) = "/" Then Exit For
                     If Url.Substring(i, 1) = "." Then
                         Return Url.Substring(i + 1)
                     End If
