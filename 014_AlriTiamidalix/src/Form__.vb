@@ -4,12 +4,13 @@ Partial Class Form提醒
     ''' for every type except "系统".
     ''' </summary>
     Friend Shared Shadows Function Show(ByVal 信息 As String, ByVal 类型 As String) As DialogResult
-        Dim ff As New Form提醒
+        Using ff As New Form提醒
         ff.lbl内容.Text = 信息
         If 类型 <> "系统" Then
             ff.Check不再提醒该内容.Checked = True
         End If
         Return ff.ShowDialog()
+        End Using
     End Function
     ''' <summary>
     ''' Any close that did not set Yes reports No.
