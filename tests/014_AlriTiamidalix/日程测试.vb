@@ -86,7 +86,9 @@ Public Class 日程测试
     Public Sub 结束和删除改变管理器的列表()
         控制器.显示Form日程管理(主窗体)
         Dim 管理 = 日程控制器.Form日程管理
+        ' 像用户点选那样选中日程所在的那天（SetDate 不引发 DateSelected）
         管理.日历.SetDate(New Date(2026, 12, 15))
+        测试主窗体.引发(管理.日历, "OnDateSelected", New DateRangeEventArgs(New Date(2026, 12, 15), New Date(2026, 12, 15)))
         Dim 项 As Control = 管理.列表框.Controls(0)
         测试主窗体.引发(项, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0))
 
