@@ -47,8 +47,7 @@ Partial Public Class MainForm
     ''' 225, 111, 0).
     ''' </summary>
     Private Function 反色刷(ByVal 主色 As Color) As Brush
-        Dim 反色 As New SolidBrush(System.Drawing.Color.FromArgb(主色.A, 255 - 主色.R, 255 - 主色.G, 255 - 主色.B))
-        Return 反色
+        Return New SolidBrush(System.Drawing.Color.FromArgb(主色.A, 255 - 主色.R, 255 - 主色.G, 255 - 主色.B))
     End Function
 
     Private Sub Tool提建议_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Tool提建议.Paint
