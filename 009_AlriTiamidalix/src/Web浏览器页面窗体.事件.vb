@@ -32,8 +32,6 @@ Partial Public Class Web浏览器页面窗体
 
     Private Sub Web浏览器页面窗体_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Try
-            Timer终结延时器.Stop()
-            Timer终结延时器.Dispose()
             If 弹出窗口辅助计时器 IsNot Nothing Then
                 弹出窗口辅助计时器.Dispose()
             End If
