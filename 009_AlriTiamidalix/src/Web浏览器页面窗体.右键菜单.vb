@@ -136,8 +136,7 @@ Partial Public Class Web浏览器页面窗体
 
     Private Sub 画菜单背景(ByVal sender As Object, ByVal e As PaintEventArgs)
 
-        Dim pc As New Pen(菜单辅色)
-        Dim bc As Brush = pc.Brush
+        Using bc As New SolidBrush(菜单辅色)
 
         If TypeOf sender Is ToolStripSeparator Then
             Using 底色刷 As New SolidBrush(主背景色)
@@ -167,8 +166,7 @@ Partial Public Class Web浏览器页面窗体
                 End Try
             End If
         End If
-        bc.Dispose()
-        pc.Dispose()
+        End Using
 
 
     End Sub
