@@ -53,12 +53,13 @@ Friend Class 界面页窗口
                 竖滚动条.大步长 = Math.Max(1, 竖滚动条.MaxValue / 10)
             Else
                 竖滚动条.Visible = False
+                竖滚动条.Value = 0
             End If
 
             ' Maps the scroll value to a pixel shift of the overflow. Example: content bottom
             ' 600, page height 400, Value 50, MaxValue 100 gives -100, so children draw 100
             ' pixels higher.
-            Top偏移 = If(BottomMax > Height, (0 - (BottomMax - Height)) * 竖滚动条.Value / 竖滚动条.MaxValue, 0)
+            Top偏移 = (0 - (BottomMax - Height)) * 竖滚动条.Value / 竖滚动条.MaxValue
 
             '修改如下:
             For Each obj As 逻辑控件 In 子控件集
