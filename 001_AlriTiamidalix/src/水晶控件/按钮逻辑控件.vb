@@ -38,9 +38,8 @@ Friend Class 按钮逻辑控件
         End Get
         Set(ByVal value As Color)
             MyBase.ForeColor = value
-            Dim 旧画刷 As Brush = Me.pForeColorBrush
+            If Me.pForeColorBrush IsNot Nothing Then Me.pForeColorBrush.Dispose()
             Me.pForeColorBrush = New SolidBrush(MyBase.ForeColor)
-            If 旧画刷 IsNot Nothing Then 旧画刷.Dispose()
         End Set
     End Property
     ''' <summary>
