@@ -199,7 +199,7 @@ Partial Public Class MainForm
     Private Sub TimerIcon_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerIcon.Tick
         ' Static keeps the frame index between ticks. It cycles 0 to 8 over the icons a to i.
         Static Num As Integer = 0
-        Static 上一图标 As Icon = Nothing
+        Dim 上一图标 As Icon = Me.Icon
 
         Try
             Select Case Num
@@ -224,8 +224,7 @@ Partial Public Class MainForm
                     ' Set to -1 so the increment below wraps the index back to 0.
                     Num = -1
             End Select
-            If 上一图标 IsNot Nothing AndAlso 上一图标 IsNot Me.Icon Then 上一图标.Dispose()
-            上一图标 = Me.Icon
+            If 上一图标 IsNot Me.Icon Then 上一图标.Dispose()
         Catch ex As Exception
 
         End Try
