@@ -188,12 +188,13 @@ Namespace Xml
             End Get
             Set(ByVal Value As String)
                 ' Setting inner code on an attribute does nothing. For other nodes the parsed
-                ' nodes are appended to the existing children, which are not removed first.
+                ' nodes replace the existing children.
                 If TypeOf Me Is Xml文本 Then
                     CType(Me, Xml文本).值 = Value
                 ElseIf TypeOf Me Is Xml属性 Then
 
                 Else
+                    除移所有()
                     解析(Value)
                 End If
             End Set
@@ -229,9 +230,9 @@ Namespace Xml
             内部内容 = 获取内部内容(e.当前节点)
             子节点 = ""
 
-            ' Each pass cuts the first occurrence of the extracted piece. Tags are extracted
-            ' before any text, so text that came before a tag is taken last and ends up after it
-            ' in the child order. An all-whitespace remainder ends the loop.
+            ' Each pass cuts the first occurrence of the extracted piece, text before a tag
+            ' first, so the children keep the source order. An all-whitespace remainder ends
+            ' the loop.
             While Not 字符串完全由空位组成(内部内容)      '迭代
                 子节点 = 获取一个完整标记内容(内部内容, 正在处理位置)
                 子节点集.Add(子节点)
@@ -442,10 +443,9 @@ Namespace Xml
                 Dim 属性 As KeyValuePair(Of String, String)
 
                 属性 = 获取一个属性(一个完整标记头, 开始查属性的位置)
-                ' An empty key ends the loop; a repeated attribute name makes Dictionary.Add throw
-                ' ArgumentException.
+                ' An empty key ends the loop; of a repeated attribute name the first value is kept.
                 While 属性.Key <> ""
-                    结果.Add(属性.Key, 属性.Value)
+                    If Not 结果.ContainsKey(属性.Key) Then 结果.Add(属性.Key, 属性.Value)
                     属性 = 获取一个属性(一个完整标记头, 开始查属性的位置)
                 End While
             End If
@@ -515,11 +515,14 @@ Namespace Xml
                         If 正在处理字符 = """" Then
                             If 遇到过双引号 Then
                                 遇到过双引号 = False
+                                ' An empty quoted value ("") ends at its closing quote.
+                                If 遇到过第等号 AndAlso 遇到过空位 = False Then 遇到过空位 = True : 属性值开始位置 = i
                             End If
                         End If
 
 
-                        If 字符是否空位(正在处理字符) AndAlso 遇到过双引号 = False Then
+                        ' An unquoted value ends at whitespace or at the '>' of the tag.
+                        If (字符是否空位(正在处理字符) OrElse 正在处理字符 = ">") AndAlso 遇到过双引号 = False Then
                         Else
                             If 正在处理字符 = """" Then
 
@@ -541,6 +544,8 @@ Namespace Xml
                 End If
 
             Next
+            ' A pair with no end found takes the rest of the header, so the next call finds no name.
+            If 遇到过第二双引号 = False Then 开始位置 = 一个完整标记头.Length + 1
 
             属性名称 = 获取两个位置之间的字符串(一个完整标记头, 属性名称开始位置 - 1, 属性名称结束位置 + 1)
             属性值 = 获取两个位置之间的字符串(一个完整标记头, 属性值开始位置 - 1, 属性值结束位置 + 1)
@@ -614,6 +619,10 @@ Namespace Xml
 
             Dim 处于标记尾的位置 As Boolean = False
 
+            ' Text before the first tag is a piece of its own.
+            If 标记头前面的位置 > 0 AndAlso Not 字符串完全由空位组成(WholeStr.Substring(0, 标记头前面的位置)) Then
+                Return WholeStr.Substring(0, 标记头前面的位置)
+            End If
 
             If 一个完整标记的简尾后面的位置 > 0 Then
                 Return 获取两个位置之间的字符串(WholeStr, 标记头前面的位置, 一个完整标记的简尾后面的位置)
@@ -655,6 +664,8 @@ Namespace Xml
                 End If
                 下一个字符 = 当前字符
             Next
+            ' A tag whose closing tag is missing runs to the end of the string.
+            If 一个完整标记的结尾位置 = 0 Then 一个完整标记的结尾位置 = WholeStr.Length + 1
             获取一个完整标记内容 = 获取两个位置之间的字符串(WholeStr, 标记头前面的位置, 一个完整标记的结尾位置)
         End Function
 
