@@ -39,11 +39,12 @@ Partial Public Class Web浏览器页面窗体
                 脚本运行环境 = 获取脚本语言(文本)
                 脚本主体 = 获取脚本内容(文本)
 
-                脚本主体 = 脚本主体.ToLower.Replace("new window.activexobject", "getActiveXObject").Replace("new activexobject", "getActiveXObject")
-                脚本主体 = 脚本主体.Replace("external.menuarguments", "window").Replace("menuarguments", "window")
+                脚本主体 = System.Text.RegularExpressions.Regex.Replace(脚本主体, "new (window\.)?activexobject", "getActiveXObject", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+                脚本主体 = System.Text.RegularExpressions.Regex.Replace(脚本主体, "(external\.)?menuarguments", "window", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
 
                 Dim win As priteviawindow扩展对象 = New priteviawindow扩展对象(Web浏览器.Document.Window.DomWindow)
                 win.当前HtmlElementEventArgs = 当前HtmlElementEventArgs
+                win.当前HtmlElementEventArgs.srcElement = 当前进入元素.DomElement
 
                 Select Case 当前进入元素.TagName.ToLower
                     Case "a"

@@ -185,10 +185,8 @@ Partial Public Class Web浏览器页面窗体
         Public ReadOnly Property srcElement() As IHTMLElement Implements IHTMLEventObj.srcElement
 
             Get
-                ' This reads the same FromElement as fromElement. IHTMLEventObj2.srcElement
-                ' reads the separate srcElement field instead, so the two interfaces can
-                ' return different elements for one event.
-                Return CType(Me.当前HtmlElementEventArgs.FromElement.DomElement, IHTMLElement)
+                ' The element the event is about, as IHTMLEventObj2.srcElement reads it.
+                Return Me.当前HtmlElementEventArgs.srcElement
             End Get
 
         End Property
@@ -512,8 +510,8 @@ Partial Public Class Web浏览器页面窗体
 
         Private Property IHTMLEventObj2_srcElement() As IHTMLElement Implements IHTMLEventObj2.srcElement
             Get
-                ' This is the srcElement field, which the constructor leaves as Nothing. It is
-                ' independent of the FromElement that IHTMLEventObj.srcElement reads.
+                ' This is the srcElement field, which the constructor leaves as Nothing and the
+                ' extension menu sets to the element under the pointer.
                 Return Me.当前HtmlElementEventArgs.srcElement
             End Get
 

@@ -338,7 +338,9 @@ Partial Friend Class 多页面控件
         ' IDs are not checked for uniqueness, and WndProc takes the first queued entry whose ID
         ' matches.
         Dim p As New 线程间通信参数 With {.ID = ID, .Args = Args, .附加消息Msg = 附加消息Msg, .附加消息WParam = 附加消息WParam, .附加消息LParam = 附加消息LParam}
-        线程间通信集合.Add(p)
+        SyncLock 线程间通信集合
+            线程间通信集合.Add(p)
+        End SyncLock
         PostMessage(Me.Handle, WM_打开新页面, WM_打开新页面, ID)
     End Sub
 
@@ -354,6 +356,16 @@ Partial Friend Class 多页面控件
         '附加消息LParam
         Public 附加消息LParam As IntPtr
     End Class
+
+    ''' <summary>
+    ''' Page threads add entries and this control's thread removes them, always under a lock on
+    ''' 线程间通信集合, so WndProc walks a copy taken under the same lock.
+    ''' </summary>
+    Private Function 线程间通信参数快照() As 线程间通信参数()
+        SyncLock 线程间通信集合
+            Return 线程间通信集合.ToArray
+        End SyncLock
+    End Function
 
     ''' <summary>
     ''' 背景页面
@@ -798,7 +810,7 @@ Partial Friend Class 多页面控件
         Select Case m.Msg
             Case 20018
                 If m.WParam = WM_点击后新页面打开 Then
-                    For Each p In 线程间通信集合
+                    For Each p In 线程间通信参数快照()
                         If p.ID = m.LParam Then
 
                             Dim win As Web浏览器页面窗体 = Nothing
@@ -817,7 +829,9 @@ Partial Friend Class 多页面控件
                                 p.Args(2) = win.Web浏览器
                                 RaiseEvent 新窗口打开(p.Args(4), win.Web浏览器, p.Args(0), p.Args(3))
                             End If
-                            线程间通信集合.Remove(p)
+                            SyncLock 线程间通信集合
+                                线程间通信集合.Remove(p)
+                            End SyncLock
                             Exit For
 
                         End If
@@ -827,7 +841,7 @@ Partial Friend Class 多页面控件
                 Try
 
                     If m.WParam = WM_打开新页面 Then
-                        For Each p In 线程间通信集合
+                        For Each p In 线程间通信参数快照()
                             If p.ID = m.LParam Then
 
                                 Dim win = Add页面(p.Args(0), p.Args(1), p.Args(2), p.Args(3), p.Args(4))
@@ -836,7 +850,9 @@ Partial Friend Class 多页面控件
                                 If p.附加消息Msg <> Nothing AndAlso p.附加消息WParam <> Nothing AndAlso p.附加消息LParam <> Nothing Then
                                     PostMessage(win.Handle, p.附加消息Msg, p.附加消息WParam, p.附加消息LParam)
                                 End If
-                                线程间通信集合.Remove(p)
+                                SyncLock 线程间通信集合
+                                    线程间通信集合.Remove(p)
+                                End SyncLock
                                 Exit For
                             End If
                         Next
@@ -845,7 +861,7 @@ Partial Friend Class 多页面控件
                 End Try
             Case 20020
                 If m.WParam = WM_关闭指定页面 Then
-                    For Each p In 线程间通信集合
+                    For Each p In 线程间通信参数快照()
                         If p.ID = m.LParam Then
                             For Each Win As 页面窗体 In 页面集合
                                 ' The page to close is found by the window handle queued in
@@ -860,7 +876,9 @@ Partial Friend Class 多页面控件
                                     Exit For
                                 End If
                             Next
-                            线程间通信集合.Remove(p)
+                            SyncLock 线程间通信集合
+                                线程间通信集合.Remove(p)
+                            End SyncLock
                             Exit For
                         End If
 
@@ -868,7 +886,7 @@ Partial Friend Class 多页面控件
                 End If
             Case 20021
                 If m.WParam = WM_更新页面地址 Then
-                    For Each p In 线程间通信集合
+                    For Each p In 线程间通信参数快照()
                         If p.ID = m.LParam Then
                             RaiseEvent 更新页面地址(p.Args(0))
                         End If
@@ -1242,14 +1260,16 @@ Partial Friend Class 多页面控件
         Dim ID As Integer = Int(Rnd() * 10000000)
         Dim p As New 线程间通信参数 With {.ID = ID}
         p.Args = New Object() {Url, 不打开新标签, 新WebBrowser, 页面, sender}
-        线程间通信集合.Add(p)
+        SyncLock 线程间通信集合
+            线程间通信集合.Add(p)
+        End SyncLock
         ' SendMessage does not return until WndProc has handled the request, unlike the
         ' PostMessage calls used for the other queued requests.
         SendMessage(Me.Handle, WM_点击后新页面打开, WM_点击后新页面打开, ID)
         Try
-            ' Waits until WndProc has stored the new page's browser in Args(2). The ByRef
-            ' parameter then returns it to the raising page.
-            While p.Args(2) Is Nothing
+            ' Waits until WndProc has stored the new page's browser in Args(2), or has removed
+            ' the entry without a page. The ByRef parameter then returns it to the raising page.
+            While p.Args(2) Is Nothing AndAlso 线程间通信参数快照().Contains(p)
                 Application.DoEvents()
             End While
             新WebBrowser = p.Args(2)
@@ -1300,7 +1320,9 @@ Partial Friend Class 多页面控件
         Dim ID As Integer = Int(Rnd() * 10000000)
         Dim p As New 线程间通信参数 With {.ID = ID}
         p.Args = New Object() {页面.Handle, ID}
-        线程间通信集合.Add(p)
+        SyncLock 线程间通信集合
+            线程间通信集合.Add(p)
+        End SyncLock
         PostMessage(Me.Handle, WM_关闭指定页面, WM_关闭指定页面, ID)
     End Sub
 
@@ -1309,7 +1331,9 @@ Partial Friend Class 多页面控件
         Dim ID As Integer = Int(Rnd() * 10000000)
         Dim p As New 线程间通信参数 With {.ID = ID}
         p.Args = New String() {Url}
-        线程间通信集合.Add(p)
+        SyncLock 线程间通信集合
+            线程间通信集合.Add(p)
+        End SyncLock
         PostMessage(Me.Handle, WM_更新页面地址, WM_更新页面地址, ID)
     End Sub
 
@@ -1454,7 +1478,7 @@ Partial Friend Class 多页面控件
             Public 多页面 As 多页面控件
             Public 线程对象 As 线程对象
         End Class
-        Dim 同步Web浏览器页面 As Boolean = False
+        Dim 同步Web浏览器页面 As Boolean = True
         ''' <summary>
         ''' 添加Web页面线程
         ''' </summary>
@@ -1467,7 +1491,6 @@ Partial Friend Class 多页面控件
             aWeb浏览器页面.多页面Parent = Args.多页面
             aWeb浏览器页面.所属线程 = Args.线程对象
             Me.List.Add(aWeb浏览器页面)
-            同步Web浏览器页面 = True
             最大ID += 1
             aWeb浏览器页面.ID = 最大ID
             ' Index is the page's position in List at the moment of adding, and Remove keeps it
@@ -1512,11 +1535,14 @@ Partial Friend Class 多页面控件
             AddHandler aWeb浏览器页面.页面窗体关闭, New 页面窗体.页面窗体关闭EventHandler(AddressOf 页面已关闭事件)
             AddHandler aWeb浏览器页面.翻译选定文字, New Web浏览器页面窗体.翻译选定文字EventHandler(AddressOf Web页面翻译选定文字)
             AddHandler aWeb浏览器页面.Web页面右键菜单_对该网页发表评论, New Web浏览器页面窗体.Web页面右键菜单_对该网页发表评论EventHandler(AddressOf Web页面对该网页发表评论)
+            ' The shared fields above (aWeb浏览器页面, p附加数据, aHandle) are done with, so Add may go on
+            ' and start the next page.
+            同步Web浏览器页面 = True
 
             Try
                 ' Application.Run gives the page its own message loop on this thread. The thread
                 ' ends when the form closes, and any exception escaping the loop is swallowed.
-                Application.Run(aWeb浏览器页面)
+                Application.Run(Args.线程对象.页面窗体)
             Catch ex As Exception
 
             End Try
@@ -1532,7 +1558,6 @@ Partial Friend Class 多页面控件
             aWeb浏览器页面.所属线程 = Args.线程对象
 
             Me._隐藏页面集.Add(aWeb浏览器页面)
-            同步Web浏览器页面 = True
             最大ID += 1
             aWeb浏览器页面.ID = 最大ID
             ' Hidden pages are numbered within _隐藏页面集, so their Index is not a position in the
@@ -1576,8 +1601,9 @@ Partial Friend Class 多页面控件
             AddHandler aWeb浏览器页面.页面窗体关闭, New 页面窗体.页面窗体关闭EventHandler(AddressOf 页面已关闭事件)
             AddHandler aWeb浏览器页面.翻译选定文字, New Web浏览器页面窗体.翻译选定文字EventHandler(AddressOf Web页面翻译选定文字)
             AddHandler aWeb浏览器页面.Web页面右键菜单_对该网页发表评论, New Web浏览器页面窗体.Web页面右键菜单_对该网页发表评论EventHandler(AddressOf Web页面对该网页发表评论)
+            同步Web浏览器页面 = True
             Try
-                Application.Run(aWeb浏览器页面)
+                Application.Run(Args.线程对象.页面窗体)
             Catch ex As Exception
             End Try
         End Sub
@@ -1592,7 +1618,6 @@ Partial Friend Class 多页面控件
             aWeb浏览器页面.多页面Parent = Args.多页面
             aWeb浏览器页面.所属线程 = Args.线程对象
 
-            同步Web浏览器页面 = True
             最大ID += 1
             aWeb浏览器页面.ID = 最大ID
             aWeb浏览器页面.Index = Me._隐藏页面集.Count - 1
@@ -1634,8 +1659,9 @@ Partial Friend Class 多页面控件
             AddHandler aWeb浏览器页面.页面窗体关闭, New 页面窗体.页面窗体关闭EventHandler(AddressOf 页面已关闭事件)
             AddHandler aWeb浏览器页面.翻译选定文字, New Web浏览器页面窗体.翻译选定文字EventHandler(AddressOf Web页面翻译选定文字)
             AddHandler aWeb浏览器页面.Web页面右键菜单_对该网页发表评论, New Web浏览器页面窗体.Web页面右键菜单_对该网页发表评论EventHandler(AddressOf Web页面对该网页发表评论)
+            同步Web浏览器页面 = True
             Try
-                Application.Run(aWeb浏览器页面)
+                Application.Run(Args.线程对象.页面窗体)
             Catch ex As Exception
             End Try
         End Sub
@@ -1677,8 +1703,6 @@ Partial Friend Class 多页面控件
                                     a应用程序页面.所属线程 = Args.线程对象
                                     Me.List.Add(a应用程序页面)
 
-                                    同步Web浏览器页面 = True
-
                                     最大ID += 1
                                     a应用程序页面.ID = 最大ID
                                     a应用程序页面.Index = Me.List.Count - 1
@@ -1708,6 +1732,7 @@ Partial Friend Class 多页面控件
 
 
                                     AddHandler a应用程序页面.更新页面地址, New 应用程序页面窗体.更新页面地址EventHandler(AddressOf 应用程序页面_更新页面地址)
+                                    同步Web浏览器页面 = True
 
                                 Catch ex As Exception
                                     应用程序页面添加失败(Args)
@@ -1716,7 +1741,7 @@ Partial Friend Class 多页面控件
                                 End Try
                                 Try
 
-                                    Application.Run(a应用程序页面)
+                                    Application.Run(Args.线程对象.页面窗体)
                                 Catch ex As Exception
 
                                 End Try
@@ -1762,8 +1787,6 @@ Partial Friend Class 多页面控件
                                 a应用程序页面.所属线程 = Args.线程对象
                                 Me._隐藏页面集.Add(a应用程序页面)
 
-                                同步Web浏览器页面 = True
-
                                 最大ID += 1
                                 a应用程序页面.ID = 最大ID
                                 a应用程序页面.Index = Me._隐藏页面集.Count - 1
@@ -1789,8 +1812,9 @@ Partial Friend Class 多页面控件
                                 AddHandler a应用程序页面.页面窗体关闭, New 页面窗体.页面窗体关闭EventHandler(AddressOf 页面已关闭事件)
 
                                 AddHandler a应用程序页面.更新页面地址, New 应用程序页面窗体.更新页面地址EventHandler(AddressOf 应用程序页面_更新页面地址)
+                                同步Web浏览器页面 = True
                                 Try
-                                    Application.Run(a应用程序页面)
+                                    Application.Run(Args.线程对象.页面窗体)
                                 Catch ex As Exception
 
                                 End Try
@@ -1890,6 +1914,11 @@ Partial Friend Class 多页面控件
 
                 End If
 
+                ' An Add entered from the DoEvents wait of an earlier one waits until that page's
+                ' worker is done with the shared fields.
+                While 同步Web浏览器页面 = False
+                    Application.DoEvents()
+                End While
                 Select Case 页面类型
 
                     Case enum页面类型.Web浏览器页面
@@ -1920,8 +1949,8 @@ Partial Friend Class 多页面控件
                         t.线程 = ts
                         ts.Start(New 线程参数 With {.多页面 = 多页面, .线程对象 = t})
                         ' The worker thread reads the shared fields p附加数据 and UrlWillGo and sets
-                        ' 同步Web浏览器页面 once the page is in a list, so those fields must keep this
-                        ' page's values until the flag turns True. DoEvents keeps the UI thread
+                        ' 同步Web浏览器页面 once it is done with the shared fields, so those fields must
+                        ' keep this page's values until the flag turns True. DoEvents keeps the UI thread
                         ' pumping while it waits, so other handlers, including WndProc, can run
                         ' and re-enter Add meanwhile.
                         While 同步Web浏览器页面 = False
@@ -1972,8 +2001,9 @@ Partial Friend Class 多页面控件
                             ' elsewhere, and while it is False the page is never marked blocked.
                             .线程状态 = New 线程状态 With {.当前状态 = 1, .旧状态 = 0, .阻塞 = False, .窗体已加载 = False}
                         End With
-                        ' aHandle is a shared field written by whichever worker thread ran last,
-                        ' so it is read here only after this page's worker has started.
+                        ' aHandle is a shared field written by whichever worker thread ran last: this
+                        ' page's, unless an Add entered from the wait above has started another since.
+                        ' Nothing reads 线程对象.Handle.
                         t.Handle = aHandle
                         Me.线程集合.Add(t)
                     End If

@@ -145,6 +145,23 @@ Public Class 多页面控件测试
     End Sub
 
     <Fact>
+    Public Sub 两个页面接连打开_地址和事件各归各页()
+        Dim 提示 As New List(Of 页面窗体)
+        AddHandler 多页面.页面状态提示改变, Sub(文字, 页面) 提示.Add(页面)
+        ' 页面线程排队的打开请求，在 Add页面 等待新页面时处理
+        多页面.添加新页面(New Object() {"", "about:blank#2", True, False, False})
+        Dim 网页 As Web浏览器页面窗体 = 多页面.Add页面("", "about:blank#1", True)
+        等待(Function() 多页面.Count页面 = 2 AndAlso 多页面(1).已显示)
+        Dim 另一页 As Web浏览器页面窗体 = If(多页面(0) Is 网页, 多页面(1), 多页面(0))
+
+        Assert.Equal("about:blank#1", 网页.UrlGoing)
+        Assert.Equal("about:blank#2", 另一页.UrlGoing)
+        浏览器引发(网页, "OnStatusTextChanged", EventArgs.Empty)
+        浏览器引发(另一页, "OnStatusTextChanged", EventArgs.Empty)
+        Assert.Equal({网页, 另一页}, 提示)
+    End Sub
+
+    <Fact>
     Public Sub 弹出窗口阻止程序拒绝阻止列表中的地址()
         多页面.阻止弹出网址列表.LoadXml("<List><Item Url=""127.0.0.1:20080/ad"" /></List>")
         多页面.是否打开弹出窗口阻止程序 = True
@@ -170,6 +187,16 @@ Public Class 多页面控件测试
         Assert.True(新窗口.Cancel)
         Assert.Equal(2, 多页面.Count页面)
         Assert.Equal("about:新窗口", 多页面(1).UrlGoing)
+
+        ' 插件地址的新窗口开成插件页，不是网页：发出请求的页面线程照样回来
+        设置字段(网页, "当前StatusText", "app://test/首页")
+        Dim 已返回 As Boolean
+        网页.BeginInvoke(New MethodInvoker(Sub()
+                                           浏览器引发(网页, "OnNewWindow", New ComponentModel.CancelEventArgs)
+                                           已返回 = True
+                                       End Sub))
+        等待(Function() 已返回)
+        Assert.IsType(Of 应用程序页面窗体)(多页面(2))
     End Sub
 
     <Fact>
