@@ -28,13 +28,13 @@ Friend Class 界面页窗口
             If 背景图片 Is Nothing Then
                 If 背景笔刷 Is Nothing Then
                     Using 底色笔刷 As New SolidBrush(BackColor)
-                        g.FillRectangle(底色笔刷, 窗口矩形)
+                        g.FillRectangle(底色笔刷, e.ClipRectangle)
                     End Using
                 Else
-                    g.FillRectangle(背景笔刷, 窗口矩形)
+                    g.FillRectangle(背景笔刷, e.ClipRectangle)
                 End If
             Else
-                g.DrawImage(背景图片, 窗口矩形)
+                g.DrawImage(背景图片, e.ClipRectangle)
             End If
 
             BottomMax = 0
@@ -70,7 +70,7 @@ Friend Class 界面页窗口
                 End If
             Next
 
-            显示逻辑控件外观(竖滚动条, g, 窗口矩形, 竖滚动条.当前动画参数)
+            显示逻辑控件外观(竖滚动条, g, e.ClipRectangle, 竖滚动条.当前动画参数)
         Catch ex As Exception
 
         End Try

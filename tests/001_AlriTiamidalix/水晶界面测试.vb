@@ -135,4 +135,12 @@ Public Class 水晶界面测试
         单击(291, 5)
         Assert.Equal(10, 条.Value)
     End Sub
+
+    <Fact>
+    Public Sub 界面页窗口不在原点时底色从缓存的左上角画起()
+        Dim 页窗口 As New 界面页窗口(窗体.Handle, New Rectangle(40, 30, 200, 100)) With {.BackColor = Color.Red}
+        页窗口.Refresh()
+        Dim 缓存 = CType(GetType(窗口控件).GetField("绘图缓存", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(页窗口), Bitmap)
+        Assert.Equal(Color.Red.ToArgb, 缓存.GetPixel(0, 0).ToArgb)
+    End Sub
 End Class

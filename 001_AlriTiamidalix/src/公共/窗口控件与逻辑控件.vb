@@ -92,10 +92,12 @@ Namespace 公共
                     绘图缓存 = New Bitmap(_窗口矩形.Width, _窗口矩形.Height)
                     Return Graphics.FromImage(绘图缓存)
                 Else
-                    ' The buffer follows only _窗口矩形. When the rectangle's size changes, a new
-                    ' bitmap and a new Graphics are made. When it is unchanged, the Graphics kept
-                    ' by 执行OnPaint is reused.
+                    ' The buffer follows only _窗口矩形. When the rectangle's size changes, the old
+                    ' bitmap and Graphics are disposed and new ones made. When it is unchanged, the
+                    ' Graphics kept by 执行OnPaint is reused.
                     If 绘图缓存.Size <> _窗口矩形.Size Then
+                        If 绘图缓存Graphics IsNot Nothing Then 绘图缓存Graphics.Dispose()
+                        绘图缓存.Dispose()
                         绘图缓存 = New Bitmap(_窗口矩形.Width, _窗口矩形.Height)
                         Return Graphics.FromImage(绘图缓存)
                     Else
@@ -141,12 +143,13 @@ Namespace 公共
         Friend Sub 执行OnPaint()
             绘图缓存Graphics = CreateGraphics()
             If Not 绘图缓存Graphics Is Nothing Then
-                ' The clip rectangle is the window rectangle with its Left and Top, while the
-                ' buffer itself starts at 0,0.
-                OnPaint(New PaintEventArgs(绘图缓存Graphics, 窗口矩形))
+                ' The clip rectangle is the window's size at 0,0, where the buffer starts.
+                OnPaint(New PaintEventArgs(绘图缓存Graphics, New Rectangle(Point.Empty, 窗口矩形.Size)))
                 ' Handlers draw only into the off-screen bitmap, and the finished frame is copied
                 ' to the window in a single draw.
-                Graphics.FromHwnd(Me.Handle).DrawImage(绘图缓存, 0, 0)
+                Using 窗口Graphics As Graphics = Graphics.FromHwnd(Me.Handle)
+                    窗口Graphics.DrawImage(绘图缓存, 0, 0)
+                End Using
             End If
         End Sub
 
