@@ -88,10 +88,13 @@ Partial Public Class MainForm
                 Dim lngFirstDot, lngSecondDot As Integer
                 lngFirstDot = InStr(1, Me.Version, ".")  '查找第一个“.”的位置
                 lngSecondDot = InStr(lngFirstDot + 1, Me.Version, ".")  '查找第二个“.”的位置
-                If Val(Mid(Me.Version, 1, lngFirstDot - 1)) > My.Application.Info.Version.Major Then
-                    ShowUpdateMsg()
-                ElseIf Val(Mid(Me.Version, lngFirstDot + 1, lngSecondDot - lngFirstDot - 1)) > My.Application.Info.Version.Minor Then
-                    ShowUpdateMsg()
+                ' With only two parts the third counts as 0.
+                If lngSecondDot = 0 Then lngSecondDot = Len(Me.Version) + 1
+                ' A later part counts only when the parts before it are equal.
+                If Val(Mid(Me.Version, 1, lngFirstDot - 1)) <> My.Application.Info.Version.Major Then
+                    If Val(Mid(Me.Version, 1, lngFirstDot - 1)) > My.Application.Info.Version.Major Then ShowUpdateMsg()
+                ElseIf Val(Mid(Me.Version, lngFirstDot + 1, lngSecondDot - lngFirstDot - 1)) <> My.Application.Info.Version.Minor Then
+                    If Val(Mid(Me.Version, lngFirstDot + 1, lngSecondDot - lngFirstDot - 1)) > My.Application.Info.Version.Minor Then ShowUpdateMsg()
                 ElseIf Val(Mid(Me.Version, lngSecondDot + 1)) > My.Application.Info.Version.Build Then
                     ShowUpdateMsg()
                 End If

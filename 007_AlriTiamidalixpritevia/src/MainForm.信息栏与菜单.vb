@@ -578,8 +578,8 @@ Partial Public Class MainForm
         s.Title = "导出"
         If s.ShowDialog() = DialogResult.OK Then
             ' The export is a plain copy of the favorites store for the current version folder.
-            ' Nothing is converted.
-            My.Computer.FileSystem.CopyFile(My.Application.Info.DirectoryPath & "\ConfigDLL\" & 当前版本名称 & "\AddressBook.dll", s.FileName)
+            ' Nothing is converted, and a file the dialog confirmed is overwritten.
+            My.Computer.FileSystem.CopyFile(My.Application.Info.DirectoryPath & "\ConfigDLL\" & 当前版本名称 & "\AddressBook.dll", s.FileName, True)
         End If
     End Sub
 

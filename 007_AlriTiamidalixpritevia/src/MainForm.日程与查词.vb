@@ -294,9 +294,10 @@ Partial Public Class MainForm
 
     Private Sub 新闻NToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 新闻NToolStripMenuItem.Click
         ' This handler can be called from another thread, so the work is re-posted to the UI
-        ' thread through Invoke.
+        ' thread through Invoke, and that call does all of it.
         If Me.InvokeRequired = True Then
             Me.Invoke(New 新闻Click(AddressOf Me.新闻NToolStripMenuItem_Click), sender, e)
+            Exit Sub
         Else
             新闻NToolStripMenuItem.Checked = True
             ' News and chat act like a radio pair: checking one unchecks and hides the other.
@@ -331,7 +332,7 @@ Partial Public Class MainForm
             Form消息框.网络消息页面.Url = My.Application.Info.DirectoryPath + "\HTML\来自网络的消息\index_News.html"
         End If
 
-        ' Both branches end here, so the message box is shown only when Is显示Form消息框 is set.
+        ' The message box is shown only when Is显示Form消息框 is set.
         If Is显示Form消息框 = True Then
             Form消息框.Visible = True
             Form消息框.Activate()
@@ -342,6 +343,7 @@ Partial Public Class MainForm
     Private Sub 聊天ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 聊天ToolStripMenuItem.Click
         If Me.InvokeRequired = True Then
             Me.Invoke(New 聊天Click(AddressOf Me.聊天ToolStripMenuItem_Click), sender, e)
+            Exit Sub
         Else
             聊天ToolStripMenuItem.Checked = True
             Form消息框.即时通迅面板.Visible = 聊天ToolStripMenuItem.Checked

@@ -47,6 +47,20 @@ Public Class 命令测试
     End Sub
 
     <Fact>
+    Public Sub 导出收藏夹覆盖确认过的已有文件()
+        Dim 文件 As String = IO.Path.Combine(IO.Path.GetTempPath, "收藏夹导出测试.xml")
+        IO.File.WriteAllText(文件, "旧")
+        Dim 窗体 As MainForm = 启动主窗体()
+        对话框出现时(Sub(f)
+                   对话框出现时(Sub(确认) 确认.AcceptButton.PerformClick()) ' 替换已有的文件
+                   f.Controls.OfType(Of ComboBox).Single(Function(c) c.Text = "收藏夹导出文件").Text = 文件
+                   f.AcceptButton.PerformClick()
+               End Sub)
+        窗体.导出收藏夹ToolStripMenuItem.PerformClick()
+        Assert.Equal(IO.File.ReadAllBytes(IO.Path.Combine(程序目录, "ConfigDLL", "标准版", "AddressBook.dll")), IO.File.ReadAllBytes(文件))
+    End Sub
+
+    <Fact>
     Public Sub 默认浏览器命令写入注册表()
         Dim 窗体 As MainForm = 启动主窗体()
         Microsoft.Win32.Registry.ClassesRoot.DeleteSubKeyTree("http", False)
@@ -129,6 +143,29 @@ Public Class 专题测试
         本机新闻.DropDownItems(0).PerformClick()
         等待(1500)
         Assert.Contains("http://127.0.0.1:20080/AlriTia/news/rss.xml", 正在打开的页面())
+    End Sub
+
+    <Fact>
+    Public Sub 远程配置的版本不比程序新时不提示升级()
+        pritevia替身服务器.服务器.启动()
+        Dim 远程配置 As String = IO.Path.Combine(pritevia替身服务器.服务器.数据目录, "网站", "AlriTia", "AlriTiaConfig.xml")
+        Dim 原有 As String = IO.File.ReadAllText(远程配置)
+        Try
+            ' 程序是 1.0.0；0.9 只有两段，次版本号大而主版本号小
+            IO.File.WriteAllText(远程配置, 原有.Replace("version=""0.0.0""", "version=""0.9"""))
+            Dim 窗体 As MainForm = 启动主窗体()
+            Dim 提示了 As Boolean
+            Using 计时器 = 对话框出现时(Sub(f)
+                                     提示了 = True
+                                     f.Close()
+                                 End Sub)
+                GetType(MainForm).GetMethod("LoadSubject", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(窗体, Nothing)
+            End Using
+            Assert.False(提示了)
+            Assert.Contains("本机新闻", 窗体.专题SToolStripMenuItem.DropDownItems.OfType(Of ToolStripMenuItem).Select(Function(i) i.Text))
+        Finally
+            IO.File.WriteAllText(远程配置, 原有)
+        End Try
     End Sub
 End Class
 

@@ -86,20 +86,19 @@ Friend Module 测试环境
         End While
     End Sub
 
-    ''' <summary>下一个模式对话框出现时（在它自己的消息循环里）把它交给处理。</summary>
-    Friend Sub 对话框出现时(ByVal 处理 As Action(Of Form))
+    ''' <summary>下一个模式对话框出现时（在它自己的消息循环里，对话框上又开的取最上面的）把它交给处理；不再等时释放返回的计时器。</summary>
+    Friend Function 对话框出现时(ByVal 处理 As Action(Of Form)) As Timer
         Dim 计时器 As New Timer With {.Interval = 100}
         AddHandler 计时器.Tick, Sub()
-                                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-                                     If f.Modal AndAlso f.Visible Then
-                                         计时器.Stop()
-                                         处理(f)
-                                         Exit For
-                                     End If
-                                 Next
+                                 Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(窗体) 窗体.Modal AndAlso 窗体.Visible)
+                                 If f IsNot Nothing Then
+                                     计时器.Stop()
+                                     处理(f)
+                                 End If
                              End Sub
         计时器.Start()
-    End Sub
+        Return 计时器
+    End Function
 
     ''' <summary>关闭主窗体，对“是否确定要退出”答“是”。</summary>
     Friend Sub 关闭主窗体(ByVal 窗体 As MainForm)
