@@ -90,12 +90,9 @@ Partial Public Class MainForm
                 lngSecondDot = InStr(lngFirstDot + 1, Me.Version, ".")  '查找第二个“.”的位置
                 ' With only two parts the third counts as 0.
                 If lngSecondDot = 0 Then lngSecondDot = Len(Me.Version) + 1
-                ' A later part counts only when the parts before it are equal.
-                If Val(Mid(Me.Version, 1, lngFirstDot - 1)) <> My.Application.Info.Version.Major Then
-                    If Val(Mid(Me.Version, 1, lngFirstDot - 1)) > My.Application.Info.Version.Major Then ShowUpdateMsg()
-                ElseIf Val(Mid(Me.Version, lngFirstDot + 1, lngSecondDot - lngFirstDot - 1)) <> My.Application.Info.Version.Minor Then
-                    If Val(Mid(Me.Version, lngFirstDot + 1, lngSecondDot - lngFirstDot - 1)) > My.Application.Info.Version.Minor Then ShowUpdateMsg()
-                ElseIf Val(Mid(Me.Version, lngSecondDot + 1)) > My.Application.Info.Version.Build Then
+                ' Version compares its parts in order: a later part counts only when the parts before it are equal.
+                Dim 服务器版本 As New Version(Val(Mid(Me.Version, 1, lngFirstDot - 1)), Val(Mid(Me.Version, lngFirstDot + 1, lngSecondDot - lngFirstDot - 1)), Val(Mid(Me.Version, lngSecondDot + 1)))
+                If 服务器版本 > New Version(My.Application.Info.Version.Major, My.Application.Info.Version.Minor, My.Application.Info.Version.Build) Then
                     ShowUpdateMsg()
                 End If
             End If
